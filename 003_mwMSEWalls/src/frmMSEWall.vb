@@ -1,0 +1,4 @@
+Public Class frmMSEWall
+    Public WallID As Integer = -1
+
+End Class
