@@ -92,7 +92,9 @@ Public Class DrawLayer
         ' Any exception ends drawing of the remaining items and is not reported.
         Try
             If LayerNumber <> -1 Then
+                g_mapwin.View.Draw.ClearDrawing(LayerNumber)
             End If
+            LayerNumber = CShort(g_mapwin.View.Draw.NewDrawing(MapWinGIS.tkDrawReferenceList.dlSpatiallyReferencedList))
 
             Dim myx, myy, myx2, myy2 As Single
             Dim PixelRadius As Single
