@@ -89,6 +89,7 @@ Namespace Global.MapWinGIS
             Dim box = New Envelope(x0, x1, y0, y1)
             If inside Then Return s.Points.All(Function(p) box.Contains(p.x, p.y))
             If s.Points.Any(Function(p) box.Contains(p.x, p.y)) Then Return True
+            If s.Points.Count = 1 OrElse Not box.Intersects(New Envelope(s.Points.Min(Function(p) p.x), s.Points.Max(Function(p) p.x), s.Points.Min(Function(p) p.y), s.Points.Max(Function(p) p.y))) Then Return False
             Dim g = ToGeometry(s, ShpfileType.SHP_POLYLINE)
             Return g IsNot Nothing AndAlso g.Intersects(Factory.ToGeometry(box))
         End Function
@@ -108,14 +109,13 @@ Namespace Global.MapWinGIS
         End Function
 
         Private Function ToGeometry(ByVal s As Shape, ByVal type As ShpfileType) As Geometry
-            If s.Points.Count = 0 Then Return Nothing
+            Dim isPoint = type = ShpfileType.SHP_POINT OrElse type = ShpfileType.SHP_POINTM OrElse type = ShpfileType.SHP_POINTZ
+            If s.Points.Count = 0 Then Return If(isPoint, CType(Factory.CreatePoint(), Geometry), MultiLineString.Empty)
             Dim hasZ = type = ShpfileType.SHP_POINTZ OrElse type = ShpfileType.SHP_POLYLINEZ
             Dim hasM = hasZ OrElse type = ShpfileType.SHP_POINTM OrElse type = ShpfileType.SHP_POLYLINEM
             Dim coords = s.Points.Select(Function(p) If(hasZ, New CoordinateZM(p.x, p.y, p.Z, p.M),
                                                       If(hasM, New CoordinateM(p.x, p.y, p.M), New Coordinate(p.x, p.y)))).ToArray()
-            If type = ShpfileType.SHP_POINT OrElse type = ShpfileType.SHP_POINTM OrElse type = ShpfileType.SHP_POINTZ Then
-                Return Factory.CreatePoint(coords(0))
-            End If
+            If isPoint Then Return Factory.CreatePoint(coords(0))
             Dim starts As New List(Of Integer) From {0}
             starts.AddRange(s.PartStarts)
             starts.Add(coords.Length)
