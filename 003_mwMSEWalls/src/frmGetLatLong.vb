@@ -332,8 +332,8 @@ Public Class frmGetLatLong
         End While
 
 
-        ' Fixed install path. If the file is missing, opening it throws.
-        Dim GetData As New IO.FileStream("C:\Program Files\MapWindow\PROJ_NAD\esri", IO.FileMode.Open)
+        ' The host's install folder. If the file is missing, opening it throws.
+        Dim GetData As New IO.FileStream(IO.Path.Combine(Application.StartupPath, "PROJ_NAD", "esri"), IO.FileMode.Open)
         Dim Find As New StreamReader(GetData)
         Dim SearchTerm As String = Find.ReadLine()
 

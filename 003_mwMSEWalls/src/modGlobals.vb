@@ -45,7 +45,7 @@ Module modglobals
     Public g_CityField As String = "City"
     Public g_StartMileField As String = "StartMileP"
     Public g_EndMileField As String = "EndMile"
-    Public g_NewDBPath As String = "C:\Program Files\MapWindow\Plugins\mwMSEWalls\newMSEWallsDB.mdb"
+    Public g_NewDBPath As String = IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "Plugins", "mwMSEWalls", "newMSEWallsDB.mdb")
 
     Public g_RoadNameDesc As String = "A unique identifier for this road allowing us to realize that even though it may span several segments that it is still the same road"
     Public g_FromLeftDesc As String = "The starting address of the left side of the road for this segment. EX: if this road Segment goes from 100 West to 200 West then and the left side of the road is odd then this field would contain 101"
