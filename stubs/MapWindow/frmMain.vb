@@ -487,7 +487,7 @@ Public Class frmMain
         End Get
     End Property
 
-    Public Function ProjectLoad(ByVal Filename As String) As Boolean Implements Project.Load
+    Private Function ProjectLoad(ByVal Filename As String) As Boolean Implements Project.Load
         Dim doc As New XmlDocument
         Try
             doc.Load(Filename)
@@ -514,7 +514,7 @@ Public Class frmMain
         Return True
     End Function
 
-    Public Function ProjectSave(ByVal Filename As String) As Boolean Implements Project.Save
+    Private Function ProjectSave(ByVal Filename As String) As Boolean Implements Project.Save
         m_projectFile = Filename
         Dim doc As New XmlDocument
         Dim root As XmlElement = doc.AppendChild(doc.CreateElement("MapWindowProject"))
