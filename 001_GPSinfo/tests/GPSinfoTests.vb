@@ -1,0 +1,106 @@
+Imports System.Reflection
+Imports System.Runtime.CompilerServices
+
+Public Class GPSinfoTests
+
+    Const Fix = "$GPGGA,123519.000,4807.0380,N,01131.0000,E,1,08,0.9,545.4,M,46.9,M,,*59
+$GPGSA,A,3,04,05,,09,12,,,24,,,,,1.5,0.9,1.2*31
+$GPGSV,2,1,08,01,40,083,46,02,17,308,41,12,07,344,39,14,22,228,45*75
+$GPRMC,123519.000,A,4807.0380,N,01131.0000,E,10.0,84.4,230394,003.1,W*71
+"
+
+    <Fact>
+    Public Sub AquireGPSFindsReceiverAndReadsFix()
+        If Not WithReceiver(Fix) Then Return
+        Dim GPS As New GPSinfo.GPSinfo, Aquired As Boolean
+        AddHandler GPS.SignalAquired, Sub() Aquired = True
+        GPS.AquireGPS()
+        Threading.Thread.Sleep(2000)
+        Assert.True(Aquired)
+        Assert.Equal("/dev/ttyUSB0 4800", GPS.ConnectionInfo())
+        Assert.Equal({48.1173, 11.5167, 545.4, 0.9}, {GPS.Latitude(), GPS.Longitude(), GPS.Altitude(), GPS.HorizontalDilusionOfPrecision()})
+        Assert.Equal("M", GPS.AltitudeUnit())
+        Assert.Equal(New TimeSpan(12, 35, 19), GPS.UTCTime().TimeOfDay)
+        Assert.Equal({8, 8, 3}, {GPS.SatellitesUsed(), GPS.SatellitesInView(), GPS.FixType()})
+        Assert.Equal("1.5,0.9,1.2*31", GPS.DilusionOfPrecision())
+        Assert.Equal("1,40,083,46", GPS.Satellite1Info())
+        Assert.Equal("14,22,228,45*75", GPS.Satellite4Info())
+        ' RMC speed in knots comes back in mph.
+        Assert.Equal({11.5077945, 84.4}, {GPS.GPSSpeed(), GPS.GPSCourse()})
+    End Sub
+
+    <Fact>
+    Public Sub StopGPSRaisesSignalLost()
+        If Not WithReceiver(Fix) Then Return
+        Dim GPS As New GPSinfo.GPSinfo, Lost As Boolean
+        AddHandler GPS.SignalLost, Sub() Lost = True
+        GPS.AquireGPS()
+        GPS.StopGPS()
+        Assert.True(Lost)
+    End Sub
+
+    ' South and west give negative degrees; an empty altitude field makes Altitude throw; a GGA whose
+    ' time field is too short to parse leaves the position as it was.
+    <Fact>
+    Public Sub GGAHemispheresEmptyAltitudeAndShortTime()
+        If Not WithReceiver("$GPGGA,123519.000,4807.0380,S,01131.0000,W,1,08,0.9,,M,46.9,M,,*78
+$GPGGA,1235,5107.0000,N,00131.0000,E,1,05,1.1,12.0,M,46.9,M,,*7A
+") Then Return
+        Dim GPS As New GPSinfo.GPSinfo
+        GPS.AquireGPS()
+        Threading.Thread.Sleep(2000)
+        Assert.Equal({-48.1173, -11.5167}, {GPS.Latitude(), GPS.Longitude()})
+        Assert.Equal(8, GPS.SatellitesUsed())
+        Assert.Throws(Of InvalidCastException)(Function() GPS.Altitude())
+    End Sub
+
+    <Fact>
+    Public Sub GSVEndingEarlyKeepsTheLaterSlots()
+        If Not WithReceiver("$GPGSV,2,1,08,01,40,083,46,02,17,308,41,12,07,344,39,14,22,228,45*75
+$GPGSV,2,2,08,22,10,120,30,24,05,200*5D
+") Then Return
+        Dim GPS As New GPSinfo.GPSinfo
+        GPS.AquireGPS()
+        ' Wait for a short sentence read after a full one (AquireGPS's probe may take the first full one).
+        For i = 1 To 100
+            If GPS.Satellite1Info() = "22,10,120,30" And GPS.Satellite3Info() <> "0,,," Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
+        Assert.Equal("22,10,120,30", GPS.Satellite1Info())
+        Assert.Equal("12,07,344,39", GPS.Satellite3Info())
+        Assert.Equal("14,22,228,45*75", GPS.Satellite4Info())
+    End Sub
+
+    ' AquireGPS opens and writes to every serial port it finds, so the tests that call it run in a child
+    ' process under stubs/gps/with-gps, which holds only the stand-in receiver sending these sentences.
+    ' Returns True inside that child.
+    Private Shared Inside As Boolean
+
+    Private Shared Function WithReceiver(sentences As String, <CallerMemberName> Optional test As String = Nothing) As Boolean
+        If Inside Then Return True
+        Dim Folder = AppDomain.CurrentDomain.BaseDirectory
+        Dim FileName = Path.Combine(Folder, test & ".nmea")
+        File.WriteAllText(FileName, sentences)
+        Dim Info As New ProcessStartInfo("bash", $"gps/with-gps {test}.nmea mono GPSinfo.Tests.exe {test}") With {
+            .WorkingDirectory = Folder, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Using Child = Process.Start(Info)
+            Dim Output = Child.StandardOutput.ReadToEndAsync()
+            Dim Errors = Child.StandardError.ReadToEnd()
+            Child.WaitForExit()
+            Assert.True(Child.ExitCode = 0, Output.Result & Errors)
+        End Using
+        Return False
+    End Function
+
+    Public Shared Function Main(args As String()) As Integer
+        Inside = True
+        Try
+            GetType(GPSinfoTests).GetMethod(args(0)).Invoke(New GPSinfoTests, Nothing)
+            Return 0
+        Catch ex As TargetInvocationException
+            Console.Error.WriteLine(ex.InnerException)
+            Return 1
+        End Try
+    End Function
+
+End Class
