@@ -1,11 +1,12 @@
 ' Stands in for System.IO.Ports.SerialPort (System.dll) in the GPSinfo project: Mono's SerialPort never
-' raises DataReceived. Compiled into GPSinfo as source, so this type is the one GPSinfo.vb binds to; every
-' call goes to Mono's real SerialPort, and a reader thread raises DataReceived while bytes wait.
+' raises DataReceived. Compiled into GPSinfo as source, so this type is the one GPSinfo.vb binds to (Friend,
+' so projects referencing GPSinfo still see only the framework's). Every call goes to Mono's real
+' SerialPort, and a reader thread raises DataReceived while bytes wait.
 Imports System.Reflection
 
 Namespace Global.System.IO.Ports
 
-    Public Class SerialPort
+    Friend Class SerialPort
 
         ' Mono's own SerialPort, from the assembly that holds the rest of System.IO.Ports.
         Private Shared ReadOnly MonoPort As Type = GetType(SerialDataReceivedEventArgs).Assembly.GetType("System.IO.Ports.SerialPort")
