@@ -183,8 +183,11 @@ Public Class GPSinfo
         Return CDbl(GGALongitude)
     End Function
     Public Function Altitude() As Double
-        ' An empty altitude field, as sent without a fix, makes this conversion throw.
-        Return CDbl(GGAAltitude)
+        Try
+            Return CDbl(GGAAltitude)
+        Catch ex As Exception
+
+        End Try
     End Function
     Public Function AltitudeUnit() As String
         Return AltitudeUnits

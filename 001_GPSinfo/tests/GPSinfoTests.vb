@@ -39,7 +39,7 @@ $GPRMC,123519.000,A,4807.0380,N,01131.0000,E,10.0,84.4,230394,003.1,W*71
         Assert.True(Lost)
     End Sub
 
-    ' South and west give negative degrees; an empty altitude field makes Altitude throw; a GGA whose
+    ' South and west give negative degrees; an empty altitude field gives 0; a GGA whose
     ' time field is too short to parse leaves the position as it was.
     <Fact>
     Public Sub GGAHemispheresEmptyAltitudeAndShortTime()
@@ -51,7 +51,7 @@ $GPGGA,1235,5107.0000,N,00131.0000,E,1,05,1.1,12.0,M,46.9,M,,*7A
         Threading.Thread.Sleep(2000)
         Assert.Equal({-48.1173, -11.5167}, {GPS.Latitude(), GPS.Longitude()})
         Assert.Equal(8, GPS.SatellitesUsed())
-        Assert.Throws(Of InvalidCastException)(Function() GPS.Altitude())
+        Assert.Equal(0.0, GPS.Altitude())
     End Sub
 
     <Fact>
