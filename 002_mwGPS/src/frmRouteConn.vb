@@ -92,7 +92,7 @@ Public Class frmRouteConn
             Next
 
             g_mapwin.Refresh()
-
+            g_roadsfName = TBoxRoadShapeFilePath.Text
 
             Me.Close()
         Catch ex As Exception

@@ -121,7 +121,6 @@ Public Class mwGPSPlugin
         m_GPS = Nothing
         m_Draw.clear()
         m_CompassForm.Close()
-        g_mapwin.Refresh()
     End Sub
 
     ''' <summary>
@@ -138,7 +137,6 @@ Public Class mwGPSPlugin
             m_Draw.clear()
             m_Draw.DrawCircle(x, y, 6, Color.Red, True)
             m_Draw.draw()
-            g_mapwin.Refresh()
         End If
     End Sub
 

@@ -1,0 +1,66 @@
+' Test helpers: a host with the plug-in, small shapefiles, and driving modal dialogs from Application.Idle.
+Module Helpers
+    Function NewHost(ByRef plugin As mwGPS.mwGPSPlugin) As MapWindow.frmMain
+        g_roadsLH = Nothing : g_roadsfName = Nothing : g_PhotoSFName = Nothing : g_connString = Nothing
+        Dim host As New MapWindow.frmMain
+        plugin = New mwGPS.mwGPSPlugin
+        host.AddPlugin(plugin)
+        Return host
+    End Function
+
+    Function TempDir() As String
+        Dim d As String = Path.Combine(Path.GetTempPath(), "mwGPS" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+
+    ''' <summary>A shapefile with one shape through the given x,y pairs and one text field per name.</summary>
+    Function MakeShapefile(ByVal file As String, ByVal type As MapWinGIS.ShpfileType, ByVal fields As String(), ParamArray xy As Double()) As String
+        Dim sf As New MapWinGIS.Shapefile
+        sf.CreateNew(file, type)
+        For i As Integer = 0 To fields.Length - 1
+            sf.EditInsertField(New MapWinGIS.Field With {.Name = fields(i), .Type = MapWinGIS.FieldType.STRING_FIELD, .Width = 20}, i)
+        Next
+        Dim shp As New MapWinGIS.Shape
+        shp.Create(type)
+        For i As Integer = 0 To xy.Length - 1 Step 2
+            shp.InsertPoint(New MapWinGIS.Point With {.x = xy(i), .y = xy(i + 1)}, i \ 2)
+        Next
+        sf.EditInsertShape(shp, 0)
+        sf.StopEditingShapes(True)
+        sf.Close()
+        Return file
+    End Function
+
+    ''' <summary>Runs act on the first visible open form that matches, once the running dialog's loop is idle.</summary>
+    Sub OnForm(ByVal match As Func(Of Form, Boolean), ByVal act As Action(Of Form))
+        Dim h As EventHandler = Nothing
+        h = Sub(s, e)
+                For Each f As Form In Application.OpenForms
+                    If f.Visible AndAlso match(f) Then
+                        RemoveHandler Application.Idle, h
+                        act(f)
+                        Return
+                    End If
+                Next
+            End Sub
+        AddHandler Application.Idle, h
+    End Sub
+
+    Sub OnForm(Of T As Form)(ByVal act As Action(Of T))
+        OnForm(Function(f) TypeOf f Is T, Sub(f) act(CType(f, T)))
+    End Sub
+
+    ''' <summary>Types a file name into the open-file dialog and presses its Open button, as a user does.</summary>
+    Sub OnOpenFileDialog(ByVal file As String)
+        OnForm(Function(f) f.GetType().Name = "DialogForm",
+               Sub(f)
+                   FindAll(f).OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                   f.AcceptButton.PerformClick()
+               End Sub)
+    End Sub
+
+    Function FindAll(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(FindAll(x)))
+    End Function
+End Module
