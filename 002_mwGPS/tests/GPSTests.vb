@@ -1,0 +1,173 @@
+Imports System.Reflection
+Imports System.Runtime.CompilerServices
+
+' Start GPS / Stop GPS and the replies to other plug-ins' GPS requests, with the stand-in receiver.
+Public Class GPSTests
+    Const Fix = "$GPGGA,123519.000,4807.0380,N,01131.0000,E,1,08,0.9,545.4,M,46.9,M,,*59
+$GPRMC,123519.000,A,4807.0380,N,01131.0000,E,10.0,84.4,230394,003.1,W*71
+"
+    Const UTM32 = "+proj=utm +zone=32 +datum=WGS84 +units=m +no_defs"
+
+    <Fact>
+    Public Sub FollowGPS_CompassAndPositionOnTheMap_StopEnds()
+        If Not WithReceiver(Fix) Then Return
+        Dim p As mwGPS.mwGPSPlugin = Nothing, host = NewProjectHost(p)
+        Dim x = 11.5167, y = 48.1173
+        MapWinGeoProc.SpatialReference.ProjectPoint(x, y, "+proj=longlat +datum=WGS84", UTM32)
+        Dim mw As IMapWin = host
+        Dim ext As New MapWinGIS.Extents
+        ext.SetBounds(x - 100, y - 100, 0, x + 100, y + 100, 0)
+        mw.View.Extents = ext
+        host.ClickMenu("mwGPSStart")
+        Pump(2500)
+        Dim compass = Application.OpenForms.Cast(Of Form).SelectMany(Function(f) f.Controls.OfType(Of mwGPS.CompassControl)).Single()
+        Assert.Equal(264.4, compass.NeedleDegrees, 6)
+        Assert.True(IsRed(host, x, y))
+        host.ClickMenu("mwGPSStop")
+        Assert.True(compass.IsDisposed)
+        Assert.False(IsRed(host, x, y))
+    End Sub
+
+    <Fact>
+    Public Sub GPSRequest_RepliesProjectedFix_OrGPSFailWhenNotStarted()
+        If Not WithReceiver(Fix) Then Return
+        Dim p As mwGPS.mwGPSPlugin = Nothing, host = NewProjectHost(p), rec As New Recorder
+        host.AddPlugin(rec)
+        Dim mw As IMapWin = host
+        mw.Plugins.BroadcastMessage("GPSRequest:MSEPlugin:X,Y")
+        host.ClickMenu("mwGPSStart")
+        Pump(1500)
+        mw.Plugins.BroadcastMessage("GPSRequest:MSEPlugin:X,Y")
+        Dim x = 11.5167, y = 48.1173
+        MapWinGeoProc.SpatialReference.ProjectPoint(x, y, "+proj=longlat +datum=WGS84", UTM32)
+        Assert.Equal("MSEPlugin:GPSReply:GPSFail", rec.Replies(0))
+        Dim xy = Split(Split(rec.Replies(1), ":")(2), ",")
+        Assert.Equal(x, CDbl(xy(0)), 3)
+        Assert.Equal(y, CDbl(xy(1)), 3)
+        host.ClickMenu("mwGPSStop")
+    End Sub
+
+    <Fact>
+    Public Sub GPSRequest_NoFixGetsGPSFail()
+        If Not WithReceiver("$GPGGA,123519.000,,,,,0,00,,,M,,M,,*66
+$GPRMC,123519.000,V,,,,,,,230394,,*2B
+") Then Return
+        Dim p As mwGPS.mwGPSPlugin = Nothing, host = NewProjectHost(p), rec As New Recorder
+        host.AddPlugin(rec)
+        host.ClickMenu("mwGPSStart")
+        Pump(1500)
+        CType(host, IMapWin).Plugins.BroadcastMessage("GPSRequest:MSEPlugin:XY")
+        Assert.Equal({"MSEPlugin:GPSReply:GPSFail"}, rec.Replies)
+        host.ClickMenu("mwGPSStop")
+    End Sub
+
+    Private Function NewProjectHost(ByRef p As mwGPS.mwGPSPlugin) As MapWindow.frmMain
+        Dim host = NewHost(p)
+        Dim prj = Path.Combine(TempDir(), "gps.mwprj")
+        File.WriteAllText(prj, "<MapWindowProject MapUnits=""Meters"" Projection=""" & UTM32 & """ />")
+        CType(host, IMapWin).Project.Load(prj)
+        host.Show()
+        Return host
+    End Function
+
+    Private Sub Pump(ms As Integer)
+        Dim until = Now.AddMilliseconds(ms)
+        While Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    ''' <summary>Whether the host's map shows red at that map point.</summary>
+    Private Function IsRed(host As MapWindow.frmMain, x As Double, y As Double) As Boolean
+        Dim map = host.Controls.OfType(Of PictureBox).Single()
+        Dim px, py As Double
+        CType(host, IMapWin).View.ProjToPixel(x, y, px, py)
+        Using b As New Bitmap(map.Width, map.Height)
+            map.DrawToBitmap(b, New Rectangle(0, 0, map.Width, map.Height))
+            Return b.GetPixel(CInt(px), CInt(py)).ToArgb() = Color.Red.ToArgb()
+        End Using
+    End Function
+
+    ''' <summary>Another plug-in: keeps the GPS replies broadcast to it.</summary>
+    Private Class Recorder
+        Implements IPlugin
+        Public Replies As New List(Of String)
+        Public Sub Message(msg As String, ByRef Handled As Boolean) Implements IPlugin.Message
+            If msg.Contains(":GPSReply:") Then Replies.Add(msg)
+        End Sub
+        Public ReadOnly Property Name As String = "" Implements IPlugin.Name
+        Public ReadOnly Property Author As String = "" Implements IPlugin.Author
+        Public ReadOnly Property SerialNumber As String = "" Implements IPlugin.SerialNumber
+        Public ReadOnly Property Description As String = "" Implements IPlugin.Description
+        Public ReadOnly Property BuildDate As String = "" Implements IPlugin.BuildDate
+        Public ReadOnly Property Version As String = "" Implements IPlugin.Version
+        Public Sub Initialize(MapWin As IMapWin, ParentHandle As Integer) Implements IPlugin.Initialize
+        End Sub
+        Public Sub ItemClicked(ItemName As String, ByRef Handled As Boolean) Implements IPlugin.ItemClicked
+        End Sub
+        Public Sub MapMouseUp(Button As Integer, Shift As Integer, x As Integer, y As Integer, ByRef Handled As Boolean) Implements IPlugin.MapMouseUp
+        End Sub
+        Public Sub ShapesSelected(Handle As Integer, SelectInfo As SelectInfo) Implements IPlugin.ShapesSelected
+        End Sub
+        Public Sub Terminate() Implements IPlugin.Terminate
+        End Sub
+        Public Sub ProjectLoading(ProjectFile As String, SettingsString As String) Implements IPlugin.ProjectLoading
+        End Sub
+        Public Sub ProjectSaving(ProjectFile As String, ByRef SettingsString As String) Implements IPlugin.ProjectSaving
+        End Sub
+        Public Sub LayersCleared() Implements IPlugin.LayersCleared
+        End Sub
+        Public Sub LayerSelected(Handle As Integer) Implements IPlugin.LayerSelected
+        End Sub
+        Public Sub LayerRemoved(Handle As Integer) Implements IPlugin.LayerRemoved
+        End Sub
+        Public Sub LayersAdded(Layers() As Layer) Implements IPlugin.LayersAdded
+        End Sub
+        Public Sub LegendDoubleClick(Handle As Integer, Location As ClickLocation, ByRef Handled As Boolean) Implements IPlugin.LegendDoubleClick
+        End Sub
+        Public Sub LegendMouseDown(Handle As Integer, Button As Integer, Location As ClickLocation, ByRef Handled As Boolean) Implements IPlugin.LegendMouseDown
+        End Sub
+        Public Sub LegendMouseUp(Handle As Integer, Button As Integer, Location As ClickLocation, ByRef Handled As Boolean) Implements IPlugin.LegendMouseUp
+        End Sub
+        Public Sub MapDragFinished(Bounds As Rectangle, ByRef Handled As Boolean) Implements IPlugin.MapDragFinished
+        End Sub
+        Public Sub MapExtentsChanged() Implements IPlugin.MapExtentsChanged
+        End Sub
+        Public Sub MapMouseDown(Button As Integer, Shift As Integer, x As Integer, y As Integer, ByRef Handled As Boolean) Implements IPlugin.MapMouseDown
+        End Sub
+        Public Sub MapMouseMove(ScreenX As Integer, ScreenY As Integer, ByRef Handled As Boolean) Implements IPlugin.MapMouseMove
+        End Sub
+    End Class
+
+    ' AquireGPS opens and writes to every serial port it finds, so these tests run again in a child
+    ' process under stubs/gps/with-gps, which holds only the stand-in receiver sending the sentences.
+    ' Returns True inside that child.
+    Private Shared Inside As Boolean
+
+    Private Shared Function WithReceiver(sentences As String, <CallerMemberName> Optional test As String = Nothing) As Boolean
+        If Inside Then Return True
+        Dim folder = AppDomain.CurrentDomain.BaseDirectory
+        File.WriteAllText(Path.Combine(folder, test & ".nmea"), sentences)
+        Dim info As New ProcessStartInfo("bash", $"gps/with-gps {test}.nmea mono mwGPS.Tests.exe {test}") With {
+            .WorkingDirectory = folder, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Using child = Process.Start(info)
+            Dim output = child.StandardOutput.ReadToEndAsync()
+            Dim errors = child.StandardError.ReadToEnd()
+            child.WaitForExit()
+            Assert.True(child.ExitCode = 0, output.Result & errors)
+        End Using
+        Return False
+    End Function
+
+    Public Shared Function Main(args As String()) As Integer
+        Inside = True
+        Try
+            GetType(GPSTests).GetMethod(args(0)).Invoke(New GPSTests, Nothing)
+            Return 0
+        Catch ex As TargetInvocationException
+            Console.Error.WriteLine(ex.InnerException)
+            Return 1
+        End Try
+    End Function
+End Class
