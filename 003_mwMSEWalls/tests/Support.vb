@@ -82,11 +82,17 @@ Public Module Support
         Return Path.Combine(parent, name) & Path.DirectorySeparatorChar
     End Function
 
-    ''' <summary>Fills frmDBConnection for a new project and presses OK.</summary>
+    ''' <summary>Fills frmDBConnection for a new project and presses OK. With roads Nothing the roads
+    ''' are picked with the Select Layer dialog (its first line layer on the map).</summary>
     Public Sub FillNewProject(ByVal f As Form, ByVal roads As String, ByVal parent As String, ByVal name As String)
         Click(f, "NewDBButton")
         Click(f, "NewSFButton")
-        Ctl(Of TextBox)(f, "tboxRoadShapefilePath").Text = roads
+        If roads Is Nothing Then
+            AnswerForm("frmSelectLayer", Sub(s) Click(s, "btnOK"))
+            Click(f, "btnOpenRoadShapefile")
+        Else
+            Ctl(Of TextBox)(f, "tboxRoadShapefilePath").Text = roads
+        End If
         Ctl(Of TextBox)(f, "tboxProjectPath").Text = parent
         Ctl(Of TextBox)(f, "tboxProjectName").Text = name
         Click(f, "btnOK")
