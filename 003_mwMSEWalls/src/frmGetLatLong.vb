@@ -465,7 +465,9 @@ Public Class frmGetLatLong
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         ' Calls the parent form's FindRoad with txtX and txtY already filled, then hands focus
-        ' back to it.
+        ' back to it. Mono disables the other forms while this dialog is shown, and FindRoad does
+        ' nothing on a disabled form, so the location form is enabled first.
+        frm.Enabled = True
         frm.FindRoad()
         frm.BringToFront()
         Me.Close()

@@ -393,13 +393,13 @@ Partial Public Class frmRevisedLocation
 
             Dim shpPerpPoint As New MapWinGIS.Point
             shpPerpPoint = makePerpPoint(calcLine.point(DistanceToIndex), calcLine.point(Indx), pcl)
-            ' The perpendicular foot replaces the vertex distance only if it lies strictly inside
-            ' the bounding box of the two vertices. Because the comparisons are strict, a
-            ' perfectly horizontal or vertical piece always keeps the vertex distance.
-            If shpPerpPoint.x > Math.Min(calcLine.point(DistanceToIndex).x, calcLine.point(Indx).x) Then
-                If shpPerpPoint.x < Math.Max(calcLine.point(DistanceToIndex).x, calcLine.point(Indx).x) Then
-                    If shpPerpPoint.y > Math.Min(calcLine.point(DistanceToIndex).y, calcLine.point(Indx).y) Then
-                        If shpPerpPoint.y < Math.Max(calcLine.point(DistanceToIndex).y, calcLine.point(Indx).y) Then
+            ' The perpendicular foot replaces the vertex distance only if it lies inside the
+            ' bounding box of the two vertices, edges included, so that horizontal and vertical
+            ' pieces count too.
+            If shpPerpPoint.x >= Math.Min(calcLine.point(DistanceToIndex).x, calcLine.point(Indx).x) Then
+                If shpPerpPoint.x <= Math.Max(calcLine.point(DistanceToIndex).x, calcLine.point(Indx).x) Then
+                    If shpPerpPoint.y >= Math.Min(calcLine.point(DistanceToIndex).y, calcLine.point(Indx).y) Then
+                        If shpPerpPoint.y <= Math.Max(calcLine.point(DistanceToIndex).y, calcLine.point(Indx).y) Then
                             DistanceTo = PointToPointDistance(pcl, shpPerpPoint)
                         End If
                     End If

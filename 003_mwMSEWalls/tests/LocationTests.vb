@@ -1,0 +1,258 @@
+' Jobs of issue 8: the location picker (frmRevisedLocation) opened from the wall form, and the batch
+' location update. Support.MakeRoads (UTM 12N, metres): SR-201 runs east along y 4506000 from x 423000
+' (milepost 10) to 425000 (11.24), I-15 north along x 424000 from y 4505000 (300) to 4507000 (301.24),
+' each cut in two at their crossing (424000, 4506000). A metre is 1/1609 mile. Expected values are
+' worked by hand from the code's rules: nearest road, then milepost and address by its nearest vertex.
+Public Class LocationTests
+    Private Host As MapWindow.frmMain
+    Private Wall As Form
+    Private Loc As frmRevisedLocation
+
+    ''' <summary>A new project (roads changed first by edit, if given), the wall form (menu AddWall)
+    ''' and its location picker (cmdLocation), loaded.</summary>
+    Private Sub OpenPicker(Optional ByVal edit As Action(Of MapWinGIS.Shapefile) = Nothing)
+        gettingPoint = False : frmRLGettingPoint = Nothing : g_FrmGettingGPSInfo = Nothing : g_FrmCheckingForGPS = Nothing
+        Host = NewHost()
+        Dim dir = TempDir()
+        Dim roads = MakeRoads(dir)
+        If edit IsNot Nothing Then
+            Dim sf As New MapWinGIS.Shapefile
+            sf.Open(roads)
+            sf.StartEditingShapes(True)
+            edit(sf)
+            sf.StopEditingShapes(True, True)
+            sf.Close()
+        End If
+        NewProject(Host, roads, dir, "Loc")
+        Host.ClickMenu("AddWall")
+        Wall = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = "frmMSEWall")
+        Click(Wall, "cmdLocation")
+        Loc = g_MainLocation
+        WaitLoaded(Loc)
+    End Sub
+
+    ''' <summary>Waits until the picker's loader thread has read the roads and enabled the form.</summary>
+    Private Shared Sub WaitLoaded(ByVal l As frmRevisedLocation)
+        Dim until = Now.AddSeconds(30)
+        Do While (l.Loader.IsAlive OrElse Not l.GroupBox2.Enabled) AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+        Assert.True(l.GroupBox2.Enabled, "picker loaded")
+    End Sub
+
+    Private Sub TypeXY(ByVal x As Double, ByVal y As Double)
+        Loc.txtX.Text = x.ToString()
+        Loc.txtY.Text = y.ToString()
+    End Sub
+
+    ''' <summary>The picker's X and Y, to 5 mm.</summary>
+    Private Sub AssertXY(ByVal x As Double, ByVal y As Double)
+        Assert.InRange(CDbl(Loc.txtX.Text), x - 0.005, x + 0.005)
+        Assert.InRange(CDbl(Loc.txtY.Text), y - 0.005, y + 0.005)
+    End Sub
+
+    ''' <summary>Route, milepost and address the picker shows.</summary>
+    Private Sub AssertRoad(ByVal route As String, ByVal milepost As Double, ByVal address As String)
+        Assert.Equal(route, Loc.cboxRoadName.Text)
+        Assert.Equal(milepost, CDbl(Loc.txtMileMarker.Text), 9)
+        Assert.Equal(address, Loc.TxtAddress.Text)
+    End Sub
+
+    <Fact> Sub FromMapFillsPickerAndWallForm()
+        OpenPicker()
+        Loc.Button1.PerformClick()
+        Dim px, py, x, y As Double
+        MapWin(Host).View.ProjToPixel(423300, 4506040, px, py)
+        Host.MapClick(CInt(px), CInt(py))
+        MapWin(Host).View.PixelToProj(CInt(px), CInt(py), x, y)
+        AssertXY(x, y)
+        ' Only SR-201's west half lies within 400 m; its vertex 0 is nearest: milepost 10, and the
+        ' address at the start of the range, right side first (100, prefix W).
+        AssertRoad("SR-201", 10, "100 West")
+        Loc.cmdOK.PerformClick()
+        Assert.Equal(x, CDbl(Ctl(Of TextBox)(Wall, "txtX").Text), 6)
+        Assert.Equal(y, CDbl(Ctl(Of TextBox)(Wall, "txtY").Text), 6)
+        Assert.Equal("SR-201", Ctl(Of TextBox)(Wall, "txtStateRoute").Text)
+        Assert.Equal("10", Ctl(Of TextBox)(Wall, "txtMilePost").Text)
+        Assert.Equal("100 West", Ctl(Of TextBox)(Wall, "txtAddress").Text)
+        Host.Close()
+    End Sub
+
+    <Fact> Sub TypedXYFindsNearestRoad()
+        OpenPicker()
+        ' 200 m east of I-15 and 300 m north of SR-201: every segment's nearest vertex is the
+        ' crossing, 360.6 m away; measured square to the road, I-15's north half is nearest.
+        TypeXY(423800, 4506300)
+        Loc.Button2.PerformClick()
+        AssertRoad("I-15", CSng(300.62), "101 North")
+        ' No road within 400 m: the user is told so.
+        MsgBoxTexts.Clear()
+        AnswerMsgBox()
+        TypeXY(430000, 4506000)
+        Loc.Button2.PerformClick()
+        Assert.Equal("There are no roads close to this location.", MsgBoxTexts.Single())
+        Host.Close()
+    End Sub
+
+    <Fact> Sub RouteAndMilepostLocatePutsPointOnRoad()
+        OpenPicker()
+        Loc.cboxRoadName.SelectedItem = "I-15"
+        Loc.RadioButton3.Checked = True
+        Loc.txtMileMarker.Text = "300.31"
+        Loc.cmdLocate.PerformClick()
+        ' 0.31 mile = 498.79 m north of I-15's start (424000, 4505000).
+        AssertXY(424000, 4505498.79)
+        Loc.cmdOK.PerformClick()
+        Assert.Equal("I-15", Ctl(Of TextBox)(Wall, "txtStateRoute").Text)
+        Assert.Equal("300.31", Ctl(Of TextBox)(Wall, "txtMilePost").Text)
+        Assert.Equal(4505498.79, CDbl(Ctl(Of TextBox)(Wall, "txtY").Text), 3)
+        Host.Close()
+    End Sub
+
+    <Fact> Sub AddressOnSeveralSegmentsAsksWhichOne()
+        ' SR-201's east half also numbered from 100/101, in another city: 150 lies on both halves.
+        OpenPicker(Sub(sf)
+                       sf.EditCellValue(1, 1, 101)
+                       sf.EditCellValue(3, 1, 100)
+                       sf.EditCellValue(6, 1, "Magna")
+                   End Sub)
+        Loc.cboxRoadName.SelectedItem = "SR-201"
+        Loc.RadioButton4.Checked = True
+        Loc.TxtAddress.Text = "150"
+        Dim listed As String() = Nothing
+        AnswerForm("CircledCollisions", Sub(f)
+                                             Dim list = Ctl(Of ListBox)(f, "ListBox1")
+                                             listed = list.Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray()
+                                             list.SelectedIndex = 1
+                                             Click(f, "Button1")
+                                         End Sub)
+        Loc.cmdLocate.PerformClick()
+        Assert.Equal({"150 W SR-201 Salt Lake", "150 E SR-201 Magna"}, listed)
+        ' East half, right side 100..298 over 1000 m: (150 - 100) / 198 of the way from (424000, 4506000).
+        AssertXY(424000 + 50000 / 198, 4506000)
+        ' With a direction the address is unique: "east" is written as E and picks the east half.
+        Loc.TxtAddress.Text = "175 east"
+        Loc.cmdLocate.PerformClick()
+        Assert.Equal("175 E", Loc.TxtAddress.Text)
+        AssertXY(424000 + 75000 / 198, 4506000)
+        Host.Close()
+    End Sub
+
+    <Fact> Sub DistanceAlongRouteFromPoint()
+        OpenPicker()
+        Loc.Direction.Text = "East"
+        Loc.Distance.Text = "700"
+        Loc.SelectPoint.PerformClick()
+        Assert.Equal("Go!", Loc.SelectPoint.Text)
+        TypeXY(423500, 4506030)
+        Loc.SelectPoint.PerformClick()
+        ' From the foot (423500, 4506000): 500 m to the crossing, then 200 m along the east half.
+        AssertXY(424200, 4506000)
+        Assert.Equal("700", Loc.Distance.Text)
+        AssertRoad("SR-201", CSng(10.62), "200 East")
+        Host.Close()
+    End Sub
+
+    <Fact> Sub DistanceFromIntersectionAndSnaps()
+        OpenPicker()
+        Loc.RadioButton2.Checked = True
+        Loc.Direction.Text = "North"
+        Loc.Distance.Text = "300"
+        Loc.SelectPoint.PerformClick()
+        TypeXY(424010, 4506010)
+        Loc.SelectPoint.PerformClick()
+        ' North of the crossing is I-15's north half: 300 m up it.
+        AssertXY(424000, 4506300)
+        AssertRoad("I-15", CSng(300.62), "101 North")
+        TypeXY(424010, 4506010)
+        Loc.cmdSnapToIntersection.PerformClick()
+        AssertXY(424000, 4506000)
+        ' Snap to road: the milepost found for the point (10, by the nearest vertex) located on the road.
+        TypeXY(423300, 4506040)
+        Loc.Button2.PerformClick()
+        Loc.cmdSnapToRoad.PerformClick()
+        AssertXY(423000, 4506000)
+        Host.Close()
+    End Sub
+
+    <Fact> Sub LatLongProjectedOntoMap()
+        OpenPicker()
+        Dim dec As String() = Nothing
+        AnswerForm("frmGetLatLong", Sub(f)
+                                         Ctl(Of TextBox)(f, "Latitude").Text = "40.707"
+                                         Ctl(Of TextBox)(f, "Longitude").Text = "-111.9"
+                                         Click(f, "cmdCalc")
+                                         dec = {Loc.txtX.Text, Loc.txtY.Text}
+                                         Ctl(Of TextBox)(f, "LatDeg").Text = "40"
+                                         Ctl(Of TextBox)(f, "LatMin").Text = "42.54"
+                                         Ctl(Of TextBox)(f, "LongDeg").Text = "-111"
+                                         Ctl(Of TextBox)(f, "LongMin").Text = "53.988"
+                                         Click(f, "Button3")
+                                         Click(f, "cmdOK")
+                                     End Sub)
+        Loc.cmdLatLong.PerformClick()
+        ' 40.707 N 111.9 W on GRS80, UTM zone 12: (423973.955, 4506621.556) by the Krueger series.
+        Assert.InRange(CDbl(dec(0)), 423973.950, 423973.960)
+        Assert.InRange(CDbl(dec(1)), 4506621.551, 4506621.561)
+        ' 40 42.54' N 111 53.988' W = 40.709 N 111.8998 W, then the road found for it.
+        AssertXY(423993.1238, 4506843.3952)
+        AssertRoad("I-15", 301.241499156964, "198 North")
+        Host.Close()
+    End Sub
+
+    <Fact> Sub GpsReplyFillsPoint()
+        OpenPicker()
+        ' The GPS plug-in's answer to the picker's first request enables From GPS.
+        MapWin(Host).Plugins.BroadcastMessage("mseplugin:GPSReply:0,0")
+        Loc.cmdFromGPS.PerformClick()
+        MapWin(Host).Plugins.BroadcastMessage("mseplugin:GPSReply:424020,4506700")
+        AssertXY(424020, 4506700)
+        ' I-15's north half, nearest its end vertex: 300.62 + 1000 m, address at the end of the range.
+        AssertRoad("I-15", 301.241499156964, "198 North")
+        MsgBoxTexts.Clear()
+        AnswerMsgBox()
+        Loc.cmdFromGPS.PerformClick()
+        MapWin(Host).Plugins.BroadcastMessage("mseplugin:GPSReply:GPSFail")
+        Assert.Equal("No Info From GPS Device", MsgBoxTexts.Single())
+        Host.Close()
+    End Sub
+
+    <Fact> Sub BatchUpdateRewritesEveryWall()
+        gettingPoint = False : frmRLGettingPoint = Nothing : g_FrmCheckingForGPS = Nothing
+        Host = NewHost()
+        Dim dir = TempDir()
+        Dim proj = NewProject(Host, MakeRoads(dir), dir, "Batch")
+        AddWall(proj, 1, "W-1", 3, 424020, 4506700)
+        AddWall(proj, 2, "W-2", 3, 423300, 4506040)
+        Host.Close()
+        Host = NewHost()
+        AnswerFileDialog(proj & "Batch.mwprj")
+        Host.ClickMenu("LoadProject")
+        Dim progress As String = Nothing
+        AnswerForm("frmLocationBatchUpdate", Sub(f)
+                                                  WaitLoaded(g_MainLocation)
+                                                  Click(f, "cmdUpdate")
+                                                  Dim until = Now.AddSeconds(30)
+                                                  Do Until Ctl(Of Label)(f, "lblProgress").Text = "100% Updated" OrElse Now > until
+                                                      Application.DoEvents()
+                                                      Threading.Thread.Sleep(10)
+                                                  Loop
+                                                  progress = Ctl(Of Label)(f, "lblProgress").Text
+                                                  f.Close()
+                                              End Sub)
+        Host.ClickMenu("UpdateLocations")
+        Assert.Equal("100% Updated", progress)
+        Dim rows = Query(proj & "MSEDB.mdb", "select StateRoute, Address, GPSCoordinatesWest, GPSCoordinatesNorth from MSEWallGeneral order by ID")
+        Assert.Equal({"I-15", "198 North", "424020", "4506700"}, rows.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal({"SR-201", "100 West", "423300", "4506040"}, rows.Rows(1).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Dim walls As New MapWinGIS.Shapefile
+        walls.Open(proj & "MSE Walls.shp")
+        Assert.Equal("I-15", walls.CellValue(2, 0))
+        Assert.Equal(301.241499156964, CDbl(walls.CellValue(3, 0)), 9)
+        Assert.Equal("SR-201", walls.CellValue(2, 1))
+        Assert.Equal("10", walls.CellValue(3, 1))
+        walls.Close()
+        Host.Close()
+    End Sub
+End Class
