@@ -110,6 +110,24 @@ Public Class LocationTests
         Host.Close()
     End Sub
 
+    <Fact> Sub DecreasingMilepostsCountFromTheStart()
+        ' I-15's north half numbered the other way: 301.24 at the crossing, 300.62 at its north end.
+        OpenPicker(Sub(sf)
+                       sf.EditCellValue(7, 3, 301.24)
+                       sf.EditCellValue(8, 3, 300.62)
+                   End Sub)
+        Loc.cboxRoadName.SelectedItem = "I-15"
+        Loc.txtMileMarker.Text = "301"
+        Loc.cmdLocate.PerformClick()
+        ' 301 - 300.62 mile south of the north end.
+        AssertXY(424000, 4507000 - (301 - CDbl(CSng(300.62))) * 1609)
+        ' Near the north end: the start milepost less the segment's 1000 m.
+        TypeXY(424020, 4506900)
+        Loc.Button2.PerformClick()
+        Assert.Equal(CSng(301.24) - 1000 / 1609, CDbl(Loc.txtMileMarker.Text), 9)
+        Host.Close()
+    End Sub
+
     <Fact> Sub AddressOnSeveralSegmentsAsksWhichOne()
         ' SR-201's east half also numbered from 100/101, in another city: 150 lies on both halves.
         OpenPicker(Sub(sf)
