@@ -189,7 +189,9 @@ Partial Public Class frmRevisedLocation
                     ZoneRange = rr.LToAddress - rr.RFromAddress
                     AddressNumByZone = rr.RFromAddress + CInt(ZoneRange * fraction)
                 End If
-                cboxRoadName.SelectedItem = rr.Name
+                ' Text, not SelectedItem: it selects the road and also shows its name again when the
+                ' same road is still selected after ShowNew blanked the box.
+                cboxRoadName.Text = rr.Name
 
                 TxtAddress.Text = AddressNumByZone.ToString
                 If rr.PrefixDir <> "" Then

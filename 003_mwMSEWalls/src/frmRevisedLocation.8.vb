@@ -98,7 +98,7 @@ Partial Public Class frmRevisedLocation
                     ElseIf polyRow.StartMilePost > polyRow.EndMilePost Then
                         milepoint = ToMile(rsMapMile - partialMp)
                     End If
-                    cboxRoadName.SelectedItem = polyRow.Name
+                    cboxRoadName.Text = polyRow.Name
                     txtMileMarker.Text = milepoint
                 Else
                     'Location by Address
@@ -117,7 +117,7 @@ Partial Public Class frmRevisedLocation
                                 partialHouse = polyRow.LToAddress - polyRow.RFromAddress
                                 addressNo = polyRow.RFromAddress + CInt(partialHouse * roadDistance)
                             End If
-                            cboxRoadName.SelectedItem = polyRow.Name
+                            cboxRoadName.Text = polyRow.Name
                             TxtAddress.Text = addressNo.ToString
 
                             ' Only this branch sets the radio button; the shapefile branch leaves
@@ -207,7 +207,7 @@ Partial Public Class frmRevisedLocation
                         milepoint = milepoint + (PointToPointDistance(pointY, sf.Shape(index).Point(shpNode)))
                         pointY = sf.Shape(index).Point(shpNode)
                     Next shpNode
-                    cboxRoadName.SelectedItem = polyRow.Name
+                    cboxRoadName.Text = polyRow.Name
                     txtMileMarker.Text = ToMile(milepoint)
                 Else
                     'Vertex distance location by Address
@@ -222,7 +222,7 @@ Partial Public Class frmRevisedLocation
                                 partialHouse = polyRow.LToAddress - polyRow.RFromAddress
                                 addressNo = polyRow.RFromAddress + CInt(partialHouse * roadDistance)
                             End If
-                            cboxRoadName.SelectedItem = polyRow.Name
+                            cboxRoadName.Text = polyRow.Name
                             TxtAddress.Text = addressNo.ToString
                             'NOTE: Might be Usefull, but Probably AutoRadio
 

@@ -79,6 +79,23 @@ Public Class LocationTests
         Host.Close()
     End Sub
 
+    <Fact> Sub PickerReusedForNextWallShowsSameRoad()
+        OpenPicker()
+        TypeXY(424020, 4506700)
+        Loc.Button2.PerformClick()
+        Loc.cmdOK.PerformClick()
+        ' The wall form's next Choose Location shows the same picker blanked (ShowNew).
+        Click(Wall, "cmdLocation")
+        Assert.Same(Loc, g_MainLocation)
+        Assert.Equal("", Loc.cboxRoadName.Text)
+        TypeXY(424020, 4506300)
+        Loc.Button2.PerformClick()
+        AssertRoad("I-15", CSng(300.62), "101 North")
+        Loc.cmdOK.PerformClick()
+        Assert.Equal("I-15", Ctl(Of TextBox)(Wall, "txtStateRoute").Text)
+        Host.Close()
+    End Sub
+
     <Fact> Sub TypedXYFindsNearestRoad()
         OpenPicker()
         ' 200 m east of I-15 and 300 m north of SR-201: every segment's nearest vertex is the
