@@ -48,7 +48,8 @@ Public Class frmInspectionPhotoViewer
         If ListBox1.SelectedItem IsNot Nothing Then
             Try
                 lblDescription.Text = CStr(ListBox1.SelectedItem.DisplayItem)
-                PictureBox1.BackgroundImage = New Bitmap(g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\" & ListBox1.SelectedItem.HiddenItem("PhotoName").ToString)
+                ' GetFullPath gives the path in the system's own form, which GDI+ needs.
+                PictureBox1.BackgroundImage = New Bitmap(IO.Path.GetFullPath(g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\" & ListBox1.SelectedItem.HiddenItem("PhotoName").ToString))
                 cmdExport.Visible = True
             Catch ex As Exception
                 MsgBox("Photo unavailable")

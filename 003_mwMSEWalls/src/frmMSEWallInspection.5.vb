@@ -23,7 +23,7 @@ Partial Public Class frmMSEWallInspection
             cmd.ExecuteNonQuery()
 
             Try
-                Kill(g_ProjectPath + "Wall Data\" + WallNumber(WallID) + "\Inspection Files\" + ListBox1.SelectedItem.HiddenItem("FileName"))
+                Kill(g_ProjectPath + "Wall Data\" + WallNumber(WallID) + "\" + ListBox1.SelectedItem.HiddenItem("FileName"))
             Catch ex As Exception
             End Try
 

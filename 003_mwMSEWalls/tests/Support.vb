@@ -188,7 +188,8 @@ Public Module Support
 
     ''' <summary>Types text into the next InputBox and presses its OK.</summary>
     Public Sub AnswerInputBox(ByVal text As String)
-        Answer(Function(f) f.GetType().Assembly Is GetType(Microsoft.VisualBasic.Interaction).Assembly,
+        ' Mono's InputBox is a plain Form holding a TextBox.
+        Answer(Function(f) f.GetType() Is GetType(Form) AndAlso All(f).OfType(Of TextBox)().Any(),
                Sub(f)
                    All(f).OfType(Of TextBox)().First().Text = text
                    All(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "OK").PerformClick()
