@@ -80,7 +80,9 @@ Public Class frmMSEWall
         loc.addressText = txtAddress
         loc.myParent = Me
         If reuse Then
+            ' A hidden window shown again keeps its old place below later windows.
             loc.ShowNew()
+            loc.BringToFront()
         Else
             loc.Show()
         End If
