@@ -84,7 +84,7 @@ Public Class frmIssuePhotoViewer
         Dim image As New System.IO.FileInfo(g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\" & ListBox1.SelectedItem.HiddenItem("PhotoName").ToString)
         sfd.Filter = "Image File|*" & image.Extension
         If sfd.ShowDialog = Windows.Forms.DialogResult.OK Then
-            System.IO.File.Copy(image.FullName, sfd.FileName)
+            System.IO.File.Copy(image.FullName, sfd.FileName, True)
             MsgBox("Image Exported successfully")
         End If
     End Sub
