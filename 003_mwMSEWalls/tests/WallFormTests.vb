@@ -116,11 +116,7 @@ Public Class WallFormTests
         File.WriteAllText(src, "plan")
         f.cboFileCategory.SelectedIndex = 1   ' Specifications
         AnswerFileDialog(src)
-        ' Mono's InputBox is a plain Form (Support.AnswerInputBox looks for one of the VB runtime).
-        Answer(Function(d) d.GetType() Is GetType(Form), Sub(d)
-                                                             All(d).OfType(Of TextBox)().First().Text = "Plan"
-                                                             All(d).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                                                         End Sub)
+        AnswerInputBox("Plan")
         f.cmdAddFile.PerformClick()
         Dim row = Query(Db, "select * from MSEWallSpecificationsFiles").Rows.Cast(Of DataRow).Single()
         Assert.Equal({"Plan", "Specifications\(1)Plan.txt", f.WallID.ToString}, {row("Description"), row("FileName"), row("WallID").ToString})
