@@ -205,6 +205,24 @@ Public Module Support
                End Sub)
     End Sub
 
+    ''' <summary>Chooses folder in the next folder dialog, walking its tree as a user does (My Computer,
+    ''' the file system root, one folder after the other), and presses OK.</summary>
+    Public Sub AnswerFolderDialog(ByVal folder As String)
+        Answer(Function(f) f.GetType().Name = "DialogForm" AndAlso All(f).OfType(Of TreeView)().Any(),
+               Sub(f)
+                   Dim tree = All(f).OfType(Of TreeView)().First()
+                   Dim node = tree.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "My Computer")
+                   node.Expand()
+                   node = node.Nodes(0)
+                   For Each part In folder.Split({"/"c}, StringSplitOptions.RemoveEmptyEntries)
+                       node.Expand()
+                       node = node.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = part)
+                   Next
+                   tree.SelectedNode = node
+                   f.AcceptButton.PerformClick()
+               End Sub)
+    End Sub
+
     ''' <summary>The control named name anywhere on f.</summary>
     Public Function Ctl(Of T As Control)(ByVal f As Control, ByVal name As String) As T
         Return CType(f.Controls.Find(name, True).First(), T)
