@@ -1,7 +1,5 @@
 ' Jobs of issue 7: the inspection form (checklist, issue photos, general photos, files) reached from
 ' the wall form's New inspection / Open, and the large project data picker reached from the wall form.
-Imports System.Data
-
 Public Class InspectionTests
     Implements IDisposable
     Private Host As MapWindow.frmMain
@@ -59,7 +57,7 @@ Public Class InspectionTests
     End Function
 
     Private Function Column(ByVal sql As String) As Object()
-        Return Query(Db(), sql).Rows.Cast(Of DataRow)().Select(Function(r) r(0)).ToArray()
+        Return Query(Db(), sql).Rows.Cast(Of Data.DataRow)().Select(Function(r) r(0)).ToArray()
     End Function
 
     <Fact> Sub SaveInspectionAndReopenShowsEveryValue()
@@ -122,7 +120,7 @@ Public Class InspectionTests
                              count = Ctl(Of Button)(f, "Button3").Text
                          End Sub)
         Assert.NotNull(shown)
-        Assert.Equal({2, 1, "Button3", "\Inspection Photos\(2)Crack B.bmp", "Crack B wide"}, Query(Db(), "select ID, InspectionID, FieldName, PhotoName, Description from IssuePhoto").Rows.Cast(Of DataRow)().Single().ItemArray)
+        Assert.Equal({2, 1, "Button3", "\Inspection Photos\(2)Crack B.bmp", "Crack B wide"}, Query(Db(), "select ID, InspectionID, FieldName, PhotoName, Description from IssuePhoto").Rows.Cast(Of Data.DataRow)().Single().ItemArray)
         Dim photos = Proj & "Wall Data/W-1/Inspection Photos/"
         Assert.Equal({photos & "(2)Crack B.bmp"}, Directory.GetFiles(photos))
         Assert.Equal(File.ReadAllBytes(src), File.ReadAllBytes(exported))
@@ -149,7 +147,7 @@ Public Class InspectionTests
                              Click(f, "cmdGeneralPhotos")
                          End Sub)
         Assert.NotNull(shown)
-        Assert.Equal({2, 1, "Back side", "Inspection Photos\[2]Back.bmp"}, Query(Db(), "select ID, InspectionID, Description, PhotoName from InspectionPhoto").Rows.Cast(Of DataRow)().Single().ItemArray)
+        Assert.Equal({2, 1, "Back side", "Inspection Photos\[2]Back.bmp"}, Query(Db(), "select ID, InspectionID, Description, PhotoName from InspectionPhoto").Rows.Cast(Of Data.DataRow)().Single().ItemArray)
         Dim photos = Proj & "Wall Data/W-1/Inspection Photos/"
         Assert.Equal({photos & "[2]Back.bmp"}, Directory.GetFiles(photos))
         Assert.Equal(File.ReadAllBytes(src), File.ReadAllBytes(exported))
