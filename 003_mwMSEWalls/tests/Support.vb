@@ -12,12 +12,30 @@ Public Module Support
     Public Function NewHost() As MapWindow.frmMain
         g_connString = Nothing : g_dbName = Nothing : g_sfName = Nothing : g_roadSFname = Nothing
         g_shapeLH = Nothing : g_roadsLH = Nothing : g_ProjectPath = "" : FirstTimeSetIcons = True
+        g_RoadNameField = "Alias" : g_FromLeftField = "FROMLEFT" : g_ToLeftField = "TOLEFT" : g_FromRightField = "FROMRIGHT"
+        g_ToRightField = "TORIGHT" : g_PrefixDirField = "PREFIX_DIR" : g_CityField = "City" : g_StartMileField = "StartMileP" : g_EndMileField = "EndMile"
         ' Under the test runner Application.StartupPath is the runner's folder, not the host's; the
         ' build puts the template below this test's folder as it does below the host's.
         g_NewDBPath = Path.Combine(Path.GetDirectoryName(New Uri(GetType(Support).Assembly.CodeBase).LocalPath), "Plugins", "mwMSEWalls", "newMSEWallsDB.mdb")
         Dim host As New MapWindow.frmMain
         host.Show()
         host.AddPlugin(CType(Activator.CreateInstance(GetType(mwMSEWallsMain)), IPlugin))
+        ' A message box nobody answers is closed after 20 s (its text recorded as "Unanswered: …"),
+        ' so a test fails instead of hanging the run.
+        Dim seen As New Dictionary(Of Form, Date)
+        Dim guard As New Timer With {.Interval = 1000}
+        AddHandler guard.Tick, Sub()
+                                   If host.IsDisposed Then guard.Stop() : guard.Dispose() : Return
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "MessageBoxForm").ToArray()
+                                       If Not seen.ContainsKey(f) Then seen(f) = Date.Now
+                                       If (Date.Now - seen(f)).TotalSeconds > 20 Then
+                                           Dim fld = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                           MsgBoxTexts.Add("Unanswered: " & If(fld Is Nothing, f.Text, CStr(fld.GetValue(f))))
+                                           f.DialogResult = DialogResult.Cancel
+                                       End If
+                                   Next
+                               End Sub
+        guard.Start()
         Application.DoEvents()
         Return host
     End Function
