@@ -25,7 +25,7 @@ Public Class LocationTests
         End If
         NewProject(Host, roads, dir, "Loc")
         Host.ClickMenu("AddWall")
-        Wall = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = "frmMSEWall")
+        Wall = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Name = "frmMSEWall")
         Click(Wall, "cmdLocation")
         Loc = g_MainLocation
         WaitLoaded(Loc)
