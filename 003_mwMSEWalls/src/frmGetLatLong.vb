@@ -330,6 +330,7 @@ Public Class frmGetLatLong
             DatumName = DatumName & Data(i)
             i += 1
         End While
+        makeDatum(DatumName)
 
 
         ' The host's install folder. If the file is missing, opening it throws.

@@ -236,6 +236,16 @@ Public Class LocationTests
         Host.Close()
     End Sub
 
+    <Fact> Sub LatLongRefusedForOtherDatums()
+        OpenPicker()
+        File.WriteAllText(Path.ChangeExtension(g_roadSFname, ".prj"), UtmPrj.Replace("NAD_1983", "WGS_1984"))
+        AnswerMsgBox()
+        Loc.cmdLatLong.PerformClick()
+        Assert.Contains("Your shapefile must be reprojected into NAD 1983 UTM before this tool will work.", MsgBoxTexts)
+        Assert.False(Loc.cmdLatLong.Enabled)
+        Host.Close()
+    End Sub
+
     <Fact> Sub GpsReplyFillsPoint()
         OpenPicker()
         ' The GPS plug-in's answer to the picker's first request enables From GPS.
