@@ -692,7 +692,7 @@ Public Class frmMergeProjects
                 ' MSEWallGeneral after the loop, once each wall's dependent tables have been
                 ' written.
                 WallsSlaveDT.Rows(i).Item("ID") = thisMasterWallID
-                thisWallDR.Item("GPSDatum") = shpMaster.Projection
+                thisWallDR.Item("GPSDatum") = shp.Projection
                 thisWallDR.Item("GPSCoordinatesNorth") = pnt.y.ToString
                 thisWallDR.Item("GPSCoordinatesWest") = pnt.x.ToString
             Catch ex As Exception

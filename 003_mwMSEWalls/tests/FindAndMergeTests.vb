@@ -233,6 +233,13 @@ Public Class FindAndMergeTests
         Host.Close()
         Dim first = NewWallsProject("First")
         AddInspectionAndFiles(AddWall("F1", 423500, 4506010, "SR-201", "10.3"), file)
+        ' The wall layers get projections (UTM 12N here, 13N in the second) and this project is loaded again.
+        Host.Close()
+        System.IO.File.WriteAllText(first & "MSE Walls.prj", UtmPrj)
+        System.IO.File.WriteAllText(second & "MSE Walls.prj", UtmPrj.Replace("Zone_12N", "Zone_13N").Replace("-111.0", "-105.0"))
+        Host = NewHost()
+        AnswerFileDialog(first & "First.mwprj")
+        Host.ClickMenu("LoadProject")
 
         MsgBoxTexts.Clear()
         Dim progress As String = ""
@@ -261,6 +268,7 @@ Public Class FindAndMergeTests
         Dim db = first & "MSEDB.mdb"
         Dim rows = Function(sql As String) Query(db, sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)).ToArray()
         Assert.Equal({"1,F1", "2,M1", "3,M2"}, rows("select ID, WallNumber from MSEWallGeneral order by ID"))
+        Assert.Equal(UtmPrj, Query(db, "select GPSDatum from MSEWallGeneral where ID=2").Rows(0)(0))
         Assert.Equal({"1,1", "2,2"}, rows("select ID, WallID from GeneralInspection order by ID"))
         For Each t In {"DrainageInspection", "MSEWallJointsInspection", "WallFacingInspection", "MSETopOfWallInspection",
                        "FoundationConditionsAndStabilityInspection", "MetalCorrosionInspection", "ImpactandCollisionInspection", "MiscInspection"}
@@ -275,7 +283,9 @@ Public Class FindAndMergeTests
 
         Dim sf As MapWinGIS.Shapefile = MapWin(Host).Layers(g_shapeLH).GetObject()
         Assert.Equal({"1", "2", "3"}, Enumerable.Range(0, sf.NumShapes).Select(Function(i) sf.CellValue(0, i).ToString))
-        Assert.Equal({424100.0, 4506050.0}, {sf.Shape(1).Point(0).x, sf.Shape(1).Point(0).y})
+        ' (424100, 4506050) in UTM 13N is (931062.3528, 4518194.5340) in 12N (cs2cs EPSG:26913 EPSG:26912).
+        Assert.Equal(931062.3528, sf.Shape(1).Point(0).x, 3)
+        Assert.Equal(4518194.534, sf.Shape(1).Point(0).y, 3)
         Host.Close()
     End Sub
 End Class
