@@ -490,9 +490,7 @@ Partial Public Class frmRevisedLocation
 
 
                     ' Both boxes were padded by 80 map units, so roads whose own extents stop just
-                    ' short of each other can still pass. Intersects only checks whether ext1's
-                    ' edges fall strictly inside ext2. A box that encloses the other on both axes,
-                    ' or shares an edge exactly, gives False and skips the pair.
+                    ' short of each other can still pass.
                     If Intersects(newExtents, newExtents2) Then
                         ' Only every second vertex of each road is compared, so the chosen point
                         ' is always an even-indexed vertex of the first road.
@@ -538,24 +536,10 @@ FoundZorder:
     End Function
 
     ''' <summary>
-    ''' Returns True only when an x edge of ext1 lies strictly between ext2's xMin and xMax and a y
-    ''' edge of ext1 lies strictly between its yMin and yMax. Touching edges do not count.
+    ''' Returns True when the two boxes overlap or touch.
     ''' </summary>
     Private Function Intersects(ByRef ext1 As Extents, ByRef ext2 As Extents) As Boolean
-        If (ext1.xMax > ext2.xMin And ext1.xMax < ext2.xMax) Then
-            If (ext1.yMin > ext2.yMin And ext1.yMin < ext2.yMax) Then 'those shall be bottom and left
-                Return True
-            ElseIf (ext1.yMax > ext2.yMin And ext1.yMax < ext2.yMax) Then 'then the top and right are it
-                Return True
-            End If
-        ElseIf (ext1.xMin > ext2.xMin And ext1.xMin < ext2.xMax) Then 'then the opposite condition is true
-            If (ext1.yMin > ext2.yMin And ext1.yMin < ext2.yMax) Then 'top and left
-                Return True
-            ElseIf (ext1.yMax > ext2.yMin And ext1.yMax < ext2.yMax) Then 'bottom and right
-                Return True
-            End If
-        End If
-        Return False
+        Return ext1.xMin <= ext2.xMax And ext1.xMax >= ext2.xMin And ext1.yMin <= ext2.yMax And ext1.yMax >= ext2.yMin
     End Function
 
 #End Region

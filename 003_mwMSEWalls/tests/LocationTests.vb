@@ -174,6 +174,17 @@ Public Class LocationTests
         Host.Close()
     End Sub
 
+    <Fact> Sub CrossStreetInAddressBoxLocatesCrossing()
+        OpenPicker()
+        ' A road name in the address box is read as the cross street: the vertex both roads share.
+        Loc.cboxRoadName.SelectedItem = "SR-201"
+        Loc.RadioButton4.Checked = True
+        Loc.TxtAddress.Text = "I-15"
+        Loc.cmdLocate.PerformClick()
+        AssertXY(424000, 4506000)
+        Host.Close()
+    End Sub
+
     <Fact> Sub DistanceAlongRouteFromPoint()
         OpenPicker()
         Loc.Direction.Text = "East"
