@@ -1,5 +1,3 @@
-Imports System.Reflection
-Imports System.Runtime.CompilerServices
 
 Public Class GPSinfoTests
 
@@ -71,36 +69,8 @@ $GPGSV,2,2,08,22,10,120,30,24,05,200*5D
         Assert.Equal("14,22,228,45*75", GPS.Satellite4Info())
     End Sub
 
-    ' AquireGPS opens and writes to every serial port it finds, so the tests that call it run in a child
-    ' process under stubs/gps/with-gps, which holds only the stand-in receiver sending these sentences.
-    ' Returns True inside that child.
-    Private Shared Inside As Boolean
-
-    Private Shared Function WithReceiver(sentences As String, <CallerMemberName> Optional test As String = Nothing) As Boolean
-        If Inside Then Return True
-        Dim Folder = AppDomain.CurrentDomain.BaseDirectory
-        Dim FileName = Path.Combine(Folder, test & ".nmea")
-        File.WriteAllText(FileName, sentences)
-        Dim Info As New ProcessStartInfo("bash", $"gps/with-gps {test}.nmea mono GPSinfo.Tests.exe {test}") With {
-            .WorkingDirectory = Folder, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
-        Using Child = Process.Start(Info)
-            Dim Output = Child.StandardOutput.ReadToEndAsync()
-            Dim Errors = Child.StandardError.ReadToEnd()
-            Child.WaitForExit()
-            Assert.True(Child.ExitCode = 0, Output.Result & Errors)
-        End Using
-        Return False
-    End Function
-
     Public Shared Function Main(args As String()) As Integer
-        Inside = True
-        Try
-            GetType(GPSinfoTests).GetMethod(args(0)).Invoke(New GPSinfoTests, Nothing)
-            Return 0
-        Catch ex As TargetInvocationException
-            Console.Error.WriteLine(ex.InnerException)
-            Return 1
-        End Try
+        Return RunTest(GetType(GPSinfoTests), args)
     End Function
 
 End Class

@@ -1,5 +1,3 @@
-Imports System.Reflection
-Imports System.Runtime.CompilerServices
 
 ' Start GPS / Stop GPS and the replies to other plug-ins' GPS requests, with the stand-in receiver.
 Public Class GPSTests
@@ -140,34 +138,7 @@ $GPRMC,123519.000,V,,,,,,,230394,,*2B
         End Sub
     End Class
 
-    ' AquireGPS opens and writes to every serial port it finds, so these tests run again in a child
-    ' process under stubs/gps/with-gps, which holds only the stand-in receiver sending the sentences.
-    ' Returns True inside that child.
-    Private Shared Inside As Boolean
-
-    Private Shared Function WithReceiver(sentences As String, <CallerMemberName> Optional test As String = Nothing) As Boolean
-        If Inside Then Return True
-        Dim folder = AppDomain.CurrentDomain.BaseDirectory
-        File.WriteAllText(Path.Combine(folder, test & ".nmea"), sentences)
-        Dim info As New ProcessStartInfo("bash", $"gps/with-gps {test}.nmea mono mwGPS.Tests.exe {test}") With {
-            .WorkingDirectory = folder, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
-        Using child = Process.Start(info)
-            Dim output = child.StandardOutput.ReadToEndAsync()
-            Dim errors = child.StandardError.ReadToEnd()
-            child.WaitForExit()
-            Assert.True(child.ExitCode = 0, output.Result & errors)
-        End Using
-        Return False
-    End Function
-
     Public Shared Function Main(args As String()) As Integer
-        Inside = True
-        Try
-            GetType(GPSTests).GetMethod(args(0)).Invoke(New GPSTests, Nothing)
-            Return 0
-        Catch ex As TargetInvocationException
-            Console.Error.WriteLine(ex.InnerException)
-            Return 1
-        End Try
+        Return RunTest(GetType(GPSTests), args)
     End Function
 End Class

@@ -1,8 +1,6 @@
 ' Shared test helpers for the MSE Walls plug-in: the host stand-in with the plug-in, a roads shapefile,
 ' a new project made through the plug-in's own dialog, walls, database look-ups, and answering modal
 ' dialogs (forms, MsgBox, InputBox, file dialogs) from a timer while the code under test waits in them.
-Imports System.Data
-Imports Mono.Data.Sqlite
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 

@@ -1,6 +1,5 @@
 ' Stands in for MapWinGeoProc.SpatialReference of the MapWindow 4 host: only ProjectPoint, which the
 ' plug-ins call. The reprojection is done by Debian's PROJ library (libproj25) through P/Invoke.
-Imports System.Runtime.InteropServices
 
 Public Class SpatialReference
     Private Declare Function proj_context_create Lib "libproj.so.25" () As IntPtr

@@ -23,8 +23,6 @@
 '                                     current layer, then ShapesSelected on every plug-in
 '   UnloadPlugins()                   Terminate on every plug-in (also done when the window closes)
 ' The object model: CType(form, IMapWin).
-Imports System.Reflection
-Imports System.Runtime.InteropServices
 
 Public Class frmMain
     Inherits Form

@@ -2,7 +2,6 @@
 ' raises DataReceived. Compiled into GPSinfo as source, so this type is the one GPSinfo.vb binds to (Friend,
 ' so projects referencing GPSinfo still see only the framework's). Every call goes to Mono's real
 ' SerialPort, and a reader thread raises DataReceived while bytes wait.
-Imports System.Reflection
 
 Namespace Global.System.IO.Ports
 
