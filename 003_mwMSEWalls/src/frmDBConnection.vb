@@ -416,6 +416,7 @@ Public Class frmDBConnection
             ' folder.
             g_MapWin.Project.Save(g_ProjectPath & "\" & Me.tboxProjectName.Text & ".mwprj")
 
+            FirstTimeSetIcons = True
             SetIcons()
             Me.Close()
 

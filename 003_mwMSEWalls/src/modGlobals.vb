@@ -487,8 +487,9 @@ Module modglobals
         ' Layer handles are looked up again each time because they can change when layers are
         ' added or removed.
         ResetLayerHandle()
-        ' Images are added to the layer only on the first call in a session, because each add
-        ' appends to the list and would shift every index. Later calls only reassign symbols.
+        ' Images are added only on the first call for the walls layer of a project just made or
+        ' loaded (FirstTimeSetIcons), because each add appends to the list. Later calls only
+        ' reassign symbols.
         If FirstTimeSetIcons = True Then
             Dim ImageA As New MapWinGIS.Image
             Dim utils As New ImageUtils

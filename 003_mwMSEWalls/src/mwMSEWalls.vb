@@ -501,6 +501,7 @@ Public Class mwMSEWallsMain
                 ' open database file
                 If Not g_connString = "" Then
                     clsDBFunctions.UpdateDatabase()
+                    FirstTimeSetIcons = True
                     SetIcons()
                 End If
             End If

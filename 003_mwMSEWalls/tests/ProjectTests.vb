@@ -75,6 +75,8 @@ Public Class ProjectTests
         AnswerFileDialog(proj & "Job2.mwprj")
         host.ClickMenu("mnuOpen")
         Assert.Contains(proj & "MSEDB.mdb", g_connString)
+        ' Loaded again in the same session, the new walls layer gets the icons too.
+        Assert.NotNull(CType(m.Layers(g_shapeLH), MapWindow.MapLayer).ShapeImage(0))
         host.Close()
     End Sub
 
