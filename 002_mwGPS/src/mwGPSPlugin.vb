@@ -16,6 +16,10 @@ Public Class mwGPSPlugin
     ''' </summary>
     Private m_Camera As String
     Private m_FieldBox As New TextBox
+    ''' <summary>
+    ''' The road layer's file, kept when its dialog closes: the photo layer dialog writes g_roadsfName too.
+    ''' </summary>
+    Private m_RoadsFName As String
 
     Public ReadOnly Property Name() As String Implements IPlugin.Name
         Get
@@ -65,6 +69,7 @@ Public Class mwGPSPlugin
             Case "mwGPSRoadLayer"
                 Dim f As New frmRouteConn
                 f.ShowDialog()
+                m_RoadsFName = g_roadsfName
             Case "mwGPSPhotoLayer"
                 Dim f As New frmPhotoConn
                 f.ShowDialog()
@@ -74,7 +79,7 @@ Public Class mwGPSPlugin
                 f.ShowDialog()
                 If f.ret.Count > 0 Then m_Camera = f.ret(0)
             Case "mwGPSFieldName"
-                Dim f As New frmSelectFieldName(g_roadsfName)
+                Dim f As New frmSelectFieldName(m_RoadsFName)
                 f.lblFieldDescription.Text = "Which field of the road layer holds the road name?"
                 f.RetBox = m_FieldBox
                 f.ShowDialog()

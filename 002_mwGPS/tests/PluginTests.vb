@@ -81,9 +81,22 @@ Public Class PluginTests
     End Sub
 
     <Fact>
-    Public Sub FieldName_PickedNameComesBack()
-        Dim p As mwGPS.mwGPSPlugin = Nothing, host = NewHost(p)
-        g_roadsfName = MakeShapefile(Path.Combine(TempDir(), "roads.shp"), MapWinGIS.ShpfileType.SHP_POLYLINE, {"ID", "ROADNAME"}, 0, 0, 10, 10)
+    Public Sub FieldName_RoadLayerFieldsEvenAfterAPhotoLayerIsChosen()
+        Dim p As mwGPS.mwGPSPlugin = Nothing, host = NewHost(p), d = TempDir()
+        Dim mw As IMapWin = host
+        mw.Layers.Add(MakeShapefile(Path.Combine(d, "photos.shp"), MapWinGIS.ShpfileType.SHP_POINT, {"PHOTO"}, 1, 1))
+        Dim roads = MakeShapefile(Path.Combine(d, "roads.shp"), MapWinGIS.ShpfileType.SHP_POLYLINE, {"ID", "ROADNAME"}, 0, 0, 10, 10)
+        OnForm(Of mwGPS.frmRouteConn)(Sub(f)
+                                          f.TBoxRoadShapeFilePath.Text = roads
+                                          f.OKbutton.PerformClick()
+                                      End Sub)
+        host.ClickMenu("mwGPSRoadLayer")
+        OnForm(Of mwGPS.frmPhotoConn)(Sub(f)
+                                          OnForm(Of mwGPS.frmSelectLayer)(Sub(s) s.cmdOK.PerformClick())
+                                          f.GetSFButton.PerformClick()
+                                          f.OKbutton.PerformClick()
+                                      End Sub)
+        host.ClickMenu("mwGPSPhotoLayer")
         Dim form As mwGPS.frmSelectFieldName = Nothing
         OnForm(Of mwGPS.frmSelectFieldName)(Sub(f)
                                                 form = f
