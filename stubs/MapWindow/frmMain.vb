@@ -85,6 +85,7 @@ Public Class frmMain
         AddMenu("mnuFile", Nothing, Nothing, "&File")
         AddMenu("mnuOpen", "mnuFile", Nothing, "&Open project...")
         AddMenu("mnuSave", "mnuFile", Nothing, "&Save project")
+        AddMenu("mnuAddLayer", "mnuFile", Nothing, "&Add layer...")
         AddMenu("mnuExit", "mnuFile", Nothing, "E&xit")
     End Sub
 
@@ -140,6 +141,10 @@ Public Class frmMain
                 Else
                     ProjectSave(m_projectFile)
                 End If
+            Case "mnuAddLayer"
+                Using dlg As New OpenFileDialog With {.Filter = "Shapefile|*.shp"}
+                    If dlg.ShowDialog() = DialogResult.OK Then AddLayer(dlg.FileName)
+                End Using
             Case "mnuExit"
                 Close()
             Case Else
