@@ -280,6 +280,7 @@ Public Class frmMergeProjects
 
         ' From here on, bar 2 counts walls instead of files.
         CurrProgress2 = 0
+        MaxProgress2 = WallsSlaveDT.Rows.Count
         For i As Integer = 0 To WallsSlaveDT.Rows.Count - 1
             Try
                 Dim thisWallDR As DataRow = WallsSlaveDT.Rows(i)

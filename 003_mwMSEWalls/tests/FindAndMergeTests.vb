@@ -288,4 +288,35 @@ Public Class FindAndMergeTests
         Assert.Equal(4518194.534, sf.Shape(1).Point(0).y, 3)
         Host.Close()
     End Sub
+
+    <Fact> Sub MergeOfMoreWallsThanFilesCompletes()
+        Dim file = Path.Combine(TempDir(), "doc.txt")
+        System.IO.File.WriteAllText(file, "doc")
+        Dim second = NewWallsProject("Few")
+        Dim w = AddWall("A1", 424100, 4506050, "SR-201", "10.7")
+        AnswerFileDialog(file)
+        AnswerInputBox("Plan")
+        w.cmdAddFile.PerformClick()
+        w.Close()
+        AddWall("A2", 424000, 4506900, "I-15", "301.1").Close()
+        Host.Close()
+        NewWallsProject("Many")
+        Dim progress As String = ""
+        AnswerForm("frmMergeProjects",
+                   Sub(f)
+                       AnswerFolderDialog(second)
+                       Click(f, "cmdBrowse")
+                       Click(f, "cmdMerge")
+                       Dim until = Now.AddSeconds(30)
+                       Do Until Ctl(Of Label)(f, "lblProgress2").Text = "Merge Complete." OrElse Now > until
+                           Application.DoEvents()
+                           Threading.Thread.Sleep(20)
+                       Loop
+                       progress = Ctl(Of Label)(f, "lblProgress2").Text
+                       f.Close()
+                   End Sub)
+        Host.ClickMenu("MergeProjects")
+        Assert.Equal("Merge Complete.", progress)
+        Host.Close()
+    End Sub
 End Class
