@@ -110,6 +110,12 @@ Public Class frmLocationBatchUpdate
                 ' is overwritten.
                 comm.Parameters.AddWithValue("ID", sf.CellValue(0, i).ToString)
                 comm.ExecuteNonQuery()
+                ' The milepost found goes to the wall's row as well as to the layer below.
+                comm.CommandText = "update MSEWallGeneral set MilePost=? where ID =?"
+                comm.Parameters.Clear()
+                comm.Parameters.AddWithValue("MilePost", milepost.Text)
+                comm.Parameters.AddWithValue("ID", sf.CellValue(0, i).ToString)
+                comm.ExecuteNonQuery()
 
                 'update the shapefile cell information.
                 Try

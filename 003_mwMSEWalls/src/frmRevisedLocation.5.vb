@@ -92,7 +92,7 @@ Partial Public Class frmRevisedLocation
 
             ' This is registered before the broadcast for the same reason.
             g_FrmCheckingForGPS = Me 'RSA plugin needs to know which form to send its XY coords to
-            g_MapWin.Plugins.BroadcastMessage("GPSRequest:RSAPlugin:XY")
+            g_MapWin.Plugins.BroadcastMessage("GPSRequest:MSEPlugin:XY")
 
         Catch ex As Exception
 

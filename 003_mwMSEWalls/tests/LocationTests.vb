@@ -274,6 +274,30 @@ Public Class LocationTests
         Host.Close()
     End Sub
 
+    ''' <summary>The GPS plug-in with a fix: answers "GPSRequest:&lt;plugin&gt;:..." with
+    ''' "&lt;plugin&gt;:GPSReply:x,y".</summary>
+    Private Class GpsWithFix
+        Inherits TestPlugin
+        Private MapWin As IMapWin
+        Public Overrides Sub Initialize(MapWin As IMapWin, ParentHandle As Integer)
+            Me.MapWin = MapWin
+        End Sub
+        Public Overrides Sub Message(msg As String, ByRef Handled As Boolean)
+            If msg.StartsWith("GPSRequest:") Then MapWin.Plugins.BroadcastMessage(msg.Split(":"c)(1) & ":GPSReply:424020,4506700")
+        End Sub
+    End Class
+
+    <Fact> Sub ReusedPickerAsksTheGpsAgain()
+        OpenPicker()
+        Assert.False(Loc.cmdFromGPS.Enabled)
+        Loc.cmdOK.PerformClick()
+        ' The GPS is started now; the wall form's next Choose Location asks it again.
+        Host.AddPlugin(New GpsWithFix)
+        Click(Wall, "cmdLocation")
+        Assert.True(Loc.cmdFromGPS.Enabled)
+        Host.Close()
+    End Sub
+
     <Fact> Sub BatchUpdateRewritesEveryWall()
         gettingPoint = False : frmRLGettingPoint = Nothing : g_FrmCheckingForGPS = Nothing
         Host = NewHost()
@@ -299,9 +323,10 @@ Public Class LocationTests
                                               End Sub)
         Host.ClickMenu("UpdateLocations")
         Assert.Equal("100% Updated", progress)
-        Dim rows = Query(proj & "MSEDB.mdb", "select StateRoute, Address, GPSCoordinatesWest, GPSCoordinatesNorth from MSEWallGeneral order by ID")
-        Assert.Equal({"I-15", "198 North", "424020", "4506700"}, rows.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
-        Assert.Equal({"SR-201", "100 West", "423300", "4506040"}, rows.Rows(1).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Dim rows = Query(proj & "MSEDB.mdb", "select StateRoute, Address, GPSCoordinatesWest, GPSCoordinatesNorth, MilePost from MSEWallGeneral order by ID")
+        Assert.Equal({"I-15", "198 North", "424020", "4506700"}, rows.Rows(0).ItemArray.Take(4).Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal(301.241499156964, CDbl(rows.Rows(0)("MilePost")), 9)
+        Assert.Equal({"SR-201", "100 West", "423300", "4506040", "10"}, rows.Rows(1).ItemArray.Select(Function(v) v.ToString()).ToArray())
         Dim walls As New MapWinGIS.Shapefile
         walls.Open(proj & "MSE Walls.shp")
         Assert.Equal("I-15", walls.CellValue(2, 0))
