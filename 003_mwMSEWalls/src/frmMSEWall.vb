@@ -34,15 +34,22 @@ Public Class frmMSEWall
         End If
     End Sub
 
-    Private Sub LoadWall()
+    ''' <summary>
+    ''' The rows of a select whose one parameter is this wall's ID.
+    ''' </summary>
+    Private Function WallRows(ByVal sql As String) As DataTable
         Dim conn As New OleDb.OleDbConnection(g_connString)
         conn.Open()
         Dim dt As New DataTable
-        Dim da As New OleDb.OleDbDataAdapter("select * from MSEWallGeneral where ID=?", conn)
+        Dim da As New OleDb.OleDbDataAdapter(sql, conn)
         da.SelectCommand.Parameters.AddWithValue("ID", WallID)
         da.Fill(dt)
         conn.Close()
-        Dim dr As DataRow = dt.Rows(0)
+        Return dt
+    End Function
+
+    Private Sub LoadWall()
+        Dim dr As DataRow = WallRows("select * from MSEWallGeneral where ID=?").Rows(0)
         ' ToString turns NULL into "".
         txtWallNumber.Text = dr("WallNumber").ToString
         cboWallType.SelectedIndex = dr("WallType")
@@ -170,15 +177,8 @@ Public Class frmMSEWall
     End Sub
 
     Private Sub FillInspections()
-        Dim conn As New OleDb.OleDbConnection(g_connString)
-        conn.Open()
-        Dim dt As New DataTable
-        Dim da As New OleDb.OleDbDataAdapter("select ID, InspectionDate from GeneralInspection where WallID=? order by InspectionDate", conn)
-        da.SelectCommand.Parameters.AddWithValue("WallID", WallID)
-        da.Fill(dt)
-        conn.Close()
         lstInspections.Items.Clear()
-        For Each dr As DataRow In dt.Rows
+        For Each dr As DataRow In WallRows("select ID, InspectionDate from GeneralInspection where WallID=? order by InspectionDate").Rows
             lstInspections.Items.Add(New MyListItem(CDate(dr("InspectionDate")).ToShortDateString, dr("ID")))
         Next
     End Sub
@@ -228,15 +228,8 @@ Public Class frmMSEWall
     End Sub
 
     Private Sub FillFiles()
-        Dim conn As New OleDb.OleDbConnection(g_connString)
-        conn.Open()
-        Dim dt As New DataTable
-        Dim da As New OleDb.OleDbDataAdapter("select * from " & FileTables(cboFileCategory.SelectedIndex) & " where WallID=?", conn)
-        da.SelectCommand.Parameters.AddWithValue("WallID", WallID)
-        da.Fill(dt)
-        conn.Close()
         lstFiles.Items.Clear()
-        For Each dr As DataRow In dt.Rows
+        For Each dr As DataRow In WallRows("select * from " & FileTables(cboFileCategory.SelectedIndex) & " where WallID=?").Rows
             lstFiles.Items.Add(New MyListItem(dr("Description").ToString, dr))
         Next
     End Sub
