@@ -17,7 +17,7 @@ $GPRMC,123519.000,A,4807.0380,N,01131.0000,E,10.0,84.4,230394,003.1,W*71
         ext.SetBounds(x - 100, y - 100, 0, x + 100, y + 100, 0)
         mw.View.Extents = ext
         host.ClickMenu("mwGPSStart")
-        Pump(2500)
+        RunUntil(Function() False, 2.5)
         Dim compass = Application.OpenForms.Cast(Of Form).SelectMany(Function(f) f.Controls.OfType(Of mwGPS.CompassControl)).Single()
         Assert.Equal(264.4, compass.NeedleDegrees, 6)
         Assert.True(IsRed(host, x, y))
@@ -34,7 +34,7 @@ $GPRMC,123519.000,A,4807.0380,N,01131.0000,E,10.0,84.4,230394,003.1,W*71
         Dim mw As IMapWin = host
         mw.Plugins.BroadcastMessage("GPSRequest:MSEPlugin:X,Y")
         host.ClickMenu("mwGPSStart")
-        Pump(1500)
+        RunUntil(Function() False, 1.5)
         mw.Plugins.BroadcastMessage("GPSRequest:MSEPlugin:X,Y")
         Dim x = 11.5167, y = 48.1173
         MapWinGeoProc.SpatialReference.ProjectPoint(x, y, "+proj=longlat +datum=WGS84", UTM32)
@@ -53,7 +53,7 @@ $GPRMC,123519.000,V,,,,,,,230394,,*2B
         Dim p As mwGPS.mwGPSPlugin = Nothing, host = NewProjectHost(p), rec As New Recorder
         host.AddPlugin(rec)
         host.ClickMenu("mwGPSStart")
-        Pump(1500)
+        RunUntil(Function() False, 1.5)
         CType(host, IMapWin).Plugins.BroadcastMessage("GPSRequest:MSEPlugin:XY")
         Assert.Equal({"MSEPlugin:GPSReply:GPSFail"}, rec.Replies)
         host.ClickMenu("mwGPSStop")
@@ -67,14 +67,6 @@ $GPRMC,123519.000,V,,,,,,,230394,,*2B
         host.Show()
         Return host
     End Function
-
-    Private Sub Pump(ms As Integer)
-        Dim until = Now.AddMilliseconds(ms)
-        While Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
 
     ''' <summary>Whether the host's map shows red at that map point.</summary>
     Private Function IsRed(host As MapWindow.frmMain, x As Double, y As Double) As Boolean

@@ -1,4 +1,4 @@
-' Test helpers: a host with the plug-in, small shapefiles, and driving modal dialogs from Application.Idle.
+' Test helpers: a host with the plug-in, small shapefiles, and typed answers to its modal dialogs.
 Module Helpers
     Function NewHost(ByRef plugin As mwGPS.mwGPSPlugin) As MapWindow.frmMain
         g_roadsLH = Nothing : g_roadsfName = Nothing : g_PhotoSFName = Nothing : g_connString = Nothing
@@ -32,35 +32,8 @@ Module Helpers
         Return file
     End Function
 
-    ''' <summary>Runs act on the first visible open form that matches, once the running dialog's loop is idle.</summary>
-    Sub OnForm(ByVal match As Func(Of Form, Boolean), ByVal act As Action(Of Form))
-        Dim h As EventHandler = Nothing
-        h = Sub(s, e)
-                For Each f As Form In Application.OpenForms
-                    If f.Visible AndAlso match(f) Then
-                        RemoveHandler Application.Idle, h
-                        act(f)
-                        Return
-                    End If
-                Next
-            End Sub
-        AddHandler Application.Idle, h
-    End Sub
-
+    ''' <summary>Answers the next open form of type T with act (see Dialogs.Answer).</summary>
     Sub OnForm(Of T As Form)(ByVal act As Action(Of T))
-        OnForm(Function(f) TypeOf f Is T, Sub(f) act(CType(f, T)))
+        Answer(Function(f) TypeOf f Is T, Sub(f) act(CType(f, T)))
     End Sub
-
-    ''' <summary>Types a file name into the open-file dialog and presses its Open button, as a user does.</summary>
-    Sub OnOpenFileDialog(ByVal file As String)
-        OnForm(Function(f) f.GetType().Name = "DialogForm",
-               Sub(f)
-                   FindAll(f).OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                   f.AcceptButton.PerformClick()
-               End Sub)
-    End Sub
-
-    Function FindAll(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(FindAll(x)))
-    End Function
 End Module

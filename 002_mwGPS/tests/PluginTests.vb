@@ -55,7 +55,7 @@ Public Class PluginTests
                                                                               s.cmdOK.PerformClick()
                                                                           End Sub)
                                           f.GetSFButton.PerformClick()
-                                          OnOpenFileDialog(db)
+                                          AnswerFileDialog(db)
                                           f.cmdDBOpen.PerformClick()
                                           f.OKbutton.PerformClick()
                                       End Sub)
@@ -114,7 +114,7 @@ Public Class PluginTests
         Using b As New Bitmap(7, 5)
             b.Save(photo, Imaging.ImageFormat.Png)
         End Using
-        OnOpenFileDialog(photo)
+        AnswerFileDialog(photo)
         host.ClickMenu("mwGPSViewPhoto")
         Dim viewer = Application.OpenForms.OfType(Of mwGPS.frmPhotoViewer)().Single()
         Assert.Equal(7, viewer.PictureBox1.Image.Width)

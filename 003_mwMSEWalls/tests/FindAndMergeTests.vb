@@ -253,11 +253,7 @@ Public Class FindAndMergeTests
                        Click(f, "cmdMerge")
                        AnswerMsgBox()
                        f.Close()
-                       Dim until = Now.AddSeconds(60)
-                       Do Until Ctl(Of Label)(f, "lblProgress2").Text = "Merge Complete." OrElse Now > until
-                           Application.DoEvents()
-                           Threading.Thread.Sleep(20)
-                       Loop
+                       RunUntil(Function() Ctl(Of Label)(f, "lblProgress2").Text = "Merge Complete.", 60)
                        progress = Ctl(Of Label)(f, "lblProgress2").Text
                        f.Close()
                    End Sub)
@@ -307,11 +303,7 @@ Public Class FindAndMergeTests
                        AnswerFolderDialog(second)
                        Click(f, "cmdBrowse")
                        Click(f, "cmdMerge")
-                       Dim until = Now.AddSeconds(30)
-                       Do Until Ctl(Of Label)(f, "lblProgress2").Text = "Merge Complete." OrElse Now > until
-                           Application.DoEvents()
-                           Threading.Thread.Sleep(20)
-                       Loop
+                       RunUntil(Function() Ctl(Of Label)(f, "lblProgress2").Text = "Merge Complete.", 30)
                        progress = Ctl(Of Label)(f, "lblProgress2").Text
                        f.Close()
                    End Sub)

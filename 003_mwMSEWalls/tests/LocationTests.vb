@@ -33,11 +33,7 @@ Public Class LocationTests
 
     ''' <summary>Waits until the picker's loader thread has read the roads and enabled the form.</summary>
     Private Shared Sub WaitLoaded(ByVal l As frmRevisedLocation)
-        Dim until = Now.AddSeconds(30)
-        Do While (l.Loader.IsAlive OrElse Not l.GroupBox2.Enabled) AndAlso Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
+        RunUntil(Function() Not l.Loader.IsAlive AndAlso l.GroupBox2.Enabled, 30)
         Assert.True(l.GroupBox2.Enabled, "picker loaded")
     End Sub
 
@@ -313,11 +309,7 @@ Public Class LocationTests
         AnswerForm("frmLocationBatchUpdate", Sub(f)
                                                   WaitLoaded(g_MainLocation)
                                                   Click(f, "cmdUpdate")
-                                                  Dim until = Now.AddSeconds(30)
-                                                  Do Until Ctl(Of Label)(f, "lblProgress").Text = "100% Updated" OrElse Now > until
-                                                      Application.DoEvents()
-                                                      Threading.Thread.Sleep(10)
-                                                  Loop
+                                                  RunUntil(Function() Ctl(Of Label)(f, "lblProgress").Text = "100% Updated", 30)
                                                   progress = Ctl(Of Label)(f, "lblProgress").Text
                                                   f.Close()
                                               End Sub)
