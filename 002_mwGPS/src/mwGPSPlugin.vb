@@ -17,7 +17,7 @@ Public Class mwGPSPlugin
     Private m_Camera As String
     Private m_FieldBox As New TextBox
     ''' <summary>
-    ''' The road layer's file, kept when its dialog closes: the photo layer dialog writes g_roadsfName too.
+    ''' The road layer's file, taken when its dialog changes g_roadsfName: the photo layer dialog writes it too.
     ''' </summary>
     Private m_RoadsFName As String
 
@@ -68,8 +68,9 @@ Public Class mwGPSPlugin
         Select Case ItemName
             Case "mwGPSRoadLayer"
                 Dim f As New frmRouteConn
+                Dim before As String = g_roadsfName
                 f.ShowDialog()
-                m_RoadsFName = g_roadsfName
+                If g_roadsfName <> before Then m_RoadsFName = g_roadsfName
             Case "mwGPSPhotoLayer"
                 Dim f As New frmPhotoConn
                 f.ShowDialog()

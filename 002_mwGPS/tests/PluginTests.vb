@@ -97,6 +97,9 @@ Public Class PluginTests
                                           f.OKbutton.PerformClick()
                                       End Sub)
         host.ClickMenu("mwGPSPhotoLayer")
+        ' A cancelled road dialog changes nothing.
+        OnForm(Of mwGPS.frmRouteConn)(Sub(f) f.cmdCancelButton.PerformClick())
+        host.ClickMenu("mwGPSRoadLayer")
         Dim form As mwGPS.frmSelectFieldName = Nothing
         OnForm(Of mwGPS.frmSelectFieldName)(Sub(f)
                                                 form = f

@@ -441,6 +441,7 @@ Public Class frmMergeProjects
                     DA_Master.Fill(MasterDT)
                     For Each dr As DataRow In LPSlaveDT.Rows
                         dr.Item("InspectionID") = NewInspectionID
+                        dr.Item("WallID") = thisMasterWallID
                         With dr
                             .Item("ID") += thisInspectionFileID
                         End With

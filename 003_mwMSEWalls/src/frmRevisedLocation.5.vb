@@ -81,6 +81,9 @@ Partial Public Class frmRevisedLocation
             ' Clearing the combo box is guarded separately so a failure here does not skip showing
             ' the form.
             Try
+                RemoveHandler cboxRoadName.SelectedIndexChanged, AddressOf cboxRoadName_SelectedIndexChanged
+                cboxRoadName.SelectedIndex = -1
+                AddHandler cboxRoadName.SelectedIndexChanged, AddressOf cboxRoadName_SelectedIndexChanged
                 cboxRoadName.Text = ""
             Catch ex As Exception
 

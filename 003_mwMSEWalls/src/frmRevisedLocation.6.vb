@@ -492,10 +492,8 @@ Partial Public Class frmRevisedLocation
                     ' Both boxes were padded by 80 map units, so roads whose own extents stop just
                     ' short of each other can still pass.
                     If Intersects(newExtents, newExtents2) Then
-                        ' Only every second vertex of each road is compared, so the chosen point
-                        ' is always an even-indexed vertex of the first road.
-                        For firstPoint = 0 To LocateSF.Shape(_R1.ID).numPoints - 1 Step 2
-                            For secondPoint = 0 To LocateSF.Shape(_R2.ID).numPoints - 1 Step 2
+                        For firstPoint = 0 To LocateSF.Shape(_R1.ID).numPoints - 1
+                            For secondPoint = 0 To LocateSF.Shape(_R2.ID).numPoints - 1
                                 distance = PointToPointDistance(LocateSF.Shape(_R1.ID).Point(firstPoint), LocateSF.Shape(_R2.ID).Point(secondPoint))
                                 ' The first vertex pair closer than 50 units ends the whole
                                 ' search. Otherwise the closest pair found is kept and checked

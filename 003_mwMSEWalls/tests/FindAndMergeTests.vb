@@ -203,9 +203,14 @@ Public Class FindAndMergeTests
         Assert.Empty(Application.OpenForms.OfType(Of frmSelectWall)())
         Host.Close()
     End Sub
-    ''' <summary>An inspection, a Specifications file and a large-project file, added in the wall form.</summary>
+    ''' <summary>An inspection with a file, a Specifications file and a large-project file, added in the wall form.</summary>
     Private Sub AddInspectionAndFiles(ByVal w As frmMSEWall, ByVal file As String)
-        AnswerForm("frmMSEWallInspection", Sub(f) f.Close())
+        AnswerForm("frmMSEWallInspection", Sub(f)
+                                                AnswerFileDialog(file)
+                                                AnswerInputBox("Report")
+                                                Click(f, "cmdAdd")
+                                                f.Close()
+                                            End Sub)
         w.cmdNewInspection.PerformClick()
         w.cboFileCategory.SelectedIndex = 1
         AnswerFileDialog(file)
@@ -270,6 +275,7 @@ Public Class FindAndMergeTests
                        "FoundationConditionsAndStabilityInspection", "MetalCorrosionInspection", "ImpactandCollisionInspection", "MiscInspection"}
             Assert.Equal({"1,1", "2,2"}, rows("select InspectionID, WallID from " & t & " order by InspectionID"))
         Next
+        Assert.Equal({"1,1,1", "2,2,2"}, rows("select ID, InspectionID, WallID from InspectionFiles order by ID"))
         Assert.Equal({"1,(1)Soil.txt", "2,(1)Soil.txt"}, rows("select ID, FileName from LargeProjectFiles order by ID"))
         Assert.Equal({"1,1,Plan,False,", "2,1,Soil,True,1", "3,2,Plan,False,", "4,2,Soil,True,2"},
                      rows("select ID, WallID, Description, isLargeProject, LargeProjectID from MSEWallSpecificationsFiles order by ID"))

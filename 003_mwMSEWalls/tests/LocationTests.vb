@@ -81,12 +81,17 @@ Public Class LocationTests
         Loc.Button2.PerformClick()
         Loc.cmdOK.PerformClick()
         ' The wall form's next Choose Location shows the same picker blanked (ShowNew).
+        MsgBoxTexts.Clear()
         Click(Wall, "cmdLocation")
         Assert.Same(Loc, g_MainLocation)
         Assert.Equal("", Loc.cboxRoadName.Text)
-        TypeXY(424020, 4506300)
-        Loc.Button2.PerformClick()
-        AssertRoad("I-15", CSng(300.62), "101 North")
+        ' The same road chosen again from the list is shown and located.
+        Loc.cboxRoadName.SelectedItem = "I-15"
+        Loc.txtMileMarker.Text = "301"
+        Loc.cmdLocate.PerformClick()
+        Assert.Equal("I-15", Loc.cboxRoadName.Text)
+        AssertXY(424000, 4506000 + (301 - CDbl(CSng(300.62))) * 1609)
+        Assert.Empty(MsgBoxTexts)
         Loc.cmdOK.PerformClick()
         Assert.Equal("I-15", Ctl(Of TextBox)(Wall, "txtStateRoute").Text)
         Host.Close()
@@ -171,7 +176,12 @@ Public Class LocationTests
     End Sub
 
     <Fact> Sub CrossStreetInAddressBoxLocatesCrossing()
-        OpenPicker()
+        ' The east half of SR-201 and the north half of I-15 get their far end as a first vertex
+        ' too, so the crossing is the odd-indexed vertex 1 of every piece.
+        OpenPicker(Sub(sf)
+                       sf.Shape(1).InsertPoint(New MapWinGIS.Point With {.x = 425000, .y = 4506000}, 0)
+                       sf.Shape(3).InsertPoint(New MapWinGIS.Point With {.x = 424000, .y = 4507000}, 0)
+                   End Sub)
         ' A road name in the address box is read as the cross street: the vertex both roads share.
         Loc.cboxRoadName.SelectedItem = "SR-201"
         Loc.RadioButton4.Checked = True
