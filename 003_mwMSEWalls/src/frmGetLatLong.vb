@@ -436,15 +436,15 @@ Public Class frmGetLatLong
             Dim tempLat As Double
 
             ' The sign of the degrees decides the direction of the minutes, e.g. -75 and 30 give
-            ' -75.5, and 75 and 30 give 75.5. Zero degrees takes the Else branch, so 0 and 30 give
-            ' -0.5.
-            If LongDeg.Text > 0 Then
+            ' -75.5, and 75 and 30 give 75.5. Zero degrees goes by its sign too: 0 and 30 give 0.5,
+            ' -0 and 30 give -0.5.
+            If Not LongDeg.Text.Trim.StartsWith("-") Then
                 tempLon = CType(LongDeg.Text, Double) + CType(LongMin.Text, Double) / 60
             Else
                 tempLon = CType(LongDeg.Text, Double) - CType(LongMin.Text, Double) / 60
             End If
 
-            If LatDeg.Text > 0 Then
+            If Not LatDeg.Text.Trim.StartsWith("-") Then
                 tempLat = CType(LatDeg.Text, Double) + CType(LatMin.Text, Double) / 60
             Else
                 tempLat = CType(LatDeg.Text, Double) - CType(LatMin.Text, Double) / 60

@@ -197,6 +197,7 @@ Partial Public Class frmRevisedLocation
                 D21 = Roadsf2.Shape(closestroads(1)).Point(ip4)
             Else
                 MsgBox("That was not a valid Intersection!")
+                g_MapWin.StatusBar.RemovePanel(bPanel)
                 Exit Sub
             End If
             If Not closestroads(2) = -1 Then
@@ -238,6 +239,7 @@ Partial Public Class frmRevisedLocation
                     Point1Perp = tPoint4
                 Case Else
                     MsgBox("Invalid intersection or Direction")
+                    g_MapWin.StatusBar.RemovePanel(bPanel)
                     Exit Sub
             End Select
 
@@ -523,6 +525,7 @@ Partial Public Class frmRevisedLocation
 
             SelectPoint.Text = "Select Intersection"
         Catch ex As Exception
+            If Not bPanel Is Nothing Then g_MapWin.StatusBar.RemovePanel(bPanel)
             ' Callers see the method name prefixed to the original message.
             Throw New Exception("DrawDIstanceFromIntersection: " & ex.Message)
         End Try

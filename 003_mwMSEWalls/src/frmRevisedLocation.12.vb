@@ -224,12 +224,16 @@ Partial Public Class frmRevisedLocation
             Dim RectExt As New Extents
             RectExt.SetBounds(l, b, 0, r, t, 0)
 
+            ' Layer handles need not be contiguous; invalid ones are skipped as in FindRoad(X, Y).
+            Dim rc As Integer = 0
             If g_roadsLH Is Nothing Then
                 For i = 0 To g_MapWin.Layers.NumLayers - 1
-                    If g_MapWin.Layers(i).FileName = g_roadSFname Then
-                        g_roadsLH = i
+                    While g_MapWin.Layers.IsValidHandle(rc) <> True : rc += 1 : End While
+                    If g_MapWin.Layers(rc).FileName = g_roadSFname Then
+                        g_roadsLH = rc
                         Exit For
                     End If
+                    rc += 1
                 Next
             End If
             Dim roadSF As MapWinGIS.Shapefile = g_MapWin.Layers(g_roadsLH).GetObject

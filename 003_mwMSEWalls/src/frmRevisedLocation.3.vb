@@ -87,13 +87,18 @@ Found:          g_MapWin.View.MapCursor = 0
                         bounds = New MapWinGIS.Extents
                         bounds.SetBounds(CDbl(XM), CDbl(YM), 0, CDbl(XU), CDbl(YU), 0)
                         If (g_roadsLH Is Nothing) Then
+                            ' layerHandle is still 0 here: the search above runs only for a named road.
                             For i = 0 To (g_MapWin.Layers.NumLayers - 1)
-                                If (g_MapWin.Layers.Item(i).FileName = g_roadSFname) Then
-                                    ' The layer position is cached as a string and reused on later
+                                Do Until (g_MapWin.Layers.IsValidHandle(layerHandle))
+                                    layerHandle = (layerHandle + 1)
+                                Loop
+                                If (g_MapWin.Layers.Item(layerHandle).FileName = g_roadSFname) Then
+                                    ' The layer handle is cached as a string and reused on later
                                     ' clicks.
-                                    g_roadsLH = CType(i, String)
+                                    g_roadsLH = CType(layerHandle, String)
                                     Exit For
                                 End If
+                                layerHandle = (layerHandle + 1)
                             Next
                         End If
                         Dim roadSF As MapWinGIS.Shapefile = g_MapWin.Layers.Item(CType(g_roadsLH, Integer)).GetObject
@@ -364,9 +369,12 @@ Found:          g_MapWin.View.MapCursor = 0
                         Exit For 'Because we found the segment
                     End If
                 Next
-                ' This is set even when no segment matched, so OK will still store a numeric
-                ' MilePoint.
-                WhichOneDidWeDo = "MilePoint"
+                ' A mile post outside every segment is reported and leaves X and Y as they were.
+                If middlefound Then
+                    WhichOneDidWeDo = "MilePoint"
+                Else
+                    MsgBox("No segment of this road holds mile post " & txtMileMarker.Text & ".", MsgBoxStyle.Exclamation, g_pluginName)
+                End If
             Else    'RadioButton1 for Address is Checked
                 GeoCodeAddress()
                 WhichOneDidWeDo = "Address"

@@ -186,6 +186,7 @@ ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
             If NameField = roadsSF.NumFields Then
                 MsgBox("Invalid Road Shapefile", MsgBoxStyle.Exclamation, g_pluginName)
                 Me.Close()
+                Exit Sub
             End If
 
             ' Addressing is enabled only when all five fields exist. Exit For at each level keeps
@@ -251,23 +252,23 @@ ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
             ' These updates run only when all five address fields were found. They write zeros
             ' into the .dbf on disk, not into a copy.
             If AddressingAvailable = True Then
-                sqlcmd.CommandText = "update " & dbfname & " set " & g_FromLeftField & " = 0 where " & g_FromLeftField & " = NULL"
+                sqlcmd.CommandText = "update " & dbfname & " set " & g_FromLeftField & " = 0 where " & g_FromLeftField & " is NULL"
                 sqlcmd.ExecuteNonQuery()
-                sqlcmd.CommandText = "update " & dbfname & " set " & g_FromRightField & " = 0 where " & g_FromRightField & " = NULL"
-
-                sqlcmd.ExecuteNonQuery()
-
-                sqlcmd.CommandText = "update " & dbfname & " set " & g_ToLeftField & " = 0 where " & g_ToLeftField & " = NULL"
+                sqlcmd.CommandText = "update " & dbfname & " set " & g_FromRightField & " = 0 where " & g_FromRightField & " is NULL"
 
                 sqlcmd.ExecuteNonQuery()
 
-                sqlcmd.CommandText = "update " & dbfname & " set " & g_ToRightField & " = 0 where " & g_ToRightField & " = NULL"
+                sqlcmd.CommandText = "update " & dbfname & " set " & g_ToLeftField & " = 0 where " & g_ToLeftField & " is NULL"
+
+                sqlcmd.ExecuteNonQuery()
+
+                sqlcmd.CommandText = "update " & dbfname & " set " & g_ToRightField & " = 0 where " & g_ToRightField & " is NULL"
 
                 sqlcmd.ExecuteNonQuery()
             End If
             sqlAgg = New OleDb.OleDbDataAdapter("select distinct " & g_RoadNameField & " as Name from " & dbfname, conn)
             ' dbfdt and RangeArray must already exist before FillList runs. Otherwise Fill or Add
-            ' throws and the outer Catch silently skips the rest of the load.
+            ' throws and the outer Catch shows the error and skips the rest of the load.
             sqlAgg.Fill(dbfdt)
             Dim roadlistdelegate As New AllRoadNames(AddressOf roadlistAddRange)
             For j = 0 To dbfdt.Rows.Count - 1
@@ -316,9 +317,14 @@ ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
                 Else
                     sqlAgg.SelectCommand.CommandText = "select " & g_RoadNameField & " as Name From TempDBF.dbf"
                 End If
-                sqlAgg.Fill(RoadLocation1.Segment)
-                File.Move(dbffile.DirectoryName & "\TempDBF.dbf", dbffile.FullName)
+                ' The table gets its name back also when this query fails.
+                Try
+                    sqlAgg.Fill(RoadLocation1.Segment)
+                Finally
+                    File.Move(dbffile.DirectoryName & "\TempDBF.dbf", dbffile.FullName)
+                End Try
             End Try
+            conn.Close()
             ' ReDim takes an upper bound, so 10 items give 11 slots and the last one stays
             ' Nothing.
             ReDim RoadList(cboxRoadName.Items.Count)
@@ -331,10 +337,10 @@ ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
             ' The point-picking flag is cleared once loading completes.
             gettingPoint = False
         Catch ex As Exception
-
+            MsgBox("FillList: " & ex.Message)
         End Try
-        ' This sits outside the outer Try, so ShowForm is always invoked, even when loading the
-        ' road data failed and the error was swallowed.
+        ' This sits outside the outer Try, so ShowForm is invoked even when loading the road data
+        ' failed and the error was shown; only an invalid road shapefile closes the form instead.
         Dim d As New ShowFormDelegate(AddressOf ShowForm)
         Me.Invoke(d)
     End Sub

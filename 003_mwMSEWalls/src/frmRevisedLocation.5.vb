@@ -7,6 +7,7 @@ Partial Public Class frmRevisedLocation
 
             mfrmgetlatlong.frm = Me
             mfrmgetlatlong.ShowDialog()
+            mfrmgetlatlong.Dispose()
         Catch oErr As Exception
             MsgBox("Button1.click: " & oErr.Message)
         End Try

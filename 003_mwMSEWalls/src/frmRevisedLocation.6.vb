@@ -427,7 +427,7 @@ Partial Public Class frmRevisedLocation
         ' Inserts a space between a digit and a following letter or symbol, so "123N" splits as
         ' "123 N". Repeated spaces still yield empty entries after Split.
         For Reparse2 = Reparse1 To TxtAddress.Text.Length - 1 Step 1
-            If System.Char.IsDigit(temp3(Reparse2 - 1)) = True Then
+            If System.Char.IsDigit(TxtAddress.Text(Reparse2 - 1)) = True Then
                 If (System.Char.IsDigit(TxtAddress.Text(Reparse2)) = False And System.Char.IsWhiteSpace(TxtAddress.Text(Reparse2)) = False) Then
                     'If a digit is followed by something that is neither
                     'a digit nor a whitespace, add a space

@@ -69,13 +69,18 @@ Partial Public Class frmRevisedLocation
             ExtentRect.SetBounds(rval2, rval1, 0, rval4, rval3, 0)
 
             'shapefile in scope
+            ' Layer handles need not be contiguous, so invalid ones are skipped.
             If g_roadsLH Is Nothing Then
-                For n = 0 To g_MapWin.Layers.NumLayers - 1
+                For i = 0 To g_MapWin.Layers.NumLayers - 1
+                    While Not g_MapWin.Layers.IsValidHandle(n)
+                        n += 1
+                    End While
                     If g_MapWin.Layers(n).FileName = g_roadSFname Then
                         g_roadsLH = CStr(n)
                         Exit For
                     End If
-                Next n
+                    n += 1
+                Next i
             End If
             sf = g_MapWin.Layers(g_roadsLH).GetObject
 
@@ -128,8 +133,9 @@ Partial Public Class frmRevisedLocation
             End If
         Catch ex As Exception
             Throw New Exception("FindRoad: " + ex.Message)
+        Finally
+            g_MapWin.View.MapCursor = MapWinGIS.tkCursor.crsrMapDefault
         End Try
-        g_MapWin.View.MapCursor = MapWinGIS.tkCursor.crsrMapDefault
     End Sub
     Private Sub FindAddressFromXY(ByVal index As Integer, ByVal sf As MapWinGIS.Shapefile)
         Dim P1, P2 As MapWinGIS.Point

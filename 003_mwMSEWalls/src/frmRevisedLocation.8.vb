@@ -264,9 +264,12 @@ Partial Public Class frmRevisedLocation
 
             'This sets the road name for the segment.
         Catch ExceptionObject As Exception
-            ' Every exception from the location code above lands here, so the road-name prompt
-            ' also appears when text won't convert to a number or CInt gets a value it can't take.
-            ' Failures while editing are swallowed by the inner Try.
+            ' Only a segment without a row or a road name gets the road-name prompt; any other
+            ' error is shown as it is. Failures while editing are swallowed by the inner Try.
+            If Not (polyRow Is Nothing OrElse polyRow.IsNameNull) Then
+                MsgBox("FindMilePost: " & ExceptionObject.Message)
+                Exit Sub
+            End If
             Try
                 If MsgBox("This Segment has no Road Name. Would you like to set it now?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     Dim RoadName As String

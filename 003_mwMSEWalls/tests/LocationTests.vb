@@ -9,8 +9,8 @@ Public Class LocationTests
     Private Loc As frmRevisedLocation
 
     ''' <summary>A new project (roads changed first by edit, if given), the wall form (menu AddWall)
-    ''' and its location picker (cmdLocation), loaded.</summary>
-    Private Sub OpenPicker(Optional ByVal edit As Action(Of MapWinGIS.Shapefile) = Nothing)
+    ''' and its location picker (cmdLocation), loaded unless loads is False.</summary>
+    Private Sub OpenPicker(Optional ByVal edit As Action(Of MapWinGIS.Shapefile) = Nothing, Optional ByVal loads As Boolean = True)
         gettingPoint = False : frmRLGettingPoint = Nothing : g_FrmGettingGPSInfo = Nothing : g_FrmCheckingForGPS = Nothing
         Host = NewHost()
         Dim dir = TempDir()
@@ -28,7 +28,7 @@ Public Class LocationTests
         Wall = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Name = "frmMSEWall")
         Click(Wall, "cmdLocation")
         Loc = g_MainLocation
-        WaitLoaded(Loc)
+        If loads Then WaitLoaded(Loc)
     End Sub
 
     ''' <summary>Waits until the picker's loader thread has read the roads and enabled the form.</summary>
@@ -336,6 +336,62 @@ Public Class LocationTests
         Assert.Equal("SR-201", walls.CellValue(2, 1))
         Assert.Equal("10", walls.CellValue(3, 1))
         walls.Close()
+        Host.Close()
+    End Sub
+
+    <Fact> Sub MilepostOffTheRoadIsReported()
+        OpenPicker()
+        TypeXY(423300, 4506040)
+        Loc.cboxRoadName.SelectedItem = "I-15"
+        Loc.RadioButton3.Checked = True
+        Loc.txtMileMarker.Text = "500"
+        MsgBoxTexts.Clear()
+        AnswerMsgBox()
+        Loc.cmdLocate.PerformClick()
+        Assert.Equal("No segment of this road holds mile post 500.", MsgBoxTexts.Single())
+        AssertXY(423300, 4506040)
+        Host.Close()
+    End Sub
+
+    <Fact> Sub EmptyAddressCellsAreSetToZero()
+        OpenPicker(Sub(sf) sf.EditCellValue(1, 0, Nothing))
+        Dim roads As New MapWinGIS.Shapefile
+        roads.Open(g_roadSFname)
+        Assert.Equal("0", CStr(roads.CellValue(1, 0)))
+        roads.Close()
+        Host.Close()
+    End Sub
+
+    <Fact> Sub RoadTableThatFailsToLoadKeepsItsNameAndIsReported()
+        ' The start mile post field holds the city names, so both reads of the road table fail.
+        MsgBoxTexts.Clear()
+        AnswerMsgBox()
+        OpenPicker(Sub(sf)
+                       sf.Field(7).Name = "OldMileP"
+                       sf.Field(6).Name = "StartMileP"
+                   End Sub)
+        Assert.True(File.Exists(Path.ChangeExtension(g_roadSFname, ".dbf")))
+        Assert.StartsWith("FillList: ", MsgBoxTexts.Single())
+        Host.Close()
+    End Sub
+
+    <Fact> Sub SegmentWithoutStartMilepostShowsTheError()
+        OpenPicker(Sub(sf) sf.EditCellValue(7, 0, Nothing))
+        MsgBoxTexts.Clear()
+        AnswerMsgBox(DialogResult.No)
+        TypeXY(423300, 4506040)
+        Loc.Button2.PerformClick()
+        Assert.Equal("FindMilePost: The value for column 'StartMilePost' in table 'Segment' is DBNull.", MsgBoxTexts.Single())
+        Host.Close()
+    End Sub
+
+    <Fact> Sub RoadsWithoutTheRoadNameFieldClosePicker()
+        MsgBoxTexts.Clear()
+        AnswerMsgBox()
+        OpenPicker(Sub(sf) sf.Field(0).Name = "Street", False)
+        RunUntil(Function() Not Loc.Loader.IsAlive, 30)
+        Assert.Equal({"Invalid Road Shapefile"}, MsgBoxTexts)
+        Assert.False(Loc.Visible)
         Host.Close()
     End Sub
 End Class
