@@ -16,6 +16,7 @@ Public Class PluginInfo
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, g_pluginName)
+            m_doc.LoadXml("<PluginInfo></PluginInfo>")
         End Try
     End Sub
 

@@ -598,6 +598,7 @@ Module modglobals
                 g_MapWin.Layers.Item(g_shapeLH).Shapes(i).ShapePointImageListID = dt.Rows(0).Item("WallType")
             End If
         Next
+        conn.Close()
     End Sub
 
 

@@ -203,8 +203,11 @@ Public Class mwMSEWallsMain
                     cn.Open()
                     Dim results As New DataTable
                     Dim Cmd As New OleDb.OleDbDataAdapter(s, cn)
-                    Cmd.Fill(results)
-                    cn.Close()
+                    Try
+                        Cmd.Fill(results)
+                    Finally
+                        cn.Close()
+                    End Try
                     ' An empty wall table skips the dialog entirely.
                     If Not results.Rows.Count = 0 Then
                         Dim shapeIndexes As New ArrayList
@@ -609,13 +612,15 @@ Public Class mwMSEWallsMain
     End Sub
 
     Private Function GetRelativePath(ByVal AbsPath As String, ByVal Reference As String) As String
-        Dim absPathName As String = Path.GetDirectoryName(AbsPath)
-        Dim referencePath As String = Path.GetDirectoryName(Reference)
+        If AbsPath = "" Then Return ""
+        Dim absPathName As String = Path.GetDirectoryName(AbsPath) & Path.DirectorySeparatorChar
+        Dim referencePath As String = Path.GetDirectoryName(Reference) & Path.DirectorySeparatorChar
         If absPathName.StartsWith(referencePath) Then
-            ' A file in the same folder as the reference reduces to its bare name. For
-            ' example, C:\proj\walls.mdb against C:\proj\a.mwprj gives "walls.mdb". A folder
-            ' outside the reference folder, or one differing only in letter case, falls
-            ' through to return the absolute path.
+            ' A file in the reference folder or below it keeps the part of its path below that
+            ' folder. For example, C:\proj\walls.mdb against C:\proj\a.mwprj gives "walls.mdb"
+            ' and C:\proj\db\walls.mdb gives "db\walls.mdb". A folder outside the reference
+            ' folder, or one differing only in letter case, falls through to return the
+            ' absolute path.
             Return absPathName.Remove(0, referencePath.Length) & Path.GetFileName(AbsPath)
         End If
         Return AbsPath

@@ -70,6 +70,8 @@ Public Class ProjectTests
         Assert.Equal(2, m.Layers.NumLayers)
         Assert.Equal(MapWinGIS.tkPointType.ptImageList, m.Layers(g_shapeLH).Shapes(0).PointType)
         Assert.Equal(3, m.Layers(g_shapeLH).Shapes(0).ShapePointImageListID)
+        ' Once loaded, nothing holds the database file open.
+        Assert.DoesNotContain(proj & "MSEDB.mdb", Directory.GetFiles("/proc/self/fd").Select(Function(f) Mono.Unix.UnixPath.TryReadLink(f)))
         ' The host's own File > Open does the same through ProjectLoading.
         g_connString = Nothing
         AnswerFileDialog(proj & "Job2.mwprj")
@@ -77,6 +79,38 @@ Public Class ProjectTests
         Assert.Contains(proj & "MSEDB.mdb", g_connString)
         ' Loaded again in the same session, the new walls layer gets the icons too.
         Assert.NotNull(CType(m.Layers(g_shapeLH), MapWindow.MapLayer).ShapeImage(0))
+        host.Close()
+    End Sub
+
+    <Fact> Sub AProjectSavedAboveOrBesideItsFolderReloads()
+        Dim host = NewHost()
+        Dim dir = TempDir()
+        NewProject(host, MakeRoads(dir), dir, "Job4")
+        Directory.CreateDirectory(Path.Combine(dir, "Job"))
+        For Each f In {Path.Combine(dir, "Job4.mwprj"), Path.Combine(dir, "Job", "Job4.mwprj")}
+            MapWin(host).Project.Save(f)
+            MapWin(host).Project.Load(f)
+            Assert.True(File.Exists(g_dbName) And File.Exists(g_sfName) And File.Exists(g_roadSFname), f)
+        Next
+        host.Close()
+    End Sub
+
+    <Fact> Sub SavingWithoutRoadShapefileOrOverABadSettingsFileKeepsTheDatabase()
+        Dim host = NewHost()
+        Dim dir = TempDir()
+        Dim proj = NewProject(host, MakeRoads(dir), dir, "Job5")
+        Dim info As New Xml.XmlDocument
+        info.Load(proj & "Job5.plinf")
+        info.SelectSingleNode("//RoadShapeFile").InnerText = ""
+        info.Save(proj & "Job5.plinf")
+        MapWin(host).Project.Load(proj & "Job5.mwprj")
+        ' Saved under another name, then again over that settings file made unreadable.
+        For Each unreadable In {False, True}
+            If unreadable Then File.WriteAllText(proj & "Copy.plinf", "<PluginInfo>") : AnswerMsgBox()
+            MapWin(host).Project.Save(proj & "Copy.mwprj")
+            info.Load(proj & "Copy.plinf")
+            Assert.Equal("MSEDB.mdb", info.SelectSingleNode("//DatabaseName").InnerText)
+        Next
         host.Close()
     End Sub
 
