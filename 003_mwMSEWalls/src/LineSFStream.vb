@@ -24,7 +24,12 @@ Public Class LineSFStream
         shxfile = New IO.FileInfo(sfname.Remove(sfname.Length - 4, 4) & ".shx")
 
         shpstream = New IO.FileStream(shpfile.FullName, IO.FileMode.Open, IO.FileAccess.Read)
-        shxstream = New IO.FileStream(shxfile.FullName, IO.FileMode.Open, IO.FileAccess.Read)
+        Try
+            shxstream = New IO.FileStream(shxfile.FullName, IO.FileMode.Open, IO.FileAccess.Read)
+        Catch
+            shpstream.Close()
+            Throw
+        End Try
 
         ' The file length in 16 bit words is stored big-endian at byte 24.
         shxstream.Seek(24, IO.SeekOrigin.Begin)
