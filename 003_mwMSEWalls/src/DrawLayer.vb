@@ -120,7 +120,7 @@ Public Class DrawLayer
                 g_MapWin.View.ProjToPixel(c.x_edge, c.y, x_edge_pix, y_edge_pix)
 
                 radius_pix = x_edge_pix - centerx_pix
-                g_MapWin.View.Draw.DrawCircle(c.x, c.y, c.radius, c.color, c.fill)
+                g_MapWin.View.Draw.DrawCircle(c.x, c.y, radius_pix, c.color, c.fill)
 
             Next
 

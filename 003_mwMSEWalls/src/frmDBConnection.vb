@@ -241,7 +241,7 @@ Public Class frmDBConnection
             ' becomes "C:\data\roads". A path shorter than four characters makes Remove throw,
             ' which ends in the outer handler.
             extStr = tboxRoadShapefilePath.Text.Remove(tboxRoadShapefilePath.Text.Length - 4, 4)
-            If tboxRoadShapefilePath.Text.ToLower <> g_ProjectPath & "Roads.shp" Then 'if shapefile not in directory, copyt it
+            If tboxRoadShapefilePath.Text.ToLower <> (g_ProjectPath & "Roads.shp").ToLower Then 'if shapefile not in directory, copyt it
                 ' Each part of the shapefile is copied on its own, so a missing .prj or other part
                 ' does not stop the rest.
                 Try

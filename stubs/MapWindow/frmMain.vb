@@ -631,7 +631,7 @@ Public Class frmMain
             For Each d As DrawItem In drawing
                 Dim p1 As PointF = ToPixel(d.X1, d.Y1)
                 If d.IsCircle Then
-                    Dim r As Single = CSng(d.Size / m_scale)
+                    Dim r As Single = CSng(d.Size)
                     If d.Fill Then
                         Using b As New SolidBrush(d.Color)
                             g.FillEllipse(b, p1.X - r, p1.Y - r, 2 * r, 2 * r)
@@ -690,7 +690,7 @@ Public Class frmMain
     End Function
 #End Region
 
-    ''' <summary>One line or circle of a drawing, in map coordinates.</summary>
+    ''' <summary>One line or circle of a drawing, in map coordinates (a circle's radius in pixels).</summary>
     Private Class DrawItem
         Public IsCircle, Fill As Boolean
         Public X1, Y1, X2, Y2, Size As Double
