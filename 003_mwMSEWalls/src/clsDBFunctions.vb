@@ -81,87 +81,84 @@ Public Class clsDBFunctions
     Public Shared Sub UpdateDatabase()
         Dim vconn As New OleDbConnection(g_connString)
         vconn.Open()
+
+        Dim dTable As New Data.DataTable
+        Dim daTable As OleDbDataAdapter = New OleDbDataAdapter("Select Version " &
+                                                                "from tblVersion order by Version Desc", vconn)
+
+
+        ' Any failure reading tblVersion, such as the table not existing or having no rows, leaves
+        ' this at 0. Every step then runs, starting with creating that table if it is missing.
+        Dim OpenVers As Integer = 0
+        Dim haveVersionTable As Boolean = False
         Try
+            daTable.Fill(dTable)
+            haveVersionTable = True
+            ' Rows are sorted descending, so the first row holds the highest version applied.
+            OpenVers = CInt(dTable.Rows(0).Item("Version"))
+        Catch ex As Exception
 
-            Dim dTable As New Data.DataTable
-            Dim daTable As OleDbDataAdapter = New OleDbDataAdapter("Select Version " &
-                                                                    "from tblVersion order by Version Desc", vconn)
-
-
-            ' Any failure reading tblVersion, such as the table not existing or having no rows, leaves
-            ' this at 0. Every step then runs, starting with creating that table if it is missing.
-            Dim OpenVers As Integer = 0
-            Dim haveVersionTable As Boolean = False
-            Try
-                daTable.Fill(dTable)
-                haveVersionTable = True
-                ' Rows are sorted descending, so the first row holds the highest version applied.
-                OpenVers = CInt(dTable.Rows(0).Item("Version"))
-            Catch ex As Exception
-
-            End Try
-
-            If OpenVers < 1 Then
-                Dim cmd As New OleDbCommand("", vconn)
-                cmd.CommandText = "create table tblVersion(Version Integer, Primary Key(Version))"
-                If Not haveVersionTable Then cmd.ExecuteNonQuery()
-
-                cmd.CommandText = "alter table MSEWallGeneral alter MaxHeightFt Single"
-                cmd.ExecuteNonQuery()
-
-                cmd.CommandText = "alter table MSEWallGeneral alter MaxLengthFt Single"
-                cmd.ExecuteNonQuery()
-
-                cmd.CommandText = "insert into tblVersion(Version) values(1)"
-                cmd.ExecuteNonQuery()
-                vconn.Close()
-
-                vconn.Open()
-
-            End If
-
-            If OpenVers < 2 Then
-                Dim cmd As New OleDbCommand("", vconn)
-                cmd.CommandText = "alter table MSEWallGeneral add Column NumberOfCoupons Integer"
-                cmd.ExecuteNonQuery()
-
-                ' Rows that existed before the column was added get 0 instead of null.
-                cmd.CommandText = "update MSEWallGeneral set NumberOfCoupons = 0"
-                cmd.ExecuteNonQuery()
-
-                cmd.CommandText = "insert into tblVersion(Version) values(2)"
-                cmd.ExecuteNonQuery()
-                vconn.Close()
-
-                vconn.Open()
-
-            End If
-
-            ' This step must follow step 2, since it changes the NumberOfCoupons column that step
-            ' adds.
-            If OpenVers < 3 Then
-                Dim cmd As New OleDbCommand("", vconn)
-                cmd.CommandText = "alter table MSEWallGeneral alter column NumberOfCoupons varchar(30)"
-                cmd.ExecuteNonQuery()
-
-                cmd.CommandText = "alter table MSEWallGeneral alter column MaxHeightFt varchar(30)"
-                cmd.ExecuteNonQuery()
-
-                cmd.CommandText = "alter table MSEWallGeneral alter column MaxLengthFt varchar(30)"
-                cmd.ExecuteNonQuery()
-
-                cmd.CommandText = "insert into tblVersion(Version) values(3)"
-                cmd.ExecuteNonQuery()
-                vconn.Close()
-
-                vconn.Open()
-
-            End If
-
-        Finally
-            'and make sure to close your connection when done
-            vconn.Close()
         End Try
+
+        If OpenVers < 1 Then
+            Dim cmd As New OleDbCommand("", vconn)
+            cmd.CommandText = "create table tblVersion(Version Integer, Primary Key(Version))"
+            If Not haveVersionTable Then cmd.ExecuteNonQuery()
+
+            cmd.CommandText = "alter table MSEWallGeneral alter MaxHeightFt Single"
+            cmd.ExecuteNonQuery()
+
+            cmd.CommandText = "alter table MSEWallGeneral alter MaxLengthFt Single"
+            cmd.ExecuteNonQuery()
+
+            cmd.CommandText = "insert into tblVersion(Version) values(1)"
+            cmd.ExecuteNonQuery()
+            vconn.Close()
+
+            vconn.Open()
+
+        End If
+
+        If OpenVers < 2 Then
+            Dim cmd As New OleDbCommand("", vconn)
+            cmd.CommandText = "alter table MSEWallGeneral add Column NumberOfCoupons Integer"
+            cmd.ExecuteNonQuery()
+
+            ' Rows that existed before the column was added get 0 instead of null.
+            cmd.CommandText = "update MSEWallGeneral set NumberOfCoupons = 0"
+            cmd.ExecuteNonQuery()
+
+            cmd.CommandText = "insert into tblVersion(Version) values(2)"
+            cmd.ExecuteNonQuery()
+            vconn.Close()
+
+            vconn.Open()
+
+        End If
+
+        ' This step must follow step 2, since it changes the NumberOfCoupons column that step
+        ' adds.
+        If OpenVers < 3 Then
+            Dim cmd As New OleDbCommand("", vconn)
+            cmd.CommandText = "alter table MSEWallGeneral alter column NumberOfCoupons varchar(30)"
+            cmd.ExecuteNonQuery()
+
+            cmd.CommandText = "alter table MSEWallGeneral alter column MaxHeightFt varchar(30)"
+            cmd.ExecuteNonQuery()
+
+            cmd.CommandText = "alter table MSEWallGeneral alter column MaxLengthFt varchar(30)"
+            cmd.ExecuteNonQuery()
+
+            cmd.CommandText = "insert into tblVersion(Version) values(3)"
+            cmd.ExecuteNonQuery()
+            vconn.Close()
+
+            vconn.Open()
+
+        End If
+
+        'and make sure to close your connection when done
+        vconn.Close()
 
     End Sub
 
