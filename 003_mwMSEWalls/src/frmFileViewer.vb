@@ -23,9 +23,7 @@ Public Class frmFileViewer
     End Sub
 
     Private Sub PrintToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click
-        Dim dlg As New PrintDialog
-        If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
-            Me.WebBrowser1.Print()
-        End If
+        ' The browser's own print dialog prints with the printer and settings chosen in it.
+        Me.WebBrowser1.ShowPrintDialog()
     End Sub
 End Class

@@ -21,9 +21,12 @@ Public Class frmInspectionPhotoViewer
             If photodesc <> "" Then
                 Dim PhotoID As Integer = newInspectionPhotoID()
                 Dim inFile As New IO.FileInfo(f.FileName)
+                ' A character that no file name may hold, as the slash in "N/S face", is "_" in the
+                ' file name (the backslash too); the description keeps it.
+                Dim fileDesc As String = String.Join("_", photodesc.Split(IO.Path.GetInvalidFileNameChars)).Replace("\", "_")
                 ' The stored PhotoName at 168 must stay relative to the wall folder, because 183,
                 ' 199 and 247 rebuild the full path from it.
-                IO.File.Copy(f.FileName, g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\Inspection Photos\[" & PhotoID.ToString & "]" & photodesc & inFile.Extension, True)
+                IO.File.Copy(f.FileName, g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\Inspection Photos\[" & PhotoID.ToString & "]" & fileDesc & inFile.Extension, True)
 
                 'create a new table row
                 Dim connection As New OleDb.OleDbConnection(g_connString)
@@ -31,7 +34,7 @@ Public Class frmInspectionPhotoViewer
                 Dim recset As New OleDb.OleDbCommand("", connection)
                 recset.CommandText = "Insert Into InspectionPhoto(ID,InspectionID,Description,PhotoName) Values(" & PhotoID.ToString & "," & InspectionID.ToString & ",?,?)"
                 recset.Parameters.AddWithValue("@Description", photodesc)
-                recset.Parameters.AddWithValue("@PhotoName", "Inspection Photos\[" & PhotoID.ToString & "]" & photodesc & inFile.Extension)
+                recset.Parameters.AddWithValue("@PhotoName", "Inspection Photos\[" & PhotoID.ToString & "]" & fileDesc & inFile.Extension)
                 recset.ExecuteNonQuery()
                 connection.Close()
 
@@ -116,6 +119,9 @@ Public Class frmInspectionPhotoViewer
         Dim recset As OleDb.OleDbCommand
         Dim connection As New OleDb.OleDbConnection(g_connString)
         connection.Open()
+        ' The shown photo keeps its file open; it is let go so that the file can be deleted.
+        PictureBox1.BackgroundImage?.Dispose()
+        PictureBox1.BackgroundImage = Nothing
 
         Try
             ' A missing or locked file is ignored so the database row is still deleted.

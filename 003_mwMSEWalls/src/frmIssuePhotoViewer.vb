@@ -35,7 +35,9 @@ Public Class frmIssuePhotoViewer
             'Get description from user
             Dim Description As String
             Description = InputBox("Photo Description")
-            ' The description becomes part of the file name as well as the record.
+            ' The description becomes part of the file name as well as the record; in the file
+            ' name a character that no file name may hold, as the slash in "N/S face", is "_" (the
+            ' backslash too).
             Description = Description.Replace("""", "'")
             ' Cancelling the input box also returns an empty string, so nothing is copied or
             ' inserted.
@@ -43,9 +45,10 @@ Public Class frmIssuePhotoViewer
                 Dim newID As Integer = newIssuePhotoID()
 
                 Dim Extension As New System.IO.FileInfo(OFD.FileName)
+                Dim FileDescription As String = String.Join("_", Description.Split(IO.Path.GetInvalidFileNameChars)).Replace("\", "_")
                 ' The "(ID)" prefix keeps names unique when descriptions repeat: ID 7, "Crack" and
                 ' ".jpg" give "(7)Crack.jpg". This text must match the PhotoName saved below.
-                System.IO.File.Copy(OFD.FileName, g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\Inspection Photos\" & "(" & newID.ToString & ")" & Description & Extension.Extension, True)
+                System.IO.File.Copy(OFD.FileName, g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\Inspection Photos\" & "(" & newID.ToString & ")" & FileDescription & Extension.Extension, True)
 
                 ' insert a record 
                 Dim connection As New OleDb.OleDbConnection(g_connString)
@@ -57,7 +60,7 @@ Public Class frmIssuePhotoViewer
                 ' A null FieldName is stored as an empty string, and loadimages queries it the
                 ' same way, so the two must match.
                 cmd.Parameters.AddWithValue("@FieldName", If(FieldName, ""))
-                cmd.Parameters.AddWithValue("@PhotoName", "\Inspection Photos\" & "(" & newID.ToString & ")" & Description & Extension.Extension)
+                cmd.Parameters.AddWithValue("@PhotoName", "\Inspection Photos\" & "(" & newID.ToString & ")" & FileDescription & Extension.Extension)
                 cmd.Parameters.AddWithValue("@Description", Description)
                 cmd.ExecuteNonQuery()
 
@@ -131,6 +134,9 @@ Public Class frmIssuePhotoViewer
     Private Sub cmdDeletePhoto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeletePhoto.Click
         Dim connection As New OleDb.OleDbConnection(g_connString)
         connection.Open()
+        ' The shown photo keeps its file open; it is let go so that the file can be deleted.
+        PictureBox1.BackgroundImage?.Dispose()
+        PictureBox1.BackgroundImage = Nothing
         Try
 
             Try

@@ -383,12 +383,13 @@ Partial Public Class frmMSEWallInspection
                 ' so two files with the same description do not collide.
                 fileID = newInspectionFileID()
                 Dim fi As New FileInfo(dlg.FileName)
+                Dim fileDesc As String = String.Join("_", description.Split(Path.GetInvalidFileNameChars)).Replace("\", "_")
                 ' Example: fileID 12, description "Crack survey" and a .pdf source give "(12)Crack
                 ' survey.pdf" in Wall Data\<wall number>\Inspection Files under g_ProjectPath.
                 ' g_ProjectPath must end with a path separator. An existing file of that name is
-                ' overwritten. Characters that are invalid in file names make the copy throw
-                ' before any record is written.
-                File.Copy(dlg.FileName, g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\Inspection Files\(" & fileID.ToString & ")" & description & fi.Extension, True)
+                ' overwritten. A character that no file name may hold, as the slash in "N/S face",
+                ' is "_" in the file name (the backslash too); the description keeps it.
+                File.Copy(dlg.FileName, g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\Inspection Files\(" & fileID.ToString & ")" & fileDesc & fi.Extension, True)
                 ' The file is copied before the record is inserted. If the insert fails, the copy
                 ' stays in the folder with no record.
                 Dim conn As New System.Data.OleDb.OleDbConnection(g_connString)
@@ -403,7 +404,7 @@ Partial Public Class frmMSEWallInspection
                 oleCmd.Parameters.AddWithValue("@Description", description)
                 ' The stored path is relative to the wall's folder and must match the name used
                 ' for the copy above.
-                oleCmd.Parameters.AddWithValue("@FileName", "Inspection Files\(" & fileID.ToString & ")" & description & fi.Extension)
+                oleCmd.Parameters.AddWithValue("@FileName", "Inspection Files\(" & fileID.ToString & ")" & fileDesc & fi.Extension)
                 oleCmd.ExecuteNonQuery()
                 conn.Close()
                 ' Reloads the file list so the new entry shows.

@@ -87,8 +87,16 @@ Partial Public Class frmMSEWallInspection
     Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
         Try
             ' SelectedItem is late-bound. With nothing selected this throws, and the Catch turns
-            ' the double-click into a no-op.
-            Dim frm = New frmFileViewer(sender.SelectedItem.DisplayItem, g_ProjectPath + "Wall Data\" + WallNumber(WallID) + "\" + sender.SelectedItem.HiddenItem("FileName"))
+            ' the double-click into a no-op. A large-project file is found as cmdExport finds it.
+            Dim filePath As String = g_ProjectPath + "Wall Data\" + WallNumber(WallID) + "\" + sender.SelectedItem.HiddenItem("FileName")
+            If sender.SelectedItem.HiddenItem("IsLargeProject") Then
+                Dim dt As New DataTable
+                Dim da As New OleDbDataAdapter("select FileName from LargeProjectFiles where ID = ?", g_connString)
+                da.SelectCommand.Parameters.AddWithValue("ID", sender.SelectedItem.HiddenItem("LargeProjectID"))
+                da.Fill(dt)
+                filePath = g_ProjectPath + "Large Project Data\" + dt.Rows(0)("FileName")
+            End If
+            Dim frm = New frmFileViewer(sender.SelectedItem.DisplayItem, filePath)
             frm.Show()
         Catch ex As Exception
 
@@ -136,7 +144,8 @@ Partial Public Class frmMSEWallInspection
     ''' <summary>
     ''' Loads the header fields, then each tab. Each group is in its own Try, so the first failure
     ''' skips the rest of that group only. For example, Tab3Load throwing leaves Tab4 to Tab8
-    ''' unloaded, and a DBNull InspectorNames leaves Observations unloaded.
+    ''' unloaded, and a DBNull InspectorNames leaves Observations unloaded. A failure is told and
+    ''' turns Save off, since saving would write the fields left blank over the stored ones.
     ''' </summary>
     Private Sub LoadTabs()
         Dim conn As New OleDbConnection(g_connString)
@@ -154,7 +163,8 @@ Partial Public Class frmMSEWallInspection
             MonthCalendar1.SelectionEnd = MonthCalendar1.SelectionStart
 
         Catch ex As Exception
-
+            cmdSave.Enabled = False
+            MsgBox("This inspection could not be loaded completely and cannot be saved: " + ex.Message)
         End Try
 
         Try
@@ -168,7 +178,8 @@ Partial Public Class frmMSEWallInspection
             Tab8Load()
 
         Catch ex As Exception
-
+            cmdSave.Enabled = False
+            MsgBox("This inspection could not be loaded completely and cannot be saved: " + ex.Message)
         End Try
     End Sub
 

@@ -82,16 +82,16 @@ Public Class frmSelectByAttribute
                 If Compound = CompoundConditionTypes.AtomicClause Then
                     Dim searchstring As String
                     ' Cell and value are compared as strings. The ordering operators therefore
-                    ' compare text, not numbers: "10" < "9" is True.
+                    ' compare text, not numbers: "10" < "9" is True. An empty (null) cell is "".
                     Value = CStr(Value)
                     Select Case Field
                         Case 1
-                            searchstring = RDbackup.Rows(index).Item(ColumnName)
+                            searchstring = If(RDbackup.Rows(index).IsNull(ColumnName), "", RDbackup.Rows(index).Item(ColumnName))
                     End Select
                     Select Case [Operator]
                         Case ConditionOperators.LikePattern
-                            ' Both sides are lowered, so Equals and LIKE ignore case. For example,
-                            ' "abc" matches the pattern "A*".
+                            ' Both sides are lowered, so Equals, NotEqual and LIKE ignore
+                            ' case. For example, "abc" matches the pattern "A*".
                             Return searchstring.ToLower Like CStr(Value).ToLower
                         Case ConditionOperators.Equals
                             If CStr(Value).ToLower = searchstring.ToLower Then
@@ -124,7 +124,7 @@ Public Class frmSelectByAttribute
                                 Return False
                             End If
                         Case ConditionOperators.NotEqual
-                            If searchstring <> Value Then
+                            If searchstring.ToLower <> CStr(Value).ToLower Then
                                 Return True
                             Else
                                 Return False

@@ -189,6 +189,27 @@ Public Class FindAndMergeTests
         Host.Close()
     End Sub
 
+    <Fact> Sub SelectWallsByAttributeOfAColumnWithAnEmptyCell()
+        NewWallsProject("Find")
+        ThreeWalls()
+        Execute(g_dbName, "update MSEWallGeneral set MaxHeightFt = NULL where WallNumber = 'W1'")
+        Execute(g_dbName, "update MSEWallGeneral set MaxHeightFt = '12' where WallNumber = 'W2'")
+        Dim count As String = Nothing
+        AnswerForm("frmSelectByAttribute",
+                   Sub(form)
+                       Dim f = CType(form, frmSelectByAttribute)
+                       AddCondition(f, " Max Height Ft", "12", False)
+                       f.cmdSelect.PerformClick()
+                       count = f.lblSelected.Text
+                       f.cmdDone.PerformClick()
+                   End Sub)
+        Host.ClickMenu("SelectWallByAttribute")
+        Assert.Equal("Ramps that meet attribute Criteria: 1", count)
+        Dim list = Application.OpenForms.OfType(Of frmSelectWall)().Single()
+        Assert.Equal({"[W2] SR-201 10.73"}, list.ListBox1.Items.Cast(Of Object).Select(Function(i) i.ToString))
+        Host.Close()
+    End Sub
+
     <Fact> Sub SelectByAttributeWithoutWallsOpensNothing()
         NewWallsProject("Find")
         ' Should the dialog open, it is closed and noted; the answer is dropped after the click.

@@ -98,6 +98,20 @@ Public Class InspectionTests
         Assert.Equal(saved, shown)
     End Sub
 
+    <Fact> Sub InspectionThatDoesNotLoadFullyIsNotSavedOverTheStoredValues()
+        NewWall()
+        Inspection(True, Sub(f)
+                         End Sub)
+        ' A null Notes on the second tab stops the load there; the last tab holds a note.
+        Execute(Db(), "update MSEWallJointsInspection set Notes = NULL")
+        Execute(Db(), "update MiscInspection set Notes = 'kept'")
+        MsgBoxTexts.Clear()
+        AnswerMsgBox()
+        Inspection(False, Sub(f) Click(f, "cmdSave"))
+        Assert.Equal({"kept"}, Column("select Notes from MiscInspection"))
+        Assert.StartsWith("This inspection could not be loaded completely", MsgBoxTexts.Single())
+    End Sub
+
     <Fact> Sub IssuePhotosAddShowEditExportDeleteAndCount()
         NewWall()
         Dim src = SourceFile("p.bmp")
@@ -125,6 +139,27 @@ Public Class InspectionTests
         Assert.Equal({photos & "(2)Crack B.bmp"}, Directory.GetFiles(photos))
         Assert.Equal(File.ReadAllBytes(src), File.ReadAllBytes(exported))
         Assert.Equal("There are 1 Photos of This Issue", count)
+    End Sub
+
+    <Fact> Sub PhotoDescriptionsWithASlashAreKeptAndTheFilesNamedWithout()
+        NewWall()
+        Dim src = SourceFile("p.bmp")
+        Inspection(True, Sub(f)
+                             AnswerForm("frmIssuePhotoViewer", Sub(v)
+                                                                   Attach(v, "cmdAddPhoto", src, "N/S face")
+                                                                   v.Close()
+                                                               End Sub)
+                             Click(f, "Button3")
+                             AnswerForm("frmInspectionPhotoViewer", Sub(v)
+                                                                        Attach(v, "cmdAddPhoto", src, "N/S face")
+                                                                        v.Close()
+                                                                    End Sub)
+                             Click(f, "cmdGeneralPhotos")
+                         End Sub)
+        Assert.Equal({"\Inspection Photos\(1)N_S face.bmp", "N/S face"}, Query(Db(), "select PhotoName, Description from IssuePhoto").Rows(0).ItemArray)
+        Assert.Equal({"Inspection Photos\[1]N_S face.bmp", "N/S face"}, Query(Db(), "select PhotoName, Description from InspectionPhoto").Rows(0).ItemArray)
+        Dim photos = Proj & "Wall Data/W-1/Inspection Photos/"
+        Assert.Equal({photos & "(1)N_S face.bmp", photos & "[1]N_S face.bmp"}, Directory.GetFiles(photos).OrderBy(Function(n) n))
     End Sub
 
     <Fact> Sub GeneralPhotosAddShowEditExportDelete()
