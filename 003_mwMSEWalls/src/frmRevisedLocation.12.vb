@@ -297,13 +297,13 @@ Partial Public Class frmRevisedLocation
         pt2 = sf.Shape(index).Point(0)
         Dim d1Total As Double
         Dim d2Total As Double
-        ' d2Total becomes the full polyline length. d1Total adds only the lengths of edges that
-        ' end at a vertex closer to the typed point than any earlier vertex.
+        ' d2Total becomes the full polyline length. d1Total is the length up to the vertex closest
+        ' to the typed point.
         For a As Integer = 1 To sf.Shape(index).numPoints - 1
             Dim d1 As Double = PointToPointDistance(pt1, sf.Shape(index).Point(a))
             d2Total += PointToPointDistance(pt2, sf.Shape(index).Point(a))
             If (d1 < d2) Then
-                d1Total += PointToPointDistance(pt2, sf.Shape(index).Point(a))
+                d1Total = d2Total
                 d2 = d1
                 closestPoint = a
             End If

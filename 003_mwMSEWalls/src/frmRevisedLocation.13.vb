@@ -179,13 +179,13 @@ Partial Public Class frmRevisedLocation
                 Dim dStart2 As Double
                 Dim dEnd As Double
                 Dim i As Integer
-                ' dStart2 grows only on steps that find a new nearest vertex. dEnd is the full
-                ' line length.
+                ' dStart2 is the line length up to the nearest vertex. dEnd is the full line
+                ' length.
                 For i = 1 To sf.Shape(index).numPoints - 1
                     d = PointToPointDistance(pcl, sf.Shape(index).Point(i))
                     dEnd += PointToPointDistance(pclClosest, sf.Shape(index).Point(i))
                     If d < dMin Then
-                        dStart2 += PointToPointDistance(pclClosest, sf.Shape(index).Point(i))
+                        dStart2 = dEnd
                         dMin = d
                         dMinIndex = i
                     End If

@@ -114,10 +114,11 @@ Partial Public Class frmRevisedLocation
 
         ' cd1 is shared across calls and only ever lowered, so it must be reset before a new
         ' search. The first segment is always checked for the perpendicular, even off screen,
-        ' which needs a shape with at least two vertices.
+        ' which needs a shape with at least two vertices; a foot off the segment gives vertex 0.
         If d < cd1 Then
             cd1 = d
             Point1Perp = makePerpPoint(s1.point(1), s1.point(0), asdf)
+            If Not RectHolds(s1.point(0), s1.point(1), Point1Perp) Then Point1Perp = s1.point(0)
             p1A = 0
             p1B = 1
         End If
@@ -131,10 +132,11 @@ Partial Public Class frmRevisedLocation
                 'on screen
                 pp2 = makePerpPoint(pp, priorPoint, asdf)
                 ' The foot of the perpendicular counts only if it lies within the segment's
-                ' bounding box. Otherwise the distance to the vertex pp is used.
+                ' bounding box. Otherwise the vertex pp is used.
                 If RectHolds(priorPoint, pp, pp2) Then
                     d2 = PointToPointDistance(asdf, pp2)
                 Else
+                    pp2 = pp
                     d2 = PointToPointDistance(asdf, pp)
                 End If
 

@@ -168,13 +168,13 @@ Partial Public Class frmRevisedLocation
 
         minIndex = 0
         P1 = roadLSS.point(0)
-        ' distSum becomes the total length of the polyline. distSofar adds a piece only when its
-        ' end vertex is nearer the point than any vertex before it.
+        ' distSum becomes the total length of the polyline. distSofar is the length up to the
+        ' vertex nearest the point.
         For i = 1 To roadLSS.NumPoints - 1
             pointDist = PointToPointDistance(P2, roadLSS.point(i))
             distSum = distSum + PointToPointDistance(P1, roadLSS.point(i))
             If pointDist < len Then
-                distSofar = distSofar + PointToPointDistance(P1, roadLSS.point(i))
+                distSofar = distSum
                 len = pointDist
                 minIndex = i
             End If

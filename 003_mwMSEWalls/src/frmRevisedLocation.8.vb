@@ -186,7 +186,7 @@ Partial Public Class frmRevisedLocation
                     distanceSegment = distanceSegment + (PointToPointDistance(pointY, sf.Shape(index).Point(shpNode)))
                     If toPointDistance < distanceToSegment Then
                         'found new closer node
-                        partialDistance = partialDistance + PointToPointDistance(pointY, sf.Shape(index).Point(shpNode))
+                        partialDistance = distanceSegment
                         distanceToSegment = toPointDistance
                         closestNode = shpNode
                     End If

@@ -14,6 +14,16 @@ Public Class LocationTests
         gettingPoint = False : frmRLGettingPoint = Nothing : g_FrmGettingGPSInfo = Nothing : g_FrmCheckingForGPS = Nothing
         Host = NewHost()
         Dim dir = TempDir()
+        NewProject(Host, EditedRoads(dir, edit), dir, "Loc")
+        Host.ClickMenu("AddWall")
+        Wall = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Name = "frmMSEWall")
+        Click(Wall, "cmdLocation")
+        Loc = g_MainLocation
+        If loads Then WaitLoaded(Loc)
+    End Sub
+
+    ''' <summary>Support.MakeRoads in dir, then changed by edit, if given.</summary>
+    Private Shared Function EditedRoads(ByVal dir As String, ByVal edit As Action(Of MapWinGIS.Shapefile)) As String
         Dim roads = MakeRoads(dir)
         If edit IsNot Nothing Then
             Dim sf As New MapWinGIS.Shapefile
@@ -23,13 +33,8 @@ Public Class LocationTests
             sf.StopEditingShapes(True, True)
             sf.Close()
         End If
-        NewProject(Host, roads, dir, "Loc")
-        Host.ClickMenu("AddWall")
-        Wall = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Name = "frmMSEWall")
-        Click(Wall, "cmdLocation")
-        Loc = g_MainLocation
-        If loads Then WaitLoaded(Loc)
-    End Sub
+        Return roads
+    End Function
 
     ''' <summary>Waits until the picker's loader thread has read the roads and enabled the form.</summary>
     Private Shared Sub WaitLoaded(ByVal l As frmRevisedLocation)
@@ -175,6 +180,61 @@ Public Class LocationTests
         Host.Close()
     End Sub
 
+    ''' <summary>No end milepost field for the project (g_EndMileField names none of the roads');
+    ''' SR-201's west half bent through (423200, 4506000),
+    ''' (423300, 4505800), (423400, 4506000), and I-15's north half, without mileposts, through
+    ''' (424000, 4506300), (423800, 4506400), (424000, 4506500). Going along either, the distance to
+    ''' the point 40 m off its third added vertex falls, rises, then falls to its least there, after
+    ''' 200 or 300 m plus twice 223.61 m of the road's 1247.21 m.</summary>
+    Private Shared Sub BendRoads(ByVal sf As MapWinGIS.Shapefile)
+        Dim xy As Double()() = {New Double() {423200, 4506000, 423300, 4505800, 423400, 4506000},
+                                New Double() {424000, 4506300, 423800, 4506400, 424000, 4506500}}
+        For s As Integer = 0 To 1
+            For i As Integer = 0 To 2
+                sf.Shape(3 * s).InsertPoint(New MapWinGIS.Point With {.x = xy(s)(2 * i), .y = xy(s)(2 * i + 1)}, i + 1)
+            Next
+        Next
+        sf.EditCellValue(7, 3, 0)
+        sf.EditCellValue(8, 3, 0)
+        g_EndMileField = "EndMP"
+    End Sub
+
+    <Fact> Sub AddressFromPointOnBentRoad()
+        OpenPicker(AddressOf BendRoads)
+        TypeXY(424040, 4506500)
+        Loc.Button2.PerformClick()
+        ' 101 + CInt(97 * 747.21 / 1247.21): by the address search (the wall form has its result)
+        ' and again by the milepost search, as the road has no mileposts.
+        Assert.Equal("159 North", Ctl(Of TextBox)(Wall, "txtAddress").Text)
+        AssertRoad("I-15", 0, "159 North")
+        Host.Close()
+    End Sub
+
+    <Fact> Sub BatchUpdateAddressOnBentRoads()
+        Dim proj = UpdateAllWalls(AddressOf BendRoads, {423400, 4506040}, {424040, 4506500})
+        ' SR-201 (milepost 10 on): 100 + CInt(99 * 647.21 / 1247.21) by the address search; I-15
+        ' (no mileposts): 101 + CInt(97 * 747.21 / 1247.21) by the milepost search.
+        Dim rows = Query(proj & "MSEDB.mdb", "select StateRoute, Address from MSEWallGeneral order by ID")
+        Assert.Equal({"SR-201", "151 West"}, rows.Rows(0).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Assert.Equal({"I-15", "159 North"}, rows.Rows(1).ItemArray.Select(Function(v) v.ToString()).ToArray())
+        Host.Close()
+    End Sub
+
+    <Fact> Sub DistanceAlongRouteFromPointPastRoadEnds()
+        OpenPicker()
+        ' Past SR-201's east end the road's nearest point is that end: 700 m west of (425000, 4506000);
+        ' before its west end, 700 m east of (423000, 4506000).
+        For Each c In {("West", 425030.0, 424300.0), ("East", 422970.0, 423700.0)}
+            Loc.Direction.Text = c.Item1
+            Loc.Distance.Text = "700"
+            Loc.SelectPoint.PerformClick()
+            TypeXY(c.Item2, 4506020)
+            Loc.SelectPoint.PerformClick()
+            AssertXY(c.Item3, 4506000)
+        Next
+        Host.Close()
+    End Sub
+
     <Fact> Sub CrossStreetInAddressBoxLocatesCrossing()
         ' The east half of SR-201 and the north half of I-15 get their far end as a first vertex
         ' too, so the crossing is the odd-indexed vertex 1 of every piece.
@@ -304,13 +364,17 @@ Public Class LocationTests
         Host.Close()
     End Sub
 
-    <Fact> Sub BatchUpdateRewritesEveryWall()
+    ''' <summary>A project (roads changed by edit, if given) with walls W-1, W-2 ... at the given
+    ''' (x, y), opened in a new host and run through the batch update (menu UpdateLocations) to the
+    ''' end. Returns the project folder.</summary>
+    Private Function UpdateAllWalls(ByVal edit As Action(Of MapWinGIS.Shapefile), ParamArray walls As Double()()) As String
         gettingPoint = False : frmRLGettingPoint = Nothing : g_FrmCheckingForGPS = Nothing
         Host = NewHost()
         Dim dir = TempDir()
-        Dim proj = NewProject(Host, MakeRoads(dir), dir, "Batch")
-        AddWall(proj, 1, "W-1", 3, 424020, 4506700)
-        AddWall(proj, 2, "W-2", 3, 423300, 4506040)
+        Dim proj = NewProject(Host, EditedRoads(dir, edit), dir, "Batch")
+        For i As Integer = 1 To walls.Length
+            AddWall(proj, i, "W-" & i, 3, walls(i - 1)(0), walls(i - 1)(1))
+        Next
         Host.Close()
         Host = NewHost()
         AnswerFileDialog(proj & "Batch.mwprj")
@@ -325,6 +389,11 @@ Public Class LocationTests
                                               End Sub)
         Host.ClickMenu("UpdateLocations")
         Assert.Equal("100% Updated", progress)
+        Return proj
+    End Function
+
+    <Fact> Sub BatchUpdateRewritesEveryWall()
+        Dim proj = UpdateAllWalls(Nothing, {424020, 4506700}, {423300, 4506040})
         Dim rows = Query(proj & "MSEDB.mdb", "select StateRoute, Address, GPSCoordinatesWest, GPSCoordinatesNorth, MilePost from MSEWallGeneral order by ID")
         Assert.Equal({"I-15", "198 North", "424020", "4506700"}, rows.Rows(0).ItemArray.Take(4).Select(Function(v) v.ToString()).ToArray())
         Assert.Equal(301.241499156964, CDbl(rows.Rows(0)("MilePost")), 9)
