@@ -314,6 +314,8 @@ Partial Public Class frmRevisedLocation
             ' see if we are on left or right
             If (seg.LFromAddress = seg.LToAddress) Then
                 '  this is obviously a one address segment and we are done
+                WhichOneDidWeDo = "None"
+                routeNameText.Text = seg.Name
             Else
                 ' prc is the fraction of the segment used to interpolate. For example, with two
                 ' 100-unit edges where only the middle vertex is nearest, 100 / 200 = 0.5. If

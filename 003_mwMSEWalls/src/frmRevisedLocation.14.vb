@@ -29,36 +29,36 @@ Partial Public Class frmRevisedLocation
         intercept1 = A1.y - (m1 * A1.x)
         intercept2 = B1.y - (m2 * B1.x)
 
-        ' Equal slopes (parallel or identical lines) have no single crossing, so the call throws.
-        If m1 = m2 Then Throw New Exception("nope1")
+        ' Equal slopes (parallel or identical lines, two vertical ones too) have no single crossing,
+        ' so the call throws.
+        If m1 = m2 AndAlso (A2.x = A1.x) = (B2.x = B1.x) Then Throw New Exception("nope1")
 
         ' Example: m1 = 1 with intercept 0, and m2 = -1 with intercept 2, gives x = -(2 - 0) / (-1
         ' - 1) = 1 and y = 1.
         asdf.x = -(intercept2 - intercept1) / (-m1 + m2)
         asdf.y = (m1 * asdf.x) + intercept1
+        ' A vertical segment meets the other segment's line at its own x.
+        If A2.x = A1.x Then asdf.x = A1.x : asdf.y = (m2 * asdf.x) + intercept2
+        If B2.x = B1.x Then asdf.x = B1.x : asdf.y = (m1 * asdf.x) + intercept1
 
         greaty = A1.y
         If A2.y > greaty Then greaty = A2.y
-        If B1.y > greaty Then greaty = B1.y
-        If B2.y > greaty Then greaty = B2.y
+        If Math.Max(B1.y, B2.y) < greaty Then greaty = Math.Max(B1.y, B2.y)
 
         lessy = A1.y
         If A2.y < lessy Then lessy = A2.y
-        If B1.y < lessy Then lessy = B1.y
-        If B2.y < lessy Then lessy = B2.y
+        If Math.Min(B1.y, B2.y) > lessy Then lessy = Math.Min(B1.y, B2.y)
 
         greatx = A1.x
         If A2.x > greatx Then greatx = A2.x
-        If B1.x > greatx Then greatx = B1.x
-        If B2.x > greatx Then greatx = B2.x
+        If Math.Max(B1.x, B2.x) < greatx Then greatx = Math.Max(B1.x, B2.x)
 
         lessx = A1.x
         If A2.x < lessx Then lessx = A2.x
-        If B1.x < lessx Then lessx = B1.x
-        If B2.x < lessx Then lessx = B2.x
+        If Math.Min(B1.x, B2.x) > lessx Then lessx = Math.Min(B1.x, B2.x)
 
-        ' The crossing only has to fall inside the box spanning all four endpoints, with edges
-        ' included. Otherwise the call throws.
+        ' The crossing has to fall inside the box both segments' boxes share, with edges
+        ' included, so on both segments. Otherwise the call throws.
         If asdf.x <= greatx AndAlso asdf.x >= lessx AndAlso asdf.y >= lessy AndAlso asdf.y <= greaty Then Return asdf Else Throw New Exception("nope2")
 
     End Function
