@@ -38,6 +38,8 @@ Public Class GPSinfo
 
     Private Sub Route(ByVal Sentence As String)
 
+        ' The checksum after "*" belongs to no field, so it is cut off first.
+        Sentence = Split(Sentence, "*")(0)
         ' The first field includes the "$" and the sentence type. Unknown types fall through
         ' and are ignored.
         Dim Bits As String() = Split(Sentence, ",")
@@ -67,25 +69,28 @@ Public Class GPSinfo
             Dim Bits As String() = Split(Sentence, ",")
 
 
-            ' The time field needs at least ten characters, such as "123519.000". A shorter
-            ' one throws here, and the position fields after it in this Try are then left
-            ' unchanged.
-            GPSTime = CDate(Bits(1).Substring(0, 2) & ":" & Bits(1).Substring(2, 2) & ":" & Bits(1).Substring(4, 6))
+            ' The time field is hhmmss, with or without decimals, such as "123519" or
+            ' "123519.000". One without the seconds throws here, and the position fields after
+            ' it in this Try are then left unchanged.
+            GPSTime = CDate(Bits(1).Substring(0, 2) & ":" & Bits(1).Substring(2, 2) & ":" & Bits(1).Substring(4))
 
 
-            ' Degrees are the first two characters and minutes the next seven, so the field
-            ' needs at least nine characters. For example, "4807.0380" gives 48 + 7.038/60,
-            ' which is 48.1173 after rounding to four decimal places by CInt.
-            GGALatitude = CStr(CDbl(Bits(2).Substring(0, 2)) + CInt(10000 * (CDbl(Bits(2).Substring(2, 7)) / 60)) / 10000)
+            ' Degrees are the first two characters and minutes the rest, with any number of
+            ' decimals. For example, "4807.038" gives 48 + 7.038/60, which is 48.1173 after
+            ' rounding to four decimal places by CInt. The sign is set before the value is
+            ' stored, so a caller on another thread never reads it unsigned.
+            Dim Degrees As String = CStr(CDbl(Bits(2).Substring(0, 2)) + CInt(10000 * (CDbl(Bits(2).Substring(2)) / 60)) / 10000)
             If Bits(3) = "S" Then
-                GGALatitude = CStr(CDbl(GGALatitude) * -1)
+                Degrees = CStr(CDbl(Degrees) * -1)
             End If
-            ' Longitude uses three degree digits, so the field needs ten characters. For
-            ' example, "01131.0000" gives 11 + 31/60, which is 11.5167.
-            GGALongitude = CStr(CDbl(Bits(4).Substring(0, 3)) + CInt(10000 * (CDbl(Bits(4).Substring(3, 7)) / 60)) / 10000)
+            GGALatitude = Degrees
+            ' Longitude uses three degree digits. For example, "01131.000" gives 11 + 31/60,
+            ' which is 11.5167.
+            Degrees = CStr(CDbl(Bits(4).Substring(0, 3)) + CInt(10000 * (CDbl(Bits(4).Substring(3)) / 60)) / 10000)
             If Bits(5) = "W" Then
-                GGALongitude = CStr(CDbl(GGALongitude) * -1)
+                Degrees = CStr(CDbl(Degrees) * -1)
             End If
+            GGALongitude = Degrees
 
 
             GGASatellitesUsed = CInt(Bits(7))
@@ -263,15 +268,15 @@ Public Class GPSinfo
         ' get a list of serial port names.
         Dim sPorts As String() = System.IO.Ports.SerialPort.GetPortNames
         Dim i As Integer ' used to count the the number of times we read the serial port
-        Dim j As Integer
+        Dim j As Integer ' counts the ports that gave no sentence
         Dim GoodReceive As Boolean
         Dim ValidSentence As Boolean
         If GPSSerial.IsOpen Then GPSSerial.Close()
         ' NMEA sentences end with CR LF, and ReadLine splits on this.
         GPSSerial.NewLine = vbCrLf
-        ' A short timeout keeps each probe read on a silent port from blocking the scan for
-        ' long.
-        GPSSerial.ReadTimeout = 200
+        ' The timeout outlasts the pause between a receiver's once-a-second bursts, so a probe
+        ' read that starts in the pause still gets a line; a silent port costs this long.
+        GPSSerial.ReadTimeout = 2000
 
         For Each sGPS As String In sPorts ' loop through one at a time
             GoodReceive = False
@@ -324,6 +329,7 @@ Public Class GPSinfo
             If GoodReceive And ValidSentence Then
                 Exit For ' we are finished; this is the right port
             Else
+                j = j + 1
                 Try
                     GPSSerial.Close()
                 Catch nexs As Exception
@@ -331,7 +337,7 @@ Public Class GPSinfo
 
             End If
         Next
-        If j = 11 Then
+        If j = sPorts.Length Then
             Throw New Exception("No Device Found")
             'no GPS unit here
 
