@@ -82,7 +82,7 @@ Public Class CompassControl
     End Sub
 
     Private Sub CompassControl_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Dim g As Graphics = Me.CreateGraphics
+        Dim g As Graphics = e.Graphics
         If DrawRange Then
             For i As Single = -45 To 45 Step 0.5
                 ' Draws 181 rays, one every half degree up to 45 either side of the needle, each

@@ -53,6 +53,7 @@ Public Class frmPhotoConn
             '* Get and save the Road Shapefile if it's on the map, otherwise, load it
             '***********************************************************************************
             inum = 0
+            g_roadsLH = Nothing
 
             For i = 0 To g_mapwin.Layers.NumLayers - 1
                 ' Layer handles can have gaps, so inum skips invalid handles while i only counts
@@ -64,8 +65,7 @@ Public Class frmPhotoConn
                 inum = inum + 1
             Next i
 
-            ' The layer is added only when no handle is held, from this scan or from an earlier
-            ' pick.
+            ' The layer is added only when this scan found no loaded layer with the path.
             If g_roadsLH Is Nothing Then
                 g_mapwin.Layers.Add(TBoxRoadShapeFilePath.Text)
                 g_mapwin.Project.Modified = True
@@ -108,6 +108,7 @@ Public Class frmPhotoConn
             g_connString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & ofdDataBase.FileName
             txtDBName.Text = ofdDataBase.FileName
         End If
+        ofdDataBase.Dispose()
     End Sub
 
 End Class

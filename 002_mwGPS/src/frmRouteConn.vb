@@ -56,6 +56,7 @@ Public Class frmRouteConn
             Dim lyrCnt As Integer
             lyrCnt = 0
             Dim lyr As Integer = 0
+            g_roadsLH = Nothing
             ' Layer handles need not be contiguous, so the While skips invalid ones. With handles
             ' 0, 2 and 3 and NumLayers 3, the loop visits 0, 2, 3.
             For lyr = 0 To g_mapwin.Layers.NumLayers - 1
@@ -69,7 +70,7 @@ Public Class frmRouteConn
                 End If
                 lyrCnt = lyrCnt + 1
             Next
-            ' The typed path is added as a new layer only when no handle has been recorded.
+            ' The typed path is added as a new layer only when no loaded layer has it.
             If (g_roadsLH Is Nothing) Then
                 g_mapwin.Layers.Add(TBoxRoadShapeFilePath.Text)
                 g_mapwin.Project.Modified = True

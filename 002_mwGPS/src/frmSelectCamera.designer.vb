@@ -47,6 +47,7 @@ Partial Class frmSelectCamera
         'cmdOK
         '
         Me.cmdOK.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.cmdOK.Enabled = False
         Me.cmdOK.Location = New System.Drawing.Point(-1, 187)
         Me.cmdOK.Name = "cmdOK"
         Me.cmdOK.Size = New System.Drawing.Size(140, 46)

@@ -7,7 +7,7 @@ Public Class frmSelectCamera
     Public ret As ArrayList
     Public DeviceID As Integer = 0
     ''' <summary>
-    ''' Capture window handle, destroyed when the form closes.
+    ''' Capture window handle, destroyed when another driver is picked or the form closes.
     ''' </summary>
     Public Hwnd As Integer
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
@@ -52,6 +52,7 @@ Public Class frmSelectCamera
         ' The list position equals the driver index because drivers are added in probe order with
         ' no gaps.
         DeviceID = ListBox1.SelectedIndex
+        DestroyWindow(Hwnd)
         Hwnd = capCreateCaptureWindowA(DeviceID, WS_CHILD Or WS_VISIBLE, 0, 0, 1024, 768, PictureBox1.Handle.ToInt32, 0)
         SendMessage(Hwnd, WM_CAP_DRIVER_CONNECT, DeviceID, 0)
         SendMessage(Hwnd, WM_CAP_SET_SCALE, True, 0)

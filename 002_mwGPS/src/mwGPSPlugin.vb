@@ -105,7 +105,14 @@ Public Class mwGPSPlugin
 
     Private Sub StartGPS()
         m_GPS = New GPSinfo.GPSinfo
-        m_GPS.AquireGPS()
+        Try
+            m_GPS.AquireGPS()
+        Catch ex As Exception
+            ' No port gave a sentence: the GPS stays off.
+            m_GPS = Nothing
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "mwGPS")
+            Return
+        End Try
         m_Draw = New DrawLayer
         m_Compass = New CompassControl
         m_Compass.Dock = DockStyle.Fill

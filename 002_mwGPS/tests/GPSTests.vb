@@ -20,6 +20,7 @@ $GPRMC,123519.000,A,4807.0380,N,01131.0000,E,10.0,84.4,230394,003.1,W*71
         RunUntil(Function() False, 2.5)
         Dim compass = Application.OpenForms.Cast(Of Form).SelectMany(Function(f) f.Controls.OfType(Of mwGPS.CompassControl)).Single()
         Assert.Equal(264.4, compass.NeedleDegrees, 6)
+        Assert.True(IsRed(compass))
         Assert.True(IsRed(host, x, y))
         host.ClickMenu("mwGPSStop")
         Assert.True(compass.IsDisposed)
@@ -59,6 +60,18 @@ $GPRMC,123519.000,V,,,,,,,230394,,*2B
         host.ClickMenu("mwGPSStop")
     End Sub
 
+    <Fact>
+    Public Sub StartGPS_NoReceiverSaysSoAndStaysOff()
+        If Not WithReceiver("no sentence here
+") Then Return
+        Dim p As mwGPS.mwGPSPlugin = Nothing, host = NewProjectHost(p)
+        AnswerMsgBox()
+        host.ClickMenu("mwGPSStart")
+        Assert.Equal("No Device Found", MsgBoxTexts.Last())
+        Assert.Empty(Application.OpenForms.Cast(Of Form).Where(Function(f) f.Text = "GPS"))
+        host.ClickMenu("mwGPSStop")
+    End Sub
+
     Private Function NewProjectHost(ByRef p As mwGPS.mwGPSPlugin) As MapWindow.frmMain
         Dim host = NewHost(p)
         Dim prj = Path.Combine(TempDir(), "gps.mwprj")
@@ -66,6 +79,14 @@ $GPRMC,123519.000,V,,,,,,,230394,,*2B
         CType(host, IMapWin).Project.Load(prj)
         host.Show()
         Return host
+    End Function
+
+    ''' <summary>Whether the control draws anything red (the compass needle).</summary>
+    Private Function IsRed(c As Control) As Boolean
+        Using b As New Bitmap(c.Width, c.Height)
+            c.DrawToBitmap(b, New Rectangle(0, 0, c.Width, c.Height))
+            Return Enumerable.Range(0, c.Width * c.Height).Any(Function(i) b.GetPixel(i Mod c.Width, i \ c.Width).ToArgb() = Color.Red.ToArgb())
+        End Using
     End Function
 
     ''' <summary>Whether the host's map shows red at that map point.</summary>

@@ -32,6 +32,14 @@ Module Helpers
         Return file
     End Function
 
+    ''' <summary>Types file into the next road or photo layer dialog of type T and presses its OK.</summary>
+    Sub TypeLayerPath(Of T As Form)(ByVal file As String)
+        OnForm(Of T)(Sub(f)
+                         Ctl(Of TextBox)(f, "TBoxRoadShapeFilePath").Text = file
+                         Click(f, "OKbutton")
+                     End Sub)
+    End Sub
+
     ''' <summary>Answers the next open form of type T with act (see Dialogs.Answer).</summary>
     Sub OnForm(Of T As Form)(ByVal act As Action(Of T))
         Answer(Function(f) TypeOf f Is T, Sub(f) act(CType(f, T)))

@@ -26,18 +26,21 @@ Public Class PluginTests
 
     <Fact>
     Public Sub RoadLayer_TypedPathIsAddedToTheMap()
-        Dim p As mwGPS.mwGPSPlugin = Nothing, host = NewHost(p)
-        Dim roads = MakeShapefile(Path.Combine(TempDir(), "roads.shp"), MapWinGIS.ShpfileType.SHP_POLYLINE, {"ROADNAME"}, 0, 0, 10, 10)
-        OnForm(Of mwGPS.frmRouteConn)(Sub(f)
-                                          f.TBoxRoadShapeFilePath.Text = roads
-                                          f.OKbutton.PerformClick()
-                                      End Sub)
+        Dim p As mwGPS.mwGPSPlugin = Nothing, host = NewHost(p), d = TempDir()
+        Dim roads = MakeShapefile(Path.Combine(d, "roads.shp"), MapWinGIS.ShpfileType.SHP_POLYLINE, {"ROADNAME"}, 0, 0, 10, 10)
+        TypeLayerPath(Of mwGPS.frmRouteConn)(roads)
         host.ClickMenu("mwGPSRoadLayer")
         Dim mw As IMapWin = host
         Assert.Equal(1, mw.Layers.NumLayers)
         Assert.Equal(roads, mw.Layers(0).FileName)
         Assert.Equal(0, g_roadsLH)
         Assert.Equal(roads, g_roadsfName)
+        ' Another path typed after that layer was chosen is added too.
+        Dim roads2 = MakeShapefile(Path.Combine(d, "roads2.shp"), MapWinGIS.ShpfileType.SHP_POLYLINE, {"ROADNAME"}, 0, 0, 10, 10)
+        TypeLayerPath(Of mwGPS.frmRouteConn)(roads2)
+        host.ClickMenu("mwGPSRoadLayer")
+        Assert.Equal(roads2, mw.Layers(1).FileName)
+        Assert.Equal(1, g_roadsLH)
     End Sub
 
     <Fact>
@@ -62,6 +65,12 @@ Public Class PluginTests
         host.ClickMenu("mwGPSPhotoLayer")
         Assert.Equal(photos, g_PhotoSFName)
         Assert.Equal("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & db, g_connString)
+        ' A path typed after that layer was chosen is added to the map.
+        Dim photos2 = MakeShapefile(Path.Combine(d, "photos2.shp"), MapWinGIS.ShpfileType.SHP_POINT, {"PHOTO"}, 2, 2)
+        TypeLayerPath(Of mwGPS.frmPhotoConn)(photos2)
+        host.ClickMenu("mwGPSPhotoLayer")
+        Assert.Equal(photos2, mw.Layers(2).FileName)
+        Assert.Equal(2, g_roadsLH)
     End Sub
 
     <Fact>
@@ -86,10 +95,7 @@ Public Class PluginTests
         Dim mw As IMapWin = host
         mw.Layers.Add(MakeShapefile(Path.Combine(d, "photos.shp"), MapWinGIS.ShpfileType.SHP_POINT, {"PHOTO"}, 1, 1))
         Dim roads = MakeShapefile(Path.Combine(d, "roads.shp"), MapWinGIS.ShpfileType.SHP_POLYLINE, {"ID", "ROADNAME"}, 0, 0, 10, 10)
-        OnForm(Of mwGPS.frmRouteConn)(Sub(f)
-                                          f.TBoxRoadShapeFilePath.Text = roads
-                                          f.OKbutton.PerformClick()
-                                      End Sub)
+        TypeLayerPath(Of mwGPS.frmRouteConn)(roads)
         host.ClickMenu("mwGPSRoadLayer")
         OnForm(Of mwGPS.frmPhotoConn)(Sub(f)
                                           OnForm(Of mwGPS.frmSelectLayer)(Sub(s) s.cmdOK.PerformClick())
