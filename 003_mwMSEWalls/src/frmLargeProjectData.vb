@@ -45,7 +45,11 @@ Public Class frmLargeProjectData
                     ' stored below must be built the same way.
                     File.Copy(ofd.FileName, g_ProjectPath & "Large Project Data\(" & LargeProjectID.ToString & ")" & strDescription & fileInfoObj.Extension, True)
                 Catch ex As Exception
-
+                    ' No row is added for a file that was not copied.
+                    MsgBox("The file could not be copied: " & ex.Message)
+                    LargeProjectID = -1
+                    fillList()
+                    Exit Sub
                 End Try
                 Dim connection As New OleDbConnection(g_connString)
                 connection.Open()

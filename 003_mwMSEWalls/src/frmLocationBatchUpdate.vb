@@ -9,6 +9,7 @@ Public Class frmLocationBatchUpdate
     Dim progress As Integer
     Dim maxprogress As Integer
     Dim progressText As String
+    Dim updateError As String = ""
 
     Dim loc As frmRevisedLocation
     Private Sub frmLocationBatchUpdate_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -37,12 +38,13 @@ Public Class frmLocationBatchUpdate
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         'this is the timer/progress bar for the location update processing.
         If canClose = True Then
-            lblProgress.Text = "100% Updated"
+            lblProgress.Text = If(updateError = "", "100% Updated", "")
             Timer1.Enabled = False
             ' Maximum is set before Value so that Value stays within the bar's range.
             ProgressBar1.Maximum = maxprogress
             ProgressBar1.Value = progress
             Me.Cursor = Cursors.Arrow
+            If updateError <> "" Then MsgBox("The location update did not complete: " & updateError)
             Exit Sub
         End If
 
@@ -55,6 +57,7 @@ Public Class frmLocationBatchUpdate
     Private Sub UpdateLocations()
         'this is the function that performs the update operation for location information
 
+        Dim conn As OleDb.OleDbConnection = Nothing
         Try
 
             Dim roadtext As New TextBox
@@ -75,7 +78,6 @@ Public Class frmLocationBatchUpdate
             Dim sf As New MapWinGIS.Shapefile
             sf = g_MapWin.Layers(g_shapeLH).GetObject()
 
-            Dim conn As OleDb.OleDbConnection
             conn = New OleDb.OleDbConnection(g_connString)
             conn.Open()
             Dim comm As New OleDb.OleDbCommand("", conn)
@@ -134,7 +136,8 @@ Public Class frmLocationBatchUpdate
             progress = maxprogress
             'tell the program that it is done.
         Catch ex As Exception
-
+            updateError = ex.Message
+            If conn IsNot Nothing Then conn.Close()
         End Try
         ' This runs after the Try block even if the update fails, so the form can close and the
         ' timer stops.

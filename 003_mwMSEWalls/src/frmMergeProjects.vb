@@ -20,6 +20,15 @@ Public Class frmMergeProjects
     ''' and the end of Merge.
     ''' </summary>
     Private Completed As Boolean = True
+    ''' <summary>
+    ''' What went wrong in the last merge, a line each; empty when it went through.
+    ''' </summary>
+    Private MergeErrors As String = ""
+    ''' <summary>
+    ''' Fields, so that a merge that fails outside its per-wall Try can still close them.
+    ''' </summary>
+    Private SlaveConnection As New OleDb.OleDbConnection
+    Private MasterConnection As New OleDb.OleDbConnection
 
     ''' <summary>
     ''' Accepts a folder only if MSEDB.mdb sits directly in it. Subfolders are not searched.
@@ -50,8 +59,18 @@ Public Class frmMergeProjects
         cmdBrowse.Enabled = False
         txtSlaveProject.Enabled = False
         ' Merge runs off the UI thread. It only writes the progress fields, and ProgressTimer_Tick
-        ' copies them onto the controls.
-        MergeThread = New Threading.Thread(AddressOf Merge)
+        ' copies them onto the controls. A failure is kept for the timer to show.
+        MergeErrors = ""
+        MergeThread = New Threading.Thread(Sub()
+                                               Try
+                                                   Merge()
+                                               Catch ex As Exception
+                                                   SlaveConnection.Close()
+                                                   MasterConnection.Close()
+                                                   MergeErrors &= ex.Message & vbCrLf
+                                                   Completed = True
+                                               End Try
+                                           End Sub)
         MergeThread.Start()
     End Sub
 
@@ -76,10 +95,11 @@ Public Class frmMergeProjects
                 ProgressBar1.Value = 0
                 ProgressBar2.Value = 0
                 lblProgress1.Text = ""
-                lblProgress2.Text = "Merge Complete."
+                lblProgress2.Text = If(MergeErrors = "", "Merge Complete.", "")
                 cmdMerge.Enabled = True
                 cmdBrowse.Enabled = True
                 txtSlaveProject.Enabled = True
+                If MergeErrors <> "" Then MsgBox("The merge did not complete:" & vbCrLf & MergeErrors)
             End If
         Catch ex As Exception
 
@@ -143,9 +163,9 @@ Public Class frmMergeProjects
         Dim SlaveconnString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
                             txtSlaveProject.Text & "\MSEDB.mdb;Mode=ReadWrite|Share Deny None;Persist Security Info=False"
 
-        Dim SlaveConnection As New OleDb.OleDbConnection(SlaveconnString)
+        SlaveConnection = New OleDb.OleDbConnection(SlaveconnString)
         SlaveConnection.Open()
-        Dim MasterConnection As New OleDb.OleDbConnection(g_connString)
+        MasterConnection = New OleDb.OleDbConnection(g_connString)
         MasterConnection.Open()
         Dim DA_Master As New OleDb.OleDbDataAdapter("", MasterConnection)
         Dim DA_Slave As New OleDb.OleDbDataAdapter("", SlaveConnection)
@@ -288,12 +308,15 @@ Public Class frmMergeProjects
                 ProgressText2 = "Transfering Wall Information for " & thisWallDR.Item("WallNumber")
                 Dim thisSlaveWallID As Integer = thisWallDR.Item("ID")
                 ' WallID in every child row is set to this value. It uses the same offset that is
-                ' applied to MSEWallGeneral.ID at the end of this iteration.
+                ' applied to MSEWallGeneral.ID just below.
                 Dim thisMasterWallID As Integer = thisSlaveWallID + thisWallWiD
+                ' This changes the ID in WallsSlaveDT only. The rows are inserted into
+                ' MSEWallGeneral after the loop, under this ID also where the rest of this wall
+                ' fails, so that the rows already merged for it name it.
+                thisWallDR.Item("ID") = thisMasterWallID
 
                 InspectionSlaveDT = New DataTable
-                ' This still selects by the incoming wall's original ID, since the rows have not
-                ' been changed yet.
+                ' This still selects by the incoming wall's original ID, kept in thisSlaveWallID.
                 DA_Slave.SelectCommand.CommandText = "select * from GeneralInspection where WallID =" & thisSlaveWallID.ToString
                 DA_Slave.Fill(InspectionSlaveDT)
 
@@ -666,7 +689,7 @@ Public Class frmMergeProjects
                 ' Editing is started and stopped once per wall, so each wall's point is committed
                 ' before the next wall begins.
                 shp.StartEditingShapes(True)
-                Dim pnt As New MapWinGIS.Point
+                Dim pnt As MapWinGIS.Point = Nothing
                 For j As Integer = 0 To shpMaster.NumShapes - 1
                     ' MSEWallID is the index found on the open layer and is reused on shpMaster.
                     If shpMaster.CellValue(MSEWallID, j) = thisSlaveWallID Then
@@ -690,15 +713,14 @@ Public Class frmMergeProjects
                     End If
                 Next
                 shp.StopEditingShapes(True, True)
-                ' This changes the ID in WallsSlaveDT only. The rows are inserted into
-                ' MSEWallGeneral after the loop, once each wall's dependent tables have been
-                ' written.
-                WallsSlaveDT.Rows(i).Item("ID") = thisMasterWallID
-                thisWallDR.Item("GPSDatum") = shp.Projection
-                thisWallDR.Item("GPSCoordinatesNorth") = pnt.y.ToString
-                thisWallDR.Item("GPSCoordinatesWest") = pnt.x.ToString
+                ' A wall without a matching shape keeps the datum and coordinates it came with.
+                If pnt IsNot Nothing Then
+                    thisWallDR.Item("GPSDatum") = shp.Projection
+                    thisWallDR.Item("GPSCoordinatesNorth") = pnt.y.ToString
+                    thisWallDR.Item("GPSCoordinatesWest") = pnt.x.ToString
+                End If
             Catch ex As Exception
-
+                MergeErrors &= WallsSlaveDT.Rows(i).Item("WallNumber") & ": " & ex.Message & vbCrLf
             End Try
         Next
         MasterDT = New DataTable
@@ -706,8 +728,6 @@ Public Class frmMergeProjects
         cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
         DA_Master.Fill(MasterDT)
 
-        ' Only walls whose iteration got this far have their ID shifted, since the shift happens
-        ' at the end of the per-wall Try.
         mergeTables(MasterDT, WallsSlaveDT)
         DA_Master.Update(MasterDT)
         SlaveConnection.Close()

@@ -257,6 +257,8 @@ Public Class FindAndMergeTests
         AddInspectionAndFiles(AddWall("M1", 424100, 4506050, "SR-201", "10.7"), file)
         AddWall("M2", 424000, 4506900, "I-15", "301.1").Close()
         Host.Close()
+        ' M3 has a row but no point on the map: it keeps the position it came with.
+        Execute(second & "MSEDB.mdb", "insert into MSEWallGeneral (ID, WallNumber, GPSCoordinatesWest, GPSCoordinatesNorth, GPSDatum) values (3, 'M3', '424200', '4506100', 'UTM 13N')")
         Dim first = NewWallsProject("First")
         AddInspectionAndFiles(AddWall("F1", 423500, 4506010, "SR-201", "10.3"), file)
         ' The wall layers get projections (UTM 12N here, 13N in the second) and this project is loaded again.
@@ -289,8 +291,9 @@ Public Class FindAndMergeTests
 
         Dim db = first & "MSEDB.mdb"
         Dim rows = Function(sql As String) Query(db, sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)).ToArray()
-        Assert.Equal({"1,F1", "2,M1", "3,M2"}, rows("select ID, WallNumber from MSEWallGeneral order by ID"))
+        Assert.Equal({"1,F1", "2,M1", "3,M2", "4,M3"}, rows("select ID, WallNumber from MSEWallGeneral order by ID"))
         Assert.Equal(UtmPrj, Query(db, "select GPSDatum from MSEWallGeneral where ID=2").Rows(0)(0))
+        Assert.Equal({"424200,4506100,UTM 13N"}, rows("select GPSCoordinatesWest, GPSCoordinatesNorth, GPSDatum from MSEWallGeneral where ID=4"))
         Assert.Equal({"1,1", "2,2"}, rows("select ID, WallID from GeneralInspection order by ID"))
         For Each t In {"DrainageInspection", "MSEWallJointsInspection", "WallFacingInspection", "MSETopOfWallInspection",
                        "FoundationConditionsAndStabilityInspection", "MetalCorrosionInspection", "ImpactandCollisionInspection", "MiscInspection"}
@@ -309,6 +312,40 @@ Public Class FindAndMergeTests
         ' (424100, 4506050) in UTM 13N is (931062.3528, 4518194.5340) in 12N (cs2cs EPSG:26913 EPSG:26912).
         Assert.Equal(931062.3528, sf.Shape(1).Point(0).x, 3)
         Assert.Equal(4518194.534, sf.Shape(1).Point(0).y, 3)
+        Host.Close()
+    End Sub
+
+    <Fact> Sub MergeFailuresAreReported()
+        ' B1's inspection lacks its checklist rows, so the rest of B1 fails: the merge says so, and
+        ' B1 still gets the ID that its rows merged so far name.
+        Dim second = NewWallsProject("Broken")
+        AddWall("B1", 424100, 4506050, "SR-201", "10.7").Close()
+        Host.Close()
+        Execute(second & "MSEDB.mdb", "insert into GeneralInspection (ID, WallID) values (1, 1)")
+        NewWallsProject("Whole")
+        AddWall("F1", 423500, 4506010, "SR-201", "10.3").Close()
+        MsgBoxTexts.Clear()
+        AnswerForm("frmMergeProjects",
+                   Sub(f)
+                       AnswerFolderDialog(second)
+                       Click(f, "cmdBrowse")
+                       AnswerMsgBox()
+                       Click(f, "cmdMerge")
+                       RunUntil(Function() MsgBoxTexts.Count = 1 OrElse Ctl(Of Label)(f, "lblProgress2").Text = "Merge Complete.", 30)
+                       ' Then the project without its Large Project Data folder: the merge stops and says so.
+                       Directory.Delete(second & "Large Project Data", True)
+                       AnswerMsgBox()
+                       Click(f, "cmdMerge")
+                       RunUntil(Function() MsgBoxTexts.Count = 2, 30)
+                       f.Close()
+                       ' A form that will not close fails the count below instead of hanging the test.
+                       If f.Visible Then f.Dispose()
+                   End Sub)
+        Host.ClickMenu("MergeProjects")
+        Assert.Equal(2, MsgBoxTexts.Count)
+        Assert.StartsWith("The merge did not complete:" & vbCrLf & "B1: ", MsgBoxTexts(0))
+        Assert.Contains("Large Project Data", MsgBoxTexts(1))
+        Assert.Equal({"1,F1", "2,B1"}, Query(g_dbName, "select ID, WallNumber from MSEWallGeneral order by ID").Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)))
         Host.Close()
     End Sub
 

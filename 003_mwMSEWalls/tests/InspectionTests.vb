@@ -243,8 +243,11 @@ Public Class InspectionTests
         NewWall()
         Dim soil = SourceFile("soil.pdf"), survey = SourceFile("survey.txt")
         Dim picked As Object() = Nothing
+        MsgBoxTexts.Clear()
         AnswerForm("frmLargeProjectData", Sub(f)
                                               Attach(f, "cmdAdd", soil, "Soil report")
+                                              ' No file name holds "/": the copy fails, is told, and adds no row.
+                                              AnswerMsgBox() : Attach(f, "cmdAdd", survey, "Borings 1/2")
                                               Attach(f, "cmdAdd", survey, "Survey")
                                               Dim lb = Ctl(Of ListBox)(f, "ListBox1")
                                               lb.SelectedIndex = 0
@@ -256,6 +259,7 @@ Public Class InspectionTests
                                           End Sub)
         Click(Wall, "cmdAddLargeProjectFile")
         Assert.Equal(New Object() {2, "(2)Survey.txt", "Survey"}, picked)
+        Assert.StartsWith("The file could not be copied: ", MsgBoxTexts.Single())
         Assert.True(File.Exists(Proj & "Large Project Data/(1)Soil report.pdf") And File.Exists(Proj & "Large Project Data/(2)Survey.txt"))
         Assert.Equal({2}, Column("select ID from LargeProjectFiles"))
         Assert.Equal({"Survey", True, 2}, Query(Db(), "select Description, isLargeProject, LargeProjectID from MSEWallSituationLayoutFiles").Rows(0).ItemArray)

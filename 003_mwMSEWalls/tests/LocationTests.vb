@@ -365,9 +365,8 @@ Public Class LocationTests
     End Sub
 
     ''' <summary>A project (roads changed by edit, if given) with walls W-1, W-2 ... at the given
-    ''' (x, y), opened in a new host and run through the batch update (menu UpdateLocations) to the
-    ''' end. Returns the project folder.</summary>
-    Private Function UpdateAllWalls(ByVal edit As Action(Of MapWinGIS.Shapefile), ParamArray walls As Double()()) As String
+    ''' (x, y), opened again in a new host as a user opens it. Returns the project folder.</summary>
+    Private Function BatchProject(ByVal edit As Action(Of MapWinGIS.Shapefile), ParamArray walls As Double()()) As String
         gettingPoint = False : frmRLGettingPoint = Nothing : g_FrmCheckingForGPS = Nothing
         Host = NewHost()
         Dim dir = TempDir()
@@ -379,6 +378,32 @@ Public Class LocationTests
         Host = NewHost()
         AnswerFileDialog(proj & "Batch.mwprj")
         Host.ClickMenu("LoadProject")
+        Return proj
+    End Function
+
+    <Fact> Sub BatchUpdateWithoutTheDatabaseSaysSo()
+        Dim proj = BatchProject(Nothing, {424020, 4506700})
+        ' The database is gone once the project is open.
+        File.Move(proj & "MSEDB.mdb", proj & "Moved.mdb")
+        MsgBoxTexts.Clear()
+        Dim progress As String = Nothing
+        AnswerForm("frmLocationBatchUpdate", Sub(f)
+                                                  WaitLoaded(g_MainLocation)
+                                                  AnswerMsgBox()
+                                                  Click(f, "cmdUpdate")
+                                                  RunUntil(Function() MsgBoxTexts.Count > 0 OrElse Ctl(Of Label)(f, "lblProgress").Text = "100% Updated", 30)
+                                                  progress = Ctl(Of Label)(f, "lblProgress").Text
+                                                  f.Close()
+                                              End Sub)
+        Host.ClickMenu("UpdateLocations")
+        Assert.NotEqual("100% Updated", progress)
+        Assert.StartsWith("The location update did not complete: Could not find file", MsgBoxTexts.Single())
+        Host.Close()
+    End Sub
+
+    ''' <summary>BatchProject, run through the batch update (menu UpdateLocations) to the end.</summary>
+    Private Function UpdateAllWalls(ByVal edit As Action(Of MapWinGIS.Shapefile), ParamArray walls As Double()()) As String
+        Dim proj = BatchProject(edit, walls)
         Dim progress As String = Nothing
         AnswerForm("frmLocationBatchUpdate", Sub(f)
                                                   WaitLoaded(g_MainLocation)
