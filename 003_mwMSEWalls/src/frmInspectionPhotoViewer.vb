@@ -23,7 +23,7 @@ Public Class frmInspectionPhotoViewer
                 Dim inFile As New IO.FileInfo(f.FileName)
                 ' A character that no file name may hold, as the slash in "N/S face", is "_" in the
                 ' file name (the backslash too); the description keeps it.
-                Dim fileDesc As String = String.Join("_", photodesc.Split(IO.Path.GetInvalidFileNameChars)).Replace("\", "_")
+                Dim fileDesc As String = FileNamePart(photodesc)
                 ' The stored PhotoName at 168 must stay relative to the wall folder, because 183,
                 ' 199 and 247 rebuild the full path from it.
                 IO.File.Copy(f.FileName, g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\Inspection Photos\[" & PhotoID.ToString & "]" & fileDesc & inFile.Extension, True)

@@ -45,7 +45,7 @@ Public Class frmIssuePhotoViewer
                 Dim newID As Integer = newIssuePhotoID()
 
                 Dim Extension As New System.IO.FileInfo(OFD.FileName)
-                Dim FileDescription As String = String.Join("_", Description.Split(IO.Path.GetInvalidFileNameChars)).Replace("\", "_")
+                Dim FileDescription As String = FileNamePart(Description)
                 ' The "(ID)" prefix keeps names unique when descriptions repeat: ID 7, "Crack" and
                 ' ".jpg" give "(7)Crack.jpg". This text must match the PhotoName saved below.
                 System.IO.File.Copy(OFD.FileName, g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\Inspection Photos\" & "(" & newID.ToString & ")" & FileDescription & Extension.Extension, True)

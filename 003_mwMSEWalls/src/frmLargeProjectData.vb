@@ -41,9 +41,9 @@ Public Class frmLargeProjectData
                 LargeProjectID = CInt(newLargeProjectFileID())
                 Try
                     ' The copy is named "(ID)" plus the description plus the source extension,
-                    ' e.g. ID 7, "Soil report" and a .pdf give "(7)Soil report.pdf"; the FileName
-                    ' stored below must be built the same way.
-                    File.Copy(ofd.FileName, g_ProjectPath & "Large Project Data\(" & LargeProjectID.ToString & ")" & strDescription & fileInfoObj.Extension, True)
+                    ' e.g. ID 7, "Soil report" and a .pdf give "(7)Soil report.pdf" ("1/2" gives
+                    ' "1_2"); the FileName stored below must be built the same way.
+                    File.Copy(ofd.FileName, g_ProjectPath & "Large Project Data\(" & LargeProjectID.ToString & ")" & FileNamePart(strDescription) & fileInfoObj.Extension, True)
                 Catch ex As Exception
                     ' No row is added for a file that was not copied.
                     MsgBox("The file could not be copied: " & ex.Message)
@@ -59,7 +59,7 @@ Public Class frmLargeProjectData
                 command.CommandText = "insert into LargeProjectFiles(ID,Description,FileName) values(?, ?, ?)"
                 command.Parameters.AddWithValue("@ID", LargeProjectID)
                 command.Parameters.AddWithValue("@Description", strDescription)
-                command.Parameters.AddWithValue("@FileName", "(" & LargeProjectID.ToString & ")" & strDescription & fileInfoObj.Extension)
+                command.Parameters.AddWithValue("@FileName", "(" & LargeProjectID.ToString & ")" & FileNamePart(strDescription) & fileInfoObj.Extension)
                 command.ExecuteNonQuery()
                 ' -1 means nothing is selected, as at load.
                 LargeProjectID = -1

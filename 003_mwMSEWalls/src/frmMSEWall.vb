@@ -258,7 +258,7 @@ Public Class frmMSEWall
                 Dim fileID As Integer = newFileID()
                 Dim fi As New IO.FileInfo(dlg.FileName)
                 ' Stored relative to the wall's folder, e.g. "Specifications\(3)Plan.pdf".
-                Dim fileName As String = FileFolders(cboFileCategory.SelectedIndex) & "\(" & fileID.ToString & ")" & description & fi.Extension
+                Dim fileName As String = FileFolders(cboFileCategory.SelectedIndex) & "\(" & fileID.ToString & ")" & FileNamePart(description) & fi.Extension
                 IO.File.Copy(dlg.FileName, g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\" & fileName, True)
                 Dim conn As New OleDb.OleDbConnection(g_connString)
                 conn.Open()

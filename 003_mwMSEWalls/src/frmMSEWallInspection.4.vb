@@ -383,7 +383,7 @@ Partial Public Class frmMSEWallInspection
                 ' so two files with the same description do not collide.
                 fileID = newInspectionFileID()
                 Dim fi As New FileInfo(dlg.FileName)
-                Dim fileDesc As String = String.Join("_", description.Split(Path.GetInvalidFileNameChars)).Replace("\", "_")
+                Dim fileDesc As String = FileNamePart(description)
                 ' Example: fileID 12, description "Crack survey" and a .pdf source give "(12)Crack
                 ' survey.pdf" in Wall Data\<wall number>\Inspection Files under g_ProjectPath.
                 ' g_ProjectPath must end with a path separator. An existing file of that name is

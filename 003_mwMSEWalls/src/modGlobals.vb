@@ -404,6 +404,13 @@ Module modglobals
         Return dt.Rows(0).Item("WallNumber")
 
     End Function
+    ''' <summary>
+    ''' A description as part of a file name: each character that no file name may hold, the
+    ''' backslash too, is "_". For example, "N/S face" gives "N_S face".
+    ''' </summary>
+    Public Function FileNamePart(ByVal description As String) As String
+        Return String.Join("_", description.Split(IO.Path.GetInvalidFileNameChars)).Replace("\", "_")
+    End Function
     Public Function LargeProjectFileName(ByVal id As Integer) As String
         Dim conn As New OleDb.OleDbConnection(g_connString)
         conn.Open()

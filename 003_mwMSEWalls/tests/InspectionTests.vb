@@ -246,9 +246,11 @@ Public Class InspectionTests
         MsgBoxTexts.Clear()
         AnswerForm("frmLargeProjectData", Sub(f)
                                               Attach(f, "cmdAdd", soil, "Soil report")
-                                              ' No file name holds "/": the copy fails, is told, and adds no row.
-                                              AnswerMsgBox() : Attach(f, "cmdAdd", survey, "Borings 1/2")
-                                              Attach(f, "cmdAdd", survey, "Survey")
+                                              ' A copy that fails (the folder is gone) is told and adds no row.
+                                              Directory.Move(Proj & "Large Project Data", Proj & "Moved")
+                                              AnswerMsgBox() : Attach(f, "cmdAdd", survey, "Borings")
+                                              Directory.Move(Proj & "Moved", Proj & "Large Project Data")
+                                              Attach(f, "cmdAdd", survey, "Survey 1/2")
                                               Dim lb = Ctl(Of ListBox)(f, "ListBox1")
                                               lb.SelectedIndex = 0
                                               Click(f, "cmdDeleteData")
@@ -258,10 +260,10 @@ Public Class InspectionTests
                                               Click(f, "cmdOk")
                                           End Sub)
         Click(Wall, "cmdAddLargeProjectFile")
-        Assert.Equal(New Object() {2, "(2)Survey.txt", "Survey"}, picked)
+        Assert.Equal(New Object() {2, "(2)Survey 1_2.txt", "Survey 1/2"}, picked)
         Assert.StartsWith("The file could not be copied: ", MsgBoxTexts.Single())
-        Assert.True(File.Exists(Proj & "Large Project Data/(1)Soil report.pdf") And File.Exists(Proj & "Large Project Data/(2)Survey.txt"))
+        Assert.True(File.Exists(Proj & "Large Project Data/(1)Soil report.pdf") And File.Exists(Proj & "Large Project Data/(2)Survey 1_2.txt"))
         Assert.Equal({2}, Column("select ID from LargeProjectFiles"))
-        Assert.Equal({"Survey", True, 2}, Query(Db(), "select Description, isLargeProject, LargeProjectID from MSEWallSituationLayoutFiles").Rows(0).ItemArray)
+        Assert.Equal({"Survey 1/2", True, 2}, Query(Db(), "select Description, isLargeProject, LargeProjectID from MSEWallSituationLayoutFiles").Rows(0).ItemArray)
     End Sub
 End Class

@@ -116,11 +116,11 @@ Public Class WallFormTests
         File.WriteAllText(src, "plan")
         f.cboFileCategory.SelectedIndex = 1   ' Specifications
         AnswerFileDialog(src)
-        AnswerInputBox("Plan")
+        AnswerInputBox("Plan A/B")
         f.cmdAddFile.PerformClick()
         Dim row = Query(Db, "select * from MSEWallSpecificationsFiles").Rows.Cast(Of DataRow).Single()
-        Assert.Equal({"Plan", "Specifications\(1)Plan.txt", f.WallID.ToString}, {row("Description"), row("FileName"), row("WallID").ToString})
-        Assert.Equal("plan", File.ReadAllText(Proj & "Wall Data/W-3/Specifications/(1)Plan.txt"))
+        Assert.Equal({"Plan A/B", "Specifications\(1)Plan A_B.txt", f.WallID.ToString}, {row("Description"), row("FileName"), row("WallID").ToString})
+        Assert.Equal("plan", File.ReadAllText(Proj & "Wall Data/W-3/Specifications/(1)Plan A_B.txt"))
         Assert.Equal(1, f.lstFiles.Items.Count)
 
         Execute(Db, "insert into LargeProjectFiles (ID, Description, FileName) values (4, 'Soils', '(4)Soils.pdf')")
