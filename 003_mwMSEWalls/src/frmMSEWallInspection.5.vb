@@ -87,14 +87,10 @@ Partial Public Class frmMSEWallInspection
     Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
         Try
             ' SelectedItem is late-bound. With nothing selected this throws, and the Catch turns
-            ' the double-click into a no-op. A large-project file is found as cmdExport finds it.
+            ' the double-click into a no-op. A large-project file opens from Large Project Data.
             Dim filePath As String = g_ProjectPath + "Wall Data\" + WallNumber(WallID) + "\" + sender.SelectedItem.HiddenItem("FileName")
             If sender.SelectedItem.HiddenItem("IsLargeProject") Then
-                Dim dt As New DataTable
-                Dim da As New OleDbDataAdapter("select FileName from LargeProjectFiles where ID = ?", g_connString)
-                da.SelectCommand.Parameters.AddWithValue("ID", sender.SelectedItem.HiddenItem("LargeProjectID"))
-                da.Fill(dt)
-                filePath = g_ProjectPath + "Large Project Data\" + dt.Rows(0)("FileName")
+                filePath = g_ProjectPath + "Large Project Data\" + LargeProjectFileName(sender.SelectedItem.HiddenItem("LargeProjectID"))
             End If
             Dim frm = New frmFileViewer(sender.SelectedItem.DisplayItem, filePath)
             frm.Show()

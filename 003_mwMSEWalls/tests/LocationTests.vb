@@ -381,39 +381,36 @@ Public Class LocationTests
         Return proj
     End Function
 
+    ''' <summary>Runs the batch update (menu UpdateLocations) until it ends, or until a message box
+    ''' (answered when fails) comes up. Returns the progress text it shows then.</summary>
+    Private Function RunBatchUpdate(Optional ByVal fails As Boolean = False) As String
+        Dim progress As String = Nothing, seen = MsgBoxTexts.Count
+        AnswerForm("frmLocationBatchUpdate", Sub(f)
+                                                  WaitLoaded(g_MainLocation)
+                                                  If fails Then AnswerMsgBox()
+                                                  Click(f, "cmdUpdate")
+                                                  RunUntil(Function() MsgBoxTexts.Count > seen OrElse Ctl(Of Label)(f, "lblProgress").Text = "100% Updated", 30)
+                                                  progress = Ctl(Of Label)(f, "lblProgress").Text
+                                                  f.Close()
+                                              End Sub)
+        Host.ClickMenu("UpdateLocations")
+        Return progress
+    End Function
+
     <Fact> Sub BatchUpdateWithoutTheDatabaseSaysSo()
         Dim proj = BatchProject(Nothing, {424020, 4506700})
         ' The database is gone once the project is open.
         File.Move(proj & "MSEDB.mdb", proj & "Moved.mdb")
         MsgBoxTexts.Clear()
-        Dim progress As String = Nothing
-        AnswerForm("frmLocationBatchUpdate", Sub(f)
-                                                  WaitLoaded(g_MainLocation)
-                                                  AnswerMsgBox()
-                                                  Click(f, "cmdUpdate")
-                                                  RunUntil(Function() MsgBoxTexts.Count > 0 OrElse Ctl(Of Label)(f, "lblProgress").Text = "100% Updated", 30)
-                                                  progress = Ctl(Of Label)(f, "lblProgress").Text
-                                                  f.Close()
-                                              End Sub)
-        Host.ClickMenu("UpdateLocations")
-        Assert.NotEqual("100% Updated", progress)
+        Assert.NotEqual("100% Updated", RunBatchUpdate(True))
         Assert.StartsWith("The location update did not complete: Could not find file", MsgBoxTexts.Single())
         Host.Close()
     End Sub
 
-    ''' <summary>BatchProject, run through the batch update (menu UpdateLocations) to the end.</summary>
+    ''' <summary>BatchProject, run through the batch update to the end.</summary>
     Private Function UpdateAllWalls(ByVal edit As Action(Of MapWinGIS.Shapefile), ParamArray walls As Double()()) As String
         Dim proj = BatchProject(edit, walls)
-        Dim progress As String = Nothing
-        AnswerForm("frmLocationBatchUpdate", Sub(f)
-                                                  WaitLoaded(g_MainLocation)
-                                                  Click(f, "cmdUpdate")
-                                                  RunUntil(Function() Ctl(Of Label)(f, "lblProgress").Text = "100% Updated", 30)
-                                                  progress = Ctl(Of Label)(f, "lblProgress").Text
-                                                  f.Close()
-                                              End Sub)
-        Host.ClickMenu("UpdateLocations")
-        Assert.Equal("100% Updated", progress)
+        Assert.Equal("100% Updated", RunBatchUpdate())
         Return proj
     End Function
 
