@@ -333,11 +333,13 @@ Public Class frmMergeProjects
                     LPSlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from DrainageInspection where InspectionID=" & OldInspectionID.ToString
                     DA_Slave.Fill(LPSlaveDT)
-                    ' Each of these tables is expected to hold exactly one row per inspection.
-                    ' With no row, Rows(0) throws. The per-wall Catch then skips the rest of this
-                    ' wall, including any inspections not yet processed.
-                    LPSlaveDT.Rows(0).Item("InspectionID") = NewInspectionID
-                    LPSlaveDT.Rows(0).Item("WallID") = thisMasterWallID
+                    ' Each of these tables is expected to hold one row per inspection. An
+                    ' inspection without one has nothing to insert there, and the rest of the
+                    ' wall goes on.
+                    For Each dr As DataRow In LPSlaveDT.Rows
+                        dr.Item("InspectionID") = NewInspectionID
+                        dr.Item("WallID") = thisMasterWallID
+                    Next
                     DA_Master.SelectCommand.CommandText = "select * from DrainageInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
@@ -349,8 +351,10 @@ Public Class frmMergeProjects
                     LPSlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from MSEWallJointsInspection where InspectionID=" & OldInspectionID.ToString
                     DA_Slave.Fill(LPSlaveDT)
-                    LPSlaveDT.Rows(0).Item("InspectionID") = NewInspectionID
-                    LPSlaveDT.Rows(0).Item("WallID") = thisMasterWallID
+                    For Each dr As DataRow In LPSlaveDT.Rows
+                        dr.Item("InspectionID") = NewInspectionID
+                        dr.Item("WallID") = thisMasterWallID
+                    Next
                     DA_Master.SelectCommand.CommandText = "select * from MSEWallJointsInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
@@ -362,8 +366,10 @@ Public Class frmMergeProjects
                     LPSlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from WallFacingInspection where InspectionID=" & OldInspectionID.ToString
                     DA_Slave.Fill(LPSlaveDT)
-                    LPSlaveDT.Rows(0).Item("InspectionID") = NewInspectionID
-                    LPSlaveDT.Rows(0).Item("WallID") = thisMasterWallID
+                    For Each dr As DataRow In LPSlaveDT.Rows
+                        dr.Item("InspectionID") = NewInspectionID
+                        dr.Item("WallID") = thisMasterWallID
+                    Next
                     DA_Master.SelectCommand.CommandText = "select * from WallFacingInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
@@ -375,8 +381,10 @@ Public Class frmMergeProjects
                     LPSlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from MSETopOfWallInspection where InspectionID=" & OldInspectionID.ToString
                     DA_Slave.Fill(LPSlaveDT)
-                    LPSlaveDT.Rows(0).Item("InspectionID") = NewInspectionID
-                    LPSlaveDT.Rows(0).Item("WallID") = thisMasterWallID
+                    For Each dr As DataRow In LPSlaveDT.Rows
+                        dr.Item("InspectionID") = NewInspectionID
+                        dr.Item("WallID") = thisMasterWallID
+                    Next
                     DA_Master.SelectCommand.CommandText = "select * from MSETopOfWallInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
@@ -388,8 +396,10 @@ Public Class frmMergeProjects
                     LPSlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from FoundationConditionsAndStabilityInspection where InspectionID=" & OldInspectionID.ToString
                     DA_Slave.Fill(LPSlaveDT)
-                    LPSlaveDT.Rows(0).Item("InspectionID") = NewInspectionID
-                    LPSlaveDT.Rows(0).Item("WallID") = thisMasterWallID
+                    For Each dr As DataRow In LPSlaveDT.Rows
+                        dr.Item("InspectionID") = NewInspectionID
+                        dr.Item("WallID") = thisMasterWallID
+                    Next
                     DA_Master.SelectCommand.CommandText = "select * from FoundationConditionsAndStabilityInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
@@ -401,8 +411,10 @@ Public Class frmMergeProjects
                     LPSlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from MetalCorrosionInspection where InspectionID=" & OldInspectionID.ToString
                     DA_Slave.Fill(LPSlaveDT)
-                    LPSlaveDT.Rows(0).Item("InspectionID") = NewInspectionID
-                    LPSlaveDT.Rows(0).Item("WallID") = thisMasterWallID
+                    For Each dr As DataRow In LPSlaveDT.Rows
+                        dr.Item("InspectionID") = NewInspectionID
+                        dr.Item("WallID") = thisMasterWallID
+                    Next
                     DA_Master.SelectCommand.CommandText = "select * from MetalCorrosionInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
@@ -414,8 +426,10 @@ Public Class frmMergeProjects
                     LPSlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from ImpactandCollisionInspection where InspectionID=" & OldInspectionID.ToString
                     DA_Slave.Fill(LPSlaveDT)
-                    LPSlaveDT.Rows(0).Item("InspectionID") = NewInspectionID
-                    LPSlaveDT.Rows(0).Item("WallID") = thisMasterWallID
+                    For Each dr As DataRow In LPSlaveDT.Rows
+                        dr.Item("InspectionID") = NewInspectionID
+                        dr.Item("WallID") = thisMasterWallID
+                    Next
                     DA_Master.SelectCommand.CommandText = "select * from ImpactandCollisionInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
@@ -427,8 +441,10 @@ Public Class frmMergeProjects
                     LPSlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from MiscInspection where InspectionID=" & OldInspectionID.ToString
                     DA_Slave.Fill(LPSlaveDT)
-                    LPSlaveDT.Rows(0).Item("InspectionID") = NewInspectionID
-                    LPSlaveDT.Rows(0).Item("WallID") = thisMasterWallID
+                    For Each dr As DataRow In LPSlaveDT.Rows
+                        dr.Item("InspectionID") = NewInspectionID
+                        dr.Item("WallID") = thisMasterWallID
+                    Next
                     DA_Master.SelectCommand.CommandText = "select * from MiscInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)

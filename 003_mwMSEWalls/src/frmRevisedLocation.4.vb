@@ -158,6 +158,7 @@ ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
         'This procedure is not called until after the form has been loaded and shown (The thread is terminated)
         'Combo mods are done here. We shouldn't try to modify them in the form_load event because it increases load time exponentially
+        Dim conn As OleDb.OleDbConnection = Nothing
         Try
             Xready = False
             Yready = False
@@ -244,7 +245,6 @@ ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
             ' With the Jet dBASE provider the folder is the data source and each .dbf is a table,
             ' so the query names the file. Example: roads.shp gives roads.dbf.
             dbfname = dbffone.Name.Split(dbffone.Extension)(0) & ".dbf"
-            Dim conn As OleDb.OleDbConnection
             conn = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & dbffone.DirectoryName & ";Extended Properties=DBASE IV;")
             conn.Open()
             Dim sqlcmd As New OleDb.OleDbCommand("", conn)
@@ -337,6 +337,7 @@ ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
             ' The point-picking flag is cleared once loading completes.
             gettingPoint = False
         Catch ex As Exception
+            If conn IsNot Nothing Then conn.Close()
             MsgBox("FillList: " & ex.Message)
         End Try
         ' This sits outside the outer Try, so ShowForm is invoked even when loading the road data

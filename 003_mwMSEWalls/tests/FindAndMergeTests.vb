@@ -316,12 +316,17 @@ Public Class FindAndMergeTests
     End Sub
 
     <Fact> Sub MergeFailuresAreReported()
-        ' B1's inspection lacks its checklist rows, so the rest of B1 fails: the merge says so, and
-        ' B1 still gets the ID that its rows merged so far name.
+        ' B1's inspection lacks its checklist rows: it is merged without them, and so is the rest of
+        ' B1. B2's drainage row has a column this project lacks, so the rest of B2 fails: the merge
+        ' says so, and B2 still gets the ID that its rows merged so far name.
         Dim second = NewWallsProject("Broken")
         AddWall("B1", 424100, 4506050, "SR-201", "10.7").Close()
+        AddWall("B2", 424130, 4506060, "SR-201", "10.73").Close()
         Host.Close()
         Execute(second & "MSEDB.mdb", "insert into GeneralInspection (ID, WallID) values (1, 1)")
+        Execute(second & "MSEDB.mdb", "insert into GeneralInspection (ID, WallID) values (2, 2)")
+        Execute(second & "MSEDB.mdb", "alter table DrainageInspection add column Extra INT")
+        Execute(second & "MSEDB.mdb", "insert into DrainageInspection (InspectionID, WallID) values (2, 2)")
         NewWallsProject("Whole")
         AddWall("F1", 423500, 4506010, "SR-201", "10.3").Close()
         MsgBoxTexts.Clear()
@@ -343,9 +348,13 @@ Public Class FindAndMergeTests
                    End Sub)
         Host.ClickMenu("MergeProjects")
         Assert.Equal(2, MsgBoxTexts.Count)
-        Assert.StartsWith("The merge did not complete:" & vbCrLf & "B1: ", MsgBoxTexts(0))
+        Assert.StartsWith("The merge did not complete:" & vbCrLf & "B2: ", MsgBoxTexts(0))
         Assert.Contains("Large Project Data", MsgBoxTexts(1))
-        Assert.Equal({"1,F1", "2,B1"}, Query(g_dbName, "select ID, WallNumber from MSEWallGeneral order by ID").Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)))
+        Dim rows = Function(sql As String) Query(g_dbName, sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)).ToArray()
+        Assert.Equal({"1,F1", "2,B1", "3,B2"}, rows("select ID, WallNumber from MSEWallGeneral order by ID"))
+        Assert.Equal({"1,2"}, rows("select ID, WallID from GeneralInspection"))
+        Dim sf As MapWinGIS.Shapefile = MapWin(Host).Layers(g_shapeLH).GetObject()
+        Assert.Equal({"1", "2"}, Enumerable.Range(0, sf.NumShapes).Select(Function(i) sf.CellValue(0, i).ToString))
         Host.Close()
     End Sub
 
