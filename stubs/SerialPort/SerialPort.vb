@@ -76,8 +76,12 @@ Namespace Global.System.IO.Ports
             Port.Write(text)
         End Sub
 
+        ' Mono opens the port non-blocking, so a read that another thread's read beats to the bytes
+        ' fails (EAGAIN) where the framework's waits; one ReadLine runs at a time.
         Public Function ReadLine() As String
-            Return Port.ReadLine()
+            SyncLock Port
+                Return Port.ReadLine()
+            End SyncLock
         End Function
 
         ' Raises DataReceived, as the framework's event thread does, while bytes wait; ends when the
