@@ -248,6 +248,11 @@ Public Class FindAndMergeTests
         w.Close()
     End Sub
 
+    ''' <summary>Each row the query gives, its values joined with commas.</summary>
+    Private Function RowTexts(ByVal db As String, ByVal sql As String) As String()
+        Return Query(db, sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)).ToArray()
+    End Function
+
     <Fact> Sub MergeAnotherProject()
         Dim file = Path.Combine(TempDir(), "doc.txt")
         System.IO.File.WriteAllText(file, "doc")
@@ -290,19 +295,18 @@ Public Class FindAndMergeTests
         Assert.Equal("Merge Complete.", progress)
 
         Dim db = first & "MSEDB.mdb"
-        Dim rows = Function(sql As String) Query(db, sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)).ToArray()
-        Assert.Equal({"1,F1", "2,M1", "3,M2", "4,M3"}, rows("select ID, WallNumber from MSEWallGeneral order by ID"))
+        Assert.Equal({"1,F1", "2,M1", "3,M2", "4,M3"}, RowTexts(db, "select ID, WallNumber from MSEWallGeneral order by ID"))
         Assert.Equal(UtmPrj, Query(db, "select GPSDatum from MSEWallGeneral where ID=2").Rows(0)(0))
-        Assert.Equal({"424200,4506100,UTM 13N"}, rows("select GPSCoordinatesWest, GPSCoordinatesNorth, GPSDatum from MSEWallGeneral where ID=4"))
-        Assert.Equal({"1,1", "2,2"}, rows("select ID, WallID from GeneralInspection order by ID"))
+        Assert.Equal({"424200,4506100,UTM 13N"}, RowTexts(db, "select GPSCoordinatesWest, GPSCoordinatesNorth, GPSDatum from MSEWallGeneral where ID=4"))
+        Assert.Equal({"1,1", "2,2"}, RowTexts(db, "select ID, WallID from GeneralInspection order by ID"))
         For Each t In {"DrainageInspection", "MSEWallJointsInspection", "WallFacingInspection", "MSETopOfWallInspection",
                        "FoundationConditionsAndStabilityInspection", "MetalCorrosionInspection", "ImpactandCollisionInspection", "MiscInspection"}
-            Assert.Equal({"1,1", "2,2"}, rows("select InspectionID, WallID from " & t & " order by InspectionID"))
+            Assert.Equal({"1,1", "2,2"}, RowTexts(db, "select InspectionID, WallID from " & t & " order by InspectionID"))
         Next
-        Assert.Equal({"1,1,1", "2,2,2"}, rows("select ID, InspectionID, WallID from InspectionFiles order by ID"))
-        Assert.Equal({"1,(1)Soil.txt", "2,(1)Soil.txt"}, rows("select ID, FileName from LargeProjectFiles order by ID"))
+        Assert.Equal({"1,1,1", "2,2,2"}, RowTexts(db, "select ID, InspectionID, WallID from InspectionFiles order by ID"))
+        Assert.Equal({"1,(1)Soil.txt", "2,(1)Soil.txt"}, RowTexts(db, "select ID, FileName from LargeProjectFiles order by ID"))
         Assert.Equal({"1,1,Plan,False,", "2,1,Soil,True,1", "3,2,Plan,False,", "4,2,Soil,True,2"},
-                     rows("select ID, WallID, Description, isLargeProject, LargeProjectID from MSEWallSpecificationsFiles order by ID"))
+                     RowTexts(db, "select ID, WallID, Description, isLargeProject, LargeProjectID from MSEWallSpecificationsFiles order by ID"))
         Assert.True(System.IO.File.Exists(first & "Wall Data/M1/Specifications/(1)Plan.txt"))
         Assert.True(System.IO.File.Exists(first & "Large Project Data/(1)Soil.txt"))
         Assert.Contains(g_ProjectPath & "Large Project Data\(1)Soil.txt", System.IO.File.ReadAllText(first & "Wall Data/M1/Specifications/(4)Soil.lnk"))
@@ -350,9 +354,8 @@ Public Class FindAndMergeTests
         Assert.Equal(2, MsgBoxTexts.Count)
         Assert.StartsWith("The merge did not complete:" & vbCrLf & "B2: ", MsgBoxTexts(0))
         Assert.Contains("Large Project Data", MsgBoxTexts(1))
-        Dim rows = Function(sql As String) Query(g_dbName, sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)).ToArray()
-        Assert.Equal({"1,F1", "2,B1", "3,B2"}, rows("select ID, WallNumber from MSEWallGeneral order by ID"))
-        Assert.Equal({"1,2"}, rows("select ID, WallID from GeneralInspection"))
+        Assert.Equal({"1,F1", "2,B1", "3,B2"}, RowTexts(g_dbName, "select ID, WallNumber from MSEWallGeneral order by ID"))
+        Assert.Equal({"1,2"}, RowTexts(g_dbName, "select ID, WallID from GeneralInspection"))
         Dim sf As MapWinGIS.Shapefile = MapWin(Host).Layers(g_shapeLH).GetObject()
         Assert.Equal({"1", "2"}, Enumerable.Range(0, sf.NumShapes).Select(Function(i) sf.CellValue(0, i).ToString))
         Host.Close()
