@@ -19,7 +19,7 @@ Public Class GPSinfo
     Private GSVSatellitesInView As Integer
     Private SatelliteID1, SatelliteID2, SatelliteID3, SatelliteID4 As Integer
     Private Elevation1, Elevation2, Elevation3, Elevation4 As String
-    Private Azimunth1, Azimunth2, Azimunth3, Azimunth4 As String
+    Private Azimuth1, Azimuth2, Azimuth3, Azimuth4 As String
     Private SNR1, SNR2, SNR3, SNR4 As String
     Private Speed As String
     Private Course As String
@@ -43,9 +43,8 @@ Public Class GPSinfo
         ' The first field includes the "$" and the sentence type. Unknown types fall through
         ' and are ignored.
         Dim Bits As String() = Split(Sentence, ",")
-        Dim sSwitch As String = Bits(0)
 
-        Select Case sSwitch
+        Select Case Bits(0)
             Case "$GPGGA"
                 ParseGPGGA(Sentence)
             Case "$GPGLL"
@@ -134,22 +133,22 @@ Public Class GPSinfo
             ' early updates the leading slots and keeps the rest from an earlier sentence.
             SatelliteID1 = CInt(Bits(4))
             Elevation1 = Bits(5)
-            Azimunth1 = Bits(6)
+            Azimuth1 = Bits(6)
             SNR1 = Bits(7)
 
             SatelliteID2 = CInt(Bits(8))
             Elevation2 = Bits(9)
-            Azimunth2 = Bits(10)
+            Azimuth2 = Bits(10)
             SNR2 = Bits(11)
 
             SatelliteID3 = CInt(Bits(12))
             Elevation3 = Bits(13)
-            Azimunth3 = Bits(14)
+            Azimuth3 = Bits(14)
             SNR3 = Bits(15)
 
             SatelliteID4 = CInt(Bits(16))
             Elevation4 = Bits(17)
-            Azimunth4 = Bits(18)
+            Azimuth4 = Bits(18)
             SNR4 = Bits(19)
 
 
@@ -218,7 +217,7 @@ Public Class GPSinfo
     End Function
     Public Function Satellite1Info() As String
         Try
-            Return SatelliteID1.ToString & "," & Elevation1 & "," & Azimunth1 & "," & SNR1
+            Return SatelliteID1.ToString & "," & Elevation1 & "," & Azimuth1 & "," & SNR1
         Catch ex As Exception
             Return "NO FIX"
         End Try
@@ -226,7 +225,7 @@ Public Class GPSinfo
     End Function
     Public Function Satellite2Info() As String
         Try
-            Return SatelliteID2.ToString & "," & Elevation2 & "," & Azimunth2 & "," & SNR2
+            Return SatelliteID2.ToString & "," & Elevation2 & "," & Azimuth2 & "," & SNR2
         Catch ex As Exception
             Return "NO FIX"
         End Try
@@ -234,7 +233,7 @@ Public Class GPSinfo
     End Function
     Public Function Satellite3Info() As String
         Try
-            Return SatelliteID3.ToString & "," & Elevation3 & "," & Azimunth3 & "," & SNR3
+            Return SatelliteID3.ToString & "," & Elevation3 & "," & Azimuth3 & "," & SNR3
         Catch ex As Exception
             Return "NO FIX"
         End Try
@@ -242,7 +241,7 @@ Public Class GPSinfo
     End Function
     Public Function Satellite4Info() As String
         Try
-            Return SatelliteID4.ToString & "," & Elevation4 & "," & Azimunth4 & "," & SNR4
+            Return SatelliteID4.ToString & "," & Elevation4 & "," & Azimuth4 & "," & SNR4
         Catch ex As Exception
             Return "NO FIX"
         End Try
