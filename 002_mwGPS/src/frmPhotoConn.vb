@@ -6,7 +6,7 @@ Public Class frmPhotoConn
 
     Private m_Layer As MapWindow.Interfaces.Layer
 
-    Private Sub frmRouteConn_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPhotoConn_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             m_Layer = Nothing
         Catch ex As Exception
@@ -22,10 +22,10 @@ Public Class frmPhotoConn
         '***********************************************************************************
 
         Try
-            Dim m_SelectLayer As New frmSelectLayer(g_mapwin)
+            Dim frm As New frmSelectLayer(g_mapwin)
 
             ' When no layer comes back, the text box and globals keep their previous values.
-            m_Layer = m_SelectLayer.SelectLayer(mwGPS.frmSelectLayer.LayerType.PointShapefile, "Select PhotoViewer ShapeFile")
+            m_Layer = frm.SelectLayer(mwGPS.frmSelectLayer.LayerType.PointShapefile, "Select PhotoViewer ShapeFile")
             If m_Layer Is Nothing = False Then
                 TBoxRoadShapeFilePath.Text = m_Layer.FileName
                 g_roadsLH = m_Layer.Handle

@@ -146,7 +146,6 @@ Public Class frmRouteConn
                 cLayer = cLayer + 1
             Next
 
-            sf = New MapWinGIS.ShapefileClass
             sf = g_mapwin.Layers.Item(cLayer).GetObject
             ' Edits are applied by StopEditingShapes(True) after the loop.
             sf.StartEditingShapes(True)
@@ -178,8 +177,7 @@ Public Class frmRouteConn
                     Exit For
                 End If
             Next
-            If sf.StopEditingShapes(True) Then
-            End If
+            sf.StopEditingShapes(True)
 
         Catch ex As Exception
         End Try

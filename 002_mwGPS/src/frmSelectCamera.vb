@@ -47,8 +47,6 @@ Public Class frmSelectCamera
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
-        Dim ht As Integer = PictureBox1.Height
-        Dim wd As Integer = PictureBox1.Width
         ' The list position equals the driver index because drivers are added in probe order with
         ' no gaps.
         DeviceID = ListBox1.SelectedIndex
