@@ -76,7 +76,7 @@ Partial Public Class frmRevisedLocation
         Try
             TxtAddress.Text = ""
             txtX.Text = ""
-            txty.Text = ""
+            txtY.Text = ""
             txtMileMarker.Text = ""
             Distance.Text = ""
             ' Clearing the combo box is guarded separately so a failure here does not skip showing
@@ -244,7 +244,7 @@ Partial Public Class frmRevisedLocation
         Dim result As Boolean = False
         Dim i As Integer
         Dim refShape As Integer = begin.RouteID
-        Dim tmp As Double
+        Dim halfWidth As Double
 
         Dim extTop As Object
         Dim extBottom As Object
@@ -256,20 +256,20 @@ Partial Public Class frmRevisedLocation
             ' including when MapUnits cannot be read.
             Dim unit As String = g_MapWin.Project.MapUnits.ToLower
             If unit = "miles" OrElse unit = "kilometers" Then
-                tmp = 1 'for miles
+                halfWidth = 1 'for miles
             Else
-                tmp = 100
+                halfWidth = 100
             End If
         Catch er As Exception
-            tmp = 100
+            halfWidth = 100
         End Try
 
         ' The box is centred on the start vertex. For a vertex at (500, 200) with a half-width of
         ' 100 it spans x 400 to 600 and y 100 to 300.
-        extTop = Roadsf2.Shape(refShape).Point(begin.startPoint).y + tmp
-        extBottom = extTop - (2 * tmp)
-        extLeft = Roadsf2.Shape(refShape).Point(begin.startPoint).x - tmp
-        extRight = extLeft + (2 * tmp)
+        extTop = Roadsf2.Shape(refShape).Point(begin.startPoint).y + halfWidth
+        extBottom = extTop - (2 * halfWidth)
+        extLeft = Roadsf2.Shape(refShape).Point(begin.startPoint).x - halfWidth
+        extRight = extLeft + (2 * halfWidth)
 
         searchExtents = New MapWinGIS.Extents()
         searchExtents.SetBounds(extLeft, extBottom, 0.0, extRight, extTop, 0.0)
@@ -319,7 +319,7 @@ Partial Public Class frmRevisedLocation
         Dim result As Boolean = False
         Dim i As Integer
         Dim refShape As Integer = _end.RouteID
-        Dim tmp As Double
+        Dim halfWidth As Double
 
         Dim extTop As Object
         Dim extBottom As Object
@@ -329,18 +329,18 @@ Partial Public Class frmRevisedLocation
 
             Dim unit As String = g_MapWin.Project.MapUnits.ToLower
             If unit = "miles" OrElse unit = "kilometers" Then
-                tmp = 1 'for miles
+                halfWidth = 1 'for miles
             Else
-                tmp = 100
+                halfWidth = 100
             End If
         Catch er As Exception
-            tmp = 100
+            halfWidth = 100
         End Try
 
-        extTop = Roadsf2.Shape(refShape).Point(_end.endPoint).y + tmp
-        extBottom = extTop - (2 * tmp)
-        extLeft = Roadsf2.Shape(refShape).Point(_end.endPoint).x - tmp
-        extRight = extLeft + (2 * tmp)
+        extTop = Roadsf2.Shape(refShape).Point(_end.endPoint).y + halfWidth
+        extBottom = extTop - (2 * halfWidth)
+        extLeft = Roadsf2.Shape(refShape).Point(_end.endPoint).x - halfWidth
+        extRight = extLeft + (2 * halfWidth)
 
         searchExtents = New MapWinGIS.Extents()
         searchExtents.SetBounds(extLeft, extBottom, 0.0, extRight, extTop, 0.0)
@@ -389,7 +389,7 @@ Partial Public Class frmRevisedLocation
         Dim i As Integer
         Dim refShape As Integer = begin.RouteID
         Dim minDistance As Double
-        Dim tmp As Double
+        Dim halfWidth As Double
         Dim extTop As Object
         Dim extBottom As Object
         Dim extLeft As Object
@@ -399,21 +399,20 @@ Partial Public Class frmRevisedLocation
 
             Dim unit As String = g_MapWin.Project.MapUnits.ToLower
             If unit = "miles" OrElse unit = "kilometers" Then
-                tmp = 1 'for miles
+                halfWidth = 1 'for miles
             Else
-                tmp = 100
+                halfWidth = 100
             End If
         Catch er As Exception
-            tmp = 100
+            halfWidth = 100
         End Try
 
-        ptBegin = New MapWinGIS.Point()
         ptBegin = Roadsf2.Shape(refShape).Point(begin.startPoint)
 
-        extTop = ptBegin.y + tmp
-        extBottom = extTop - (2 * tmp)
-        extLeft = ptBegin.x - tmp
-        extRight = extLeft + (2 * tmp)
+        extTop = ptBegin.y + halfWidth
+        extBottom = extTop - (2 * halfWidth)
+        extLeft = ptBegin.x - halfWidth
+        extRight = extLeft + (2 * halfWidth)
 
         searchExtents = New MapWinGIS.Extents()
         searchExtents.SetBounds(extLeft, extBottom, 0.0, extRight, extTop, 0.0)

@@ -64,7 +64,7 @@ Partial Public Class frmRevisedLocation
             ' down).
             bGoingUp = GetGoingUpDirection(fi)
 
-            Dim ptStart As New MapWinGIS.Point
+            Dim ptStart As MapWinGIS.Point
             Dim ptEnd As New MapWinGIS.Point
             Dim found As Boolean = False
             ptStart = Point1Perp
@@ -81,8 +81,8 @@ Partial Public Class frmRevisedLocation
 
                     If bGoingUp Then
                         If fi.RouteID = RouteID Then
-                            Dim ptb As MapWinGIS.Point = CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(p1A)
-                            Dim pte As MapWinGIS.Point = CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(p1B)
+                            Dim ptb As MapWinGIS.Point = Roadsf2.Shape(fi.RouteID).Point(p1A)
+                            Dim pte As MapWinGIS.Point = Roadsf2.Shape(fi.RouteID).Point(p1B)
                             ' dTotDistance is still 0 here, so the full requested distance is
                             ' compared directly against the stretch from Point1Perp to vertex p1B.
                             If PointToPointDistance(Point1Perp, pte) >= CDbl(Distance.Text) Then
@@ -111,18 +111,18 @@ Partial Public Class frmRevisedLocation
                                 ' The remaining distance is the request minus what has been
                                 ' walked. If the next vertex lies beyond it, the end point falls
                                 ' inside this edge.
-                                If PointToPointDistance(ptStart, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1)) > CDbl(Distance.Text) - dTotDistance Then
-                                    ptEnd = FindPointAtDistance(ptStart, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1), CDbl(Distance.Text) - dTotDistance)
+                                If PointToPointDistance(ptStart, Roadsf2.Shape(fi.RouteID).Point(v1)) > CDbl(Distance.Text) - dTotDistance Then
+                                    ptEnd = FindPointAtDistance(ptStart, Roadsf2.Shape(fi.RouteID).Point(v1), CDbl(Distance.Text) - dTotDistance)
                                     dTotDistance += PointToPointDistance(ptStart, ptEnd)
                                     mydlayer.DrawLine(ptStart.x, ptStart.y, ptEnd.x, ptEnd.y, Color.Red)
                                     ' Exit For leaves both the While and the For, so fi stays
                                     ' non-Nothing and ptEnd keeps the interpolated point.
                                     Exit For
                                 Else
-                                    dTotDistance += PointToPointDistance(ptStart, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1))
-                                    mydlayer.DrawLine(ptStart.x, ptStart.y, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1).x, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1).y, Color.Red)
+                                    dTotDistance += PointToPointDistance(ptStart, Roadsf2.Shape(fi.RouteID).Point(v1))
+                                    mydlayer.DrawLine(ptStart.x, ptStart.y, Roadsf2.Shape(fi.RouteID).Point(v1).x, Roadsf2.Shape(fi.RouteID).Point(v1).y, Color.Red)
                                 End If
-                                ptStart = CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1)
+                                ptStart = Roadsf2.Shape(fi.RouteID).Point(v1)
                                 ' Reversed segments store their vertices the other way round, so
                                 ' the index step flips to keep following the road's direction.
                                 If fi.reversed = False Then v1 += 1 Else v1 -= 1
@@ -144,16 +144,16 @@ Partial Public Class frmRevisedLocation
                                 v2 -= 1
                             End If
                             While v1 <> v2
-                                If PointToPointDistance(ptStart, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1)) > CDbl(Distance.Text) - dTotDistance Then
-                                    ptEnd = FindPointAtDistance(ptStart, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1), CDbl(Distance.Text) - dTotDistance)
+                                If PointToPointDistance(ptStart, Roadsf2.Shape(fi.RouteID).Point(v1)) > CDbl(Distance.Text) - dTotDistance Then
+                                    ptEnd = FindPointAtDistance(ptStart, Roadsf2.Shape(fi.RouteID).Point(v1), CDbl(Distance.Text) - dTotDistance)
                                     dTotDistance += PointToPointDistance(ptStart, ptEnd)
                                     mydlayer.DrawLine(ptStart.x, ptStart.y, ptEnd.x, ptEnd.y, Color.Red)
                                     Exit For
                                 Else
-                                    dTotDistance += PointToPointDistance(ptStart, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1))
-                                    mydlayer.DrawLine(ptStart.x, ptStart.y, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1).x, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1).y, Color.Red)
+                                    dTotDistance += PointToPointDistance(ptStart, Roadsf2.Shape(fi.RouteID).Point(v1))
+                                    mydlayer.DrawLine(ptStart.x, ptStart.y, Roadsf2.Shape(fi.RouteID).Point(v1).x, Roadsf2.Shape(fi.RouteID).Point(v1).y, Color.Red)
                                 End If
-                                ptStart = CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1)
+                                ptStart = Roadsf2.Shape(fi.RouteID).Point(v1)
                                 If fi.reversed = False Then v1 += 1 Else v1 -= 1
                                 v += 1
                                 g_MapWin.StatusBar.ProgressBarValue = dTotDistance * 100 / CDbl(Distance.Text)
@@ -163,8 +163,8 @@ Partial Public Class frmRevisedLocation
                         fi = fi.finish
                     Else
                         If fi.RouteID = RouteID Then
-                            Dim ptb As MapWinGIS.Point = CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(p1A)
-                            Dim pte As MapWinGIS.Point = CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(p1B)
+                            Dim ptb As MapWinGIS.Point = Roadsf2.Shape(fi.RouteID).Point(p1A)
+                            Dim pte As MapWinGIS.Point = Roadsf2.Shape(fi.RouteID).Point(p1B)
                             ' When going down, the first stretch runs from Point1Perp back toward
                             ' vertex p1A instead of p1B.
                             If PointToPointDistance(Point1Perp, ptb) >= CDbl(Distance.Text) Then
@@ -185,16 +185,16 @@ Partial Public Class frmRevisedLocation
                                 v2 -= 1
                             End If
                             While v1 <> v2
-                                If PointToPointDistance(ptStart, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1)) > CDbl(Distance.Text) - dTotDistance Then
-                                    ptEnd = FindPointAtDistance(ptStart, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1), CDbl(Distance.Text) - dTotDistance)
+                                If PointToPointDistance(ptStart, Roadsf2.Shape(fi.RouteID).Point(v1)) > CDbl(Distance.Text) - dTotDistance Then
+                                    ptEnd = FindPointAtDistance(ptStart, Roadsf2.Shape(fi.RouteID).Point(v1), CDbl(Distance.Text) - dTotDistance)
                                     dTotDistance += PointToPointDistance(ptStart, ptEnd)
                                     mydlayer.DrawLine(ptStart.x, ptStart.y, ptEnd.x, ptEnd.y, Color.Red)
                                     Exit For
                                 Else
-                                    dTotDistance += PointToPointDistance(ptStart, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1))
-                                    mydlayer.DrawLine(ptStart.x, ptStart.y, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1).x, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1).y, Color.Red)
+                                    dTotDistance += PointToPointDistance(ptStart, Roadsf2.Shape(fi.RouteID).Point(v1))
+                                    mydlayer.DrawLine(ptStart.x, ptStart.y, Roadsf2.Shape(fi.RouteID).Point(v1).x, Roadsf2.Shape(fi.RouteID).Point(v1).y, Color.Red)
                                 End If
-                                ptStart = CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1)
+                                ptStart = Roadsf2.Shape(fi.RouteID).Point(v1)
                                 ' Going down reverses the index step used when going up.
                                 If fi.reversed = False Then v1 -= 1 Else v1 += 1
                                 v += 1
@@ -214,16 +214,16 @@ Partial Public Class frmRevisedLocation
                                 v2 -= 1
                             End If
                             While v1 <> v2
-                                If PointToPointDistance(ptStart, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1)) > CDbl(Distance.Text) - dTotDistance Then
-                                    ptEnd = FindPointAtDistance(ptStart, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1), CDbl(Distance.Text) - dTotDistance)
+                                If PointToPointDistance(ptStart, Roadsf2.Shape(fi.RouteID).Point(v1)) > CDbl(Distance.Text) - dTotDistance Then
+                                    ptEnd = FindPointAtDistance(ptStart, Roadsf2.Shape(fi.RouteID).Point(v1), CDbl(Distance.Text) - dTotDistance)
                                     dTotDistance += PointToPointDistance(ptStart, ptEnd)
                                     mydlayer.DrawLine(ptStart.x, ptStart.y, ptEnd.x, ptEnd.y, Color.Red)
                                     Exit For
                                 Else
-                                    dTotDistance += PointToPointDistance(ptStart, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1))
-                                    mydlayer.DrawLine(ptStart.x, ptStart.y, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1).x, CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1).y, Color.Red)
+                                    dTotDistance += PointToPointDistance(ptStart, Roadsf2.Shape(fi.RouteID).Point(v1))
+                                    mydlayer.DrawLine(ptStart.x, ptStart.y, Roadsf2.Shape(fi.RouteID).Point(v1).x, Roadsf2.Shape(fi.RouteID).Point(v1).y, Color.Red)
                                 End If
-                                ptStart = CType(Roadsf2.Shape(fi.RouteID), MapWinGIS.Shape).Point(v1)
+                                ptStart = Roadsf2.Shape(fi.RouteID).Point(v1)
                                 If fi.reversed = False Then v1 -= 1 Else v1 += 1
                                 v += 1
                                 g_MapWin.StatusBar.ProgressBarValue = dTotDistance * 100 / CDbl(Distance.Text)

@@ -40,7 +40,7 @@ Partial Public Class frmRevisedLocation
         Dim ip8 As Integer
         Dim ConsolidateRoadHead As ConsolidatedRoute
         Dim ConsolidateRoadTail As ConsolidatedRoute
-        Dim CurrentPoint As ConsolidatedRoute
+        Dim CurrentRoute As ConsolidatedRoute
         Dim TotalConsolidatedRoadPoints As Integer
         ' Inside this method the name Direction means this Boolean, not the Direction combo box.
         ' That is why the compass text is read in GetGoingUpDirection instead. True walks the
@@ -265,15 +265,15 @@ Partial Public Class frmRevisedLocation
 
             g_MapWin.StatusBar.ProgressBarValue = 66
 
-            CurrentPoint = ConsolidateRoadHead
+            CurrentRoute = ConsolidateRoadHead
             TotalConsolidatedRoadPoints = ConsolidateRoadHead.Points
 
             g_MapWin.StatusBar.ProgressBarValue = 100
 
             ' This walks forward from the head to the chosen road's entry, so the chain must
             ' contain bestshapeHandle.
-            Do While Not CurrentPoint.RouteID = bestshapeHandle
-                CurrentPoint = CurrentPoint.finish
+            Do While Not CurrentRoute.RouteID = bestshapeHandle
+                CurrentRoute = CurrentRoute.finish
             Loop
 
             Dim pplocB As MapWinGIS.Point
@@ -282,7 +282,7 @@ Partial Public Class frmRevisedLocation
             Dim OtherBestPoint As MapWinGIS.Point
 
 
-            Direction = GetGoingUpDirection(CurrentPoint)
+            Direction = GetGoingUpDirection(CurrentRoute)
 
             pplocB = New MapWinGIS.PointClass
             BestPoint = New MapWinGIS.PointClass()
@@ -306,20 +306,20 @@ Partial Public Class frmRevisedLocation
             g_MapWin.StatusBar.ResizeProgressBar()
 
             ' Exit For is the only way to leave both nested While loops at once when the distance
-            ' is reached. If the route runs out first, the second pass finds CurrentPoint already
+            ' is reached. If the route runs out first, the second pass finds CurrentRoute already
             ' Nothing and ends at once.
             For i = 0 To 1
 
-                While (Not CurrentPoint Is Nothing)
+                While (Not CurrentRoute Is Nothing)
                  
 
                     ' On the chosen road the walk starts at the point found near the intersection,
                     ' not at a vertex. Going up, it first heads to vertex p1B. Every other route
                     ' is walked in full between its startPoint and endPoint.
                     If (Direction = True) Then
-                        If CurrentPoint.RouteID = bestshapeHandle Then
-                            OtherBestPoint = Roadsf2.Shape(CurrentPoint.RouteID).Point(p1A)
-                            TempPoint1 = Roadsf2.Shape(CurrentPoint.RouteID).Point(p1B)
+                        If CurrentRoute.RouteID = bestshapeHandle Then
+                            OtherBestPoint = Roadsf2.Shape(CurrentRoute.RouteID).Point(p1A)
+                            TempPoint1 = Roadsf2.Shape(CurrentRoute.RouteID).Point(p1B)
                             If PointToPointDistance(Point1Perp, TempPoint1) >= CDbl(Distance.Text) Then
                                 BestPoint = FindPointAtDistance(Point1Perp, TempPoint1, Distance.Text)
                                 Distance2 += PointToPointDistance(pplocB, BestPoint)
@@ -330,7 +330,7 @@ Partial Public Class frmRevisedLocation
                                 mydlayer.DrawLine(Point1Perp.x, Point1Perp.y, TempPoint1.x, TempPoint1.y, Color.Red)
                                 startIndex = p1B
                                 pplocB = TempPoint1
-                                endpoint = CurrentPoint.endPoint
+                                endpoint = CurrentRoute.endPoint
                                 ' The stop index is set one step past the end vertex so that
                                 ' vertex is still visited. An endPoint of 7 stops the loop at 8,
                                 ' and an endPoint of 0 stops it at -1. The loop relies on indices
@@ -346,20 +346,20 @@ Partial Public Class frmRevisedLocation
                                     ' target is placed on that segment. With 1000 requested, 850
                                     ' covered and a 200-unit segment, the point lands 150 along it
                                     ' and Distance2 ends at 1000.
-                                    If PointToPointDistance(pplocB, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex)) > CDbl(Distance.Text) - Distance2 Then
-                                        BestPoint = FindPointAtDistance(pplocB, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex), CDbl(Distance.Text) - Distance2)
+                                    If PointToPointDistance(pplocB, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex)) > CDbl(Distance.Text) - Distance2 Then
+                                        BestPoint = FindPointAtDistance(pplocB, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex), CDbl(Distance.Text) - Distance2)
                                         Distance2 += PointToPointDistance(pplocB, BestPoint)
                                         mydlayer.DrawLine(pplocB.x, pplocB.y, BestPoint.x, BestPoint.y, Color.Red)
                                         Exit For
                                     Else
-                                        Distance2 += PointToPointDistance(pplocB, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex))
-                                        mydlayer.DrawLine(pplocB.x, pplocB.y, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex).x, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex).y, Color.Red)
-                                        pplocB = Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex)
+                                        Distance2 += PointToPointDistance(pplocB, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex))
+                                        mydlayer.DrawLine(pplocB.x, pplocB.y, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex).x, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex).y, Color.Red)
+                                        pplocB = Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex)
 
                                         ' On a reversed part the index falls instead of rising
                                         ' while walking forward. The backward walk flips the same
                                         ' way.
-                                        If Not CurrentPoint.reversed Then
+                                        If Not CurrentRoute.reversed Then
                                             startIndex = startIndex + 1
                                         Else
                                             startIndex = startIndex - 1
@@ -375,25 +375,25 @@ Partial Public Class frmRevisedLocation
                                
                             End If
                         Else
-                            startIndex = CurrentPoint.startPoint
-                            endpoint = CurrentPoint.endPoint
+                            startIndex = CurrentRoute.startPoint
+                            endpoint = CurrentRoute.endPoint
                             If Not endpoint = 0 Then
                                 endpoint = endpoint + 1
                             Else
                                 endpoint = endpoint - 1
                             End If
                             While Not startIndex = endpoint
-                                If PointToPointDistance(pplocB, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex)) > CDbl(Distance.Text) - Distance2 Then
-                                    BestPoint = FindPointAtDistance(pplocB, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex), CDbl(Distance.Text) - Distance2)
+                                If PointToPointDistance(pplocB, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex)) > CDbl(Distance.Text) - Distance2 Then
+                                    BestPoint = FindPointAtDistance(pplocB, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex), CDbl(Distance.Text) - Distance2)
                                     Distance2 += PointToPointDistance(pplocB, BestPoint)
                                     mydlayer.DrawLine(pplocB.x, pplocB.y, BestPoint.x, BestPoint.y, Color.Red)
                                     Exit For
                                 Else
-                                    Distance2 += PointToPointDistance(pplocB, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex))
-                                    mydlayer.DrawLine(pplocB.x, pplocB.y, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex).x, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex).y, Color.Red)
-                                    pplocB = Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex)
+                                    Distance2 += PointToPointDistance(pplocB, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex))
+                                    mydlayer.DrawLine(pplocB.x, pplocB.y, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex).x, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex).y, Color.Red)
+                                    pplocB = Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex)
 
-                                    If Not CurrentPoint.reversed Then
+                                    If Not CurrentRoute.reversed Then
                                         startIndex = startIndex + 1
                                     Else
                                         startIndex = startIndex - 1
@@ -404,11 +404,11 @@ Partial Public Class frmRevisedLocation
                                 End If
                             End While
                         End If
-                        CurrentPoint = CurrentPoint.finish
+                        CurrentRoute = CurrentRoute.finish
                     Else
-                        If CurrentPoint.RouteID = bestshapeHandle Then
-                            OtherBestPoint = Roadsf2.Shape(CurrentPoint.RouteID).Point(p1A)
-                            TempPoint1 = Roadsf2.Shape(CurrentPoint.RouteID).Point(p1B)
+                        If CurrentRoute.RouteID = bestshapeHandle Then
+                            OtherBestPoint = Roadsf2.Shape(CurrentRoute.RouteID).Point(p1A)
+                            TempPoint1 = Roadsf2.Shape(CurrentRoute.RouteID).Point(p1B)
                             ' Going down, the first leg runs from the start point to vertex p1A
                             ' instead of p1B, and later routes are walked from endPoint back to
                             ' startPoint.
@@ -422,24 +422,24 @@ Partial Public Class frmRevisedLocation
                                 mydlayer.DrawLine(Point1Perp.x, Point1Perp.y, OtherBestPoint.x, OtherBestPoint.y, Color.Red)
                                 startIndex = p1A
                                 pplocB = OtherBestPoint
-                                endpoint = CurrentPoint.startPoint
+                                endpoint = CurrentRoute.startPoint
                                 If Not endpoint = 0 Then
                                     endpoint = endpoint + 1
                                 Else
                                     endpoint = endpoint - 1
                                 End If
                                 While Not endpoint = startIndex
-                                    If PointToPointDistance(pplocB, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex)) > CDbl(Distance.Text) - Distance2 Then
-                                        BestPoint = FindPointAtDistance(pplocB, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex), CDbl(Distance.Text) - Distance2)
+                                    If PointToPointDistance(pplocB, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex)) > CDbl(Distance.Text) - Distance2 Then
+                                        BestPoint = FindPointAtDistance(pplocB, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex), CDbl(Distance.Text) - Distance2)
                                         Distance2 += PointToPointDistance(pplocB, BestPoint)
 
                                         mydlayer.DrawLine(pplocB.x, pplocB.y, BestPoint.x, BestPoint.y, Color.Red)
                                         Exit For
                                     Else
-                                        Distance2 += PointToPointDistance(pplocB, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex))
-                                        mydlayer.DrawLine(pplocB.x, pplocB.y, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex).x, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex).y, Color.Red)
-                                        pplocB = Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex)
-                                        If Not CurrentPoint.reversed Then
+                                        Distance2 += PointToPointDistance(pplocB, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex))
+                                        mydlayer.DrawLine(pplocB.x, pplocB.y, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex).x, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex).y, Color.Red)
+                                        pplocB = Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex)
+                                        If Not CurrentRoute.reversed Then
                                             startIndex = startIndex - 1
                                         Else
                                             startIndex = startIndex + 1
@@ -452,25 +452,25 @@ Partial Public Class frmRevisedLocation
                                 
                             End If
                         Else
-                            startIndex = CurrentPoint.endPoint
-                            endpoint = CurrentPoint.startPoint
+                            startIndex = CurrentRoute.endPoint
+                            endpoint = CurrentRoute.startPoint
                             If Not endpoint = 0 Then
                                 endpoint = endpoint + 1
                             Else
                                 endpoint = endpoint - 1
                             End If
                             While Not startIndex = endpoint
-                                If PointToPointDistance(pplocB, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex)) > CDbl(Distance.Text) - Distance2 Then
-                                    BestPoint = FindPointAtDistance(pplocB, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex), CDbl(Distance.Text) - Distance2)
+                                If PointToPointDistance(pplocB, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex)) > CDbl(Distance.Text) - Distance2 Then
+                                    BestPoint = FindPointAtDistance(pplocB, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex), CDbl(Distance.Text) - Distance2)
                                     Distance2 += PointToPointDistance(pplocB, BestPoint)
 
                                     mydlayer.DrawLine(pplocB.x, pplocB.y, BestPoint.x, BestPoint.y, Color.Red)
                                     Exit For
                                 Else
-                                    Distance2 += PointToPointDistance(pplocB, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex))
-                                    mydlayer.DrawLine(pplocB.x, pplocB.y, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex).x, Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex).y, Color.Red)
-                                    pplocB = Roadsf2.Shape(CurrentPoint.RouteID).Point(startIndex)
-                                    If Not CurrentPoint.reversed Then
+                                    Distance2 += PointToPointDistance(pplocB, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex))
+                                    mydlayer.DrawLine(pplocB.x, pplocB.y, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex).x, Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex).y, Color.Red)
+                                    pplocB = Roadsf2.Shape(CurrentRoute.RouteID).Point(startIndex)
+                                    If Not CurrentRoute.reversed Then
                                         startIndex = startIndex - 1
                                     Else
                                         startIndex = startIndex + 1
@@ -483,7 +483,7 @@ Partial Public Class frmRevisedLocation
 
 
                         End If
-                        CurrentPoint = CurrentPoint.start
+                        CurrentRoute = CurrentRoute.start
                     End If
 
                 End While
@@ -497,7 +497,7 @@ Partial Public Class frmRevisedLocation
 
             ' When the route runs out before the distance is reached, the marker goes on the last
             ' vertex visited and Distance2 is shorter than requested.
-            If CurrentPoint Is Nothing Then
+            If CurrentRoute Is Nothing Then
                 BestPoint = pplocB
             End If
             ' Marker radius and cross arms are Distance2 / 50, so a distance of 1000 gives 20

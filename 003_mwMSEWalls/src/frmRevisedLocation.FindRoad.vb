@@ -13,7 +13,7 @@ Partial Public Class frmRevisedLocation
         Dim dist As Double
         Dim shpIndex(), I1 As Integer
         Dim ExtentRect, ExtentRectMin, ExtentRectMax As MapWinGIS.Extents
-        Dim rval1, rval2, rval3, rval4, cX, cY As Double
+        Dim boxBottom, boxLeft, boxTop, boxRight, cX, cY As Double
         Dim n As Integer
         Dim sf As MapWinGIS.Shapefile
         ' Find the closest shape
@@ -55,18 +55,18 @@ Partial Public Class frmRevisedLocation
 
             ' This builds a search square 800 map units wide centred on the point. For example,
             ' X=1000 and Y=2000 give X 600 to 1400 and Y 1600 to 2400.
-            rval3 = cY + 400
+            boxTop = cY + 400
 
-            rval1 = rval3 - 2 * 400
+            boxBottom = boxTop - 2 * 400
 
             cX = CDbl(txtX.Text)
 
-            rval2 = cX - 400
+            boxLeft = cX - 400
 
-            rval4 = rval2 + 2 * 400
+            boxRight = boxLeft + 2 * 400
 
             ExtentRect = New MapWinGIS.Extents
-            ExtentRect.SetBounds(rval2, rval1, 0, rval4, rval3, 0)
+            ExtentRect.SetBounds(boxLeft, boxBottom, 0, boxRight, boxTop, 0)
 
             'shapefile in scope
             ' Layer handles need not be contiguous, so invalid ones are skipped.
@@ -140,7 +140,7 @@ Partial Public Class frmRevisedLocation
     Private Sub FindAddressFromXY(ByVal index As Integer, ByVal sf As MapWinGIS.Shapefile)
         Dim P1, P2 As MapWinGIS.Point
         Dim i, minIndex As Integer
-        Dim len, pointDist As Double
+        Dim nearestDist, pointDist As Double
         Dim distSum, distSofar, fraction As Double
 
         Dim rr As RoadLocation.SegmentRow
@@ -164,7 +164,7 @@ Partial Public Class frmRevisedLocation
         Dim roadLSS As New LineSFStream(g_roadSFname)
         roadLSS.setShapeNumber(index)
 
-        len = PointToPointDistance(P2, roadLSS.point(0))
+        nearestDist = PointToPointDistance(P2, roadLSS.point(0))
 
         minIndex = 0
         P1 = roadLSS.point(0)
@@ -173,9 +173,9 @@ Partial Public Class frmRevisedLocation
         For i = 1 To roadLSS.NumPoints - 1
             pointDist = PointToPointDistance(P2, roadLSS.point(i))
             distSum = distSum + PointToPointDistance(P1, roadLSS.point(i))
-            If pointDist < len Then
+            If pointDist < nearestDist Then
                 distSofar = distSum
-                len = pointDist
+                nearestDist = pointDist
                 minIndex = i
             End If
             P1 = roadLSS.point(i)

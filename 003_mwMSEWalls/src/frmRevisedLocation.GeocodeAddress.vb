@@ -28,7 +28,7 @@ Partial Public Class frmRevisedLocation
         Dim ptX1 As Object
         Dim ptX2 As Object
         Dim searchExtent As Extents
-        Dim BadMethod As Boolean = False
+        Dim notMilesOrKm As Boolean = False
         Dim e As Exception
 
 
@@ -38,9 +38,9 @@ Partial Public Class frmRevisedLocation
             mapUnits = g_MapWin.Project.MapUnits.ToLower
             ' Only projects in miles or kilometers search one unit around the end point. Every
             ' other unit, or a failure to read the units, searches 100.
-            BadMethod = (mapUnits <> "miles" _
+            notMilesOrKm = (mapUnits <> "miles" _
                     AndAlso mapUnits <> "kilometers")
-            If Not BadMethod Then
+            If Not notMilesOrKm Then
 
                 unitsFactor = 1
 
@@ -56,7 +56,6 @@ Partial Public Class frmRevisedLocation
             unitsFactor = 100
         End Try
 
-        point0 = New MapWinGIS.Point
         point0 = Roadsf2.Shape(rte).Point(_end.endPoint)
 
 
@@ -148,7 +147,7 @@ Partial Public Class frmRevisedLocation
         ' Enter this sub if the MakePoint function is successful
         ' at generating the coordinates of the point.  
 
-        Dim W As Point = New Point
+        Dim W As Point
         ' Exceptions from MakePoint propagate here, and the X and Y boxes keep their old values.
         W = MakePoint()
 
@@ -163,7 +162,7 @@ Partial Public Class frmRevisedLocation
 
     Private Function MakePoint() As Point
         'Top level function, calls other supporting functions as necessary.
-        Dim MyPoint As Point = New Point 'This is one we will return
+        Dim MyPoint As Point 'This is one we will return
         If TxtAddress.Text = "" Then
             Throw New Exception("Please enter an address")
         End If
@@ -191,9 +190,9 @@ Partial Public Class frmRevisedLocation
         ' A lone number is accepted without rewriting the text. A lone word is treated as a
         ' cross-street name.
         If InputSplit.Length = 1 Then 'Just an address number
-            Dim FakeDirection As Integer
+            Dim houseNumber As Integer
             Try 'See if there is a road name
-                FakeDirection = CInt(InputSplit(0))
+                houseNumber = CInt(InputSplit(0))
                 isGoodAddress = True 'if it is just a number, true. Either way just the number shows up.
             Catch e As Exception 'Not just a number. No direction.
                 isGoodAddress = False
@@ -372,7 +371,7 @@ Partial Public Class frmRevisedLocation
         ' 100, RTo 200, house 150 and a road 400 units long give targetLength = (150 - 100) * 400
         ' / 100 = 200.
         numSteps = _R.RToAddress - _R.RFromAddress
-        Dim tempPoint As Point = New Point
+        Dim tempPoint As Point
         tempPoint = RoadsSF.Shape(_R.ID).Point(0)
         For i As Integer = 1 To RoadsSF.Shape(_R.ID).numPoints - 1
             roadpart += PointToPointDistance(tempPoint, RoadsSF.Shape(_R.ID).Point(i))
@@ -410,36 +409,34 @@ Partial Public Class frmRevisedLocation
         'I split address into a string array that separates the spaces with each entry separate id of 0, 1, 2, etc.
 
         'Transforms user data into appropriate street name and house number
-        Dim temp3 As String
-        Dim Reparse1 As Integer
-        Dim Reparse2 As Integer
-        Dim temp6() As String
+        Dim reparsed As String
+        Dim startIndex As Integer
+        Dim charIndex As Integer
 
-        Reparse1 = 0 'Skips the leading whitespace
+        startIndex = 0 'Skips the leading whitespace
         ' Text made only of whitespace runs past the end and throws. isGoodAddress turns that into
         ' "The Address Was Somehow Invalid."
-        Do Until System.Char.IsWhiteSpace(TxtAddress.Text(Reparse1)) = False
-            Reparse1 = Reparse1 + 1
+        Do Until System.Char.IsWhiteSpace(TxtAddress.Text(startIndex)) = False
+            startIndex = startIndex + 1
         Loop
-        temp3 = CType(TxtAddress.Text(Reparse1), String)
-        'Makes temp3 become the first character in the address line
-        Reparse1 = Reparse1 + 1
+        reparsed = CType(TxtAddress.Text(startIndex), String)
+        'Makes reparsed become the first character in the address line
+        startIndex = startIndex + 1
         ' Inserts a space between a digit and a following letter or symbol, so "123N" splits as
         ' "123 N". Repeated spaces still yield empty entries after Split.
-        For Reparse2 = Reparse1 To TxtAddress.Text.Length - 1 Step 1
-            If System.Char.IsDigit(TxtAddress.Text(Reparse2 - 1)) = True Then
-                If (System.Char.IsDigit(TxtAddress.Text(Reparse2)) = False And System.Char.IsWhiteSpace(TxtAddress.Text(Reparse2)) = False) Then
+        For charIndex = startIndex To TxtAddress.Text.Length - 1 Step 1
+            If System.Char.IsDigit(TxtAddress.Text(charIndex - 1)) = True Then
+                If (System.Char.IsDigit(TxtAddress.Text(charIndex)) = False And System.Char.IsWhiteSpace(TxtAddress.Text(charIndex)) = False) Then
                     'If a digit is followed by something that is neither
                     'a digit nor a whitespace, add a space
                     'between them for later address processing
 
-                    temp3 = temp3 + " "
+                    reparsed = reparsed + " "
                 End If
             End If
-            temp3 = temp3 + TxtAddress.Text(Reparse2)
+            reparsed = reparsed + TxtAddress.Text(charIndex)
         Next
-        temp6 = Split(temp3, " ")
-        AddressSplit = temp6
+        AddressSplit = Split(reparsed, " ")
     End Function
     Private Function IntersectingRoads() As Point
 

@@ -7,7 +7,7 @@ Partial Public Class frmRevisedLocation
         Dim m2 As Double
         Dim intercept1 As Double
         Dim intercept2 As Double
-        Dim asdf As New MapWinGIS.Point
+        Dim crossing As New MapWinGIS.Point
         Dim greaty As Double
         Dim lessy As Double
         Dim greatx As Double
@@ -35,11 +35,11 @@ Partial Public Class frmRevisedLocation
 
         ' Example: m1 = 1 with intercept 0, and m2 = -1 with intercept 2, gives x = -(2 - 0) / (-1
         ' - 1) = 1 and y = 1.
-        asdf.x = -(intercept2 - intercept1) / (-m1 + m2)
-        asdf.y = (m1 * asdf.x) + intercept1
+        crossing.x = -(intercept2 - intercept1) / (-m1 + m2)
+        crossing.y = (m1 * crossing.x) + intercept1
         ' A vertical segment meets the other segment's line at its own x.
-        If A2.x = A1.x Then asdf.x = A1.x : asdf.y = (m2 * asdf.x) + intercept2
-        If B2.x = B1.x Then asdf.x = B1.x : asdf.y = (m1 * asdf.x) + intercept1
+        If A2.x = A1.x Then crossing.x = A1.x : crossing.y = (m2 * crossing.x) + intercept2
+        If B2.x = B1.x Then crossing.x = B1.x : crossing.y = (m1 * crossing.x) + intercept1
 
         greaty = A1.y
         If A2.y > greaty Then greaty = A2.y
@@ -59,7 +59,7 @@ Partial Public Class frmRevisedLocation
 
         ' The crossing has to fall inside the box both segments' boxes share, with edges
         ' included, so on both segments. Otherwise the call throws.
-        If asdf.x <= greatx AndAlso asdf.x >= lessx AndAlso asdf.y >= lessy AndAlso asdf.y <= greaty Then Return asdf Else Throw New Exception("nope2")
+        If crossing.x <= greatx AndAlso crossing.x >= lessx AndAlso crossing.y >= lessy AndAlso crossing.y <= greaty Then Return crossing Else Throw New Exception("nope2")
 
     End Function
 
@@ -99,25 +99,25 @@ Partial Public Class frmRevisedLocation
         Dim d2 As Double
         Dim point2 As Integer
         Dim jj As Integer = 0
-        Dim asdf As New MapWinGIS.Point
+        Dim target As New MapWinGIS.Point
         Dim priorPoint As New MapWinGIS.Point
         Dim pp As New MapWinGIS.Point
         Dim pp2 As New MapWinGIS.Point
 
-        asdf.x = X
-        asdf.y = Y
+        target.x = X
+        target.y = Y
 
         Dim s1 As New LineSFStream(g_roadSFname)
         s1.setShapeNumber(index)
 
-        d = PointToPointDistance(asdf, s1.point(0))      'starting distance x-to-point1
+        d = PointToPointDistance(target, s1.point(0))      'starting distance x-to-point1
 
         ' cd1 is shared across calls and only ever lowered, so it must be reset before a new
         ' search. The first segment is always checked for the perpendicular, even off screen,
         ' which needs a shape with at least two vertices; a foot off the segment gives vertex 0.
         If d < cd1 Then
             cd1 = d
-            Point1Perp = makePerpPoint(s1.point(1), s1.point(0), asdf)
+            Point1Perp = makePerpPoint(s1.point(1), s1.point(0), target)
             If Not RectHolds(s1.point(0), s1.point(1), Point1Perp) Then Point1Perp = s1.point(0)
             p1A = 0
             p1B = 1
@@ -130,14 +130,14 @@ Partial Public Class frmRevisedLocation
             'keep track of closest point at each point shown on screen
             If Not (pp.x < g_MapWin.View.Extents.xMin Or pp.x > g_MapWin.View.Extents.xMax Or pp.y < g_MapWin.View.Extents.yMin Or pp.y > g_MapWin.View.Extents.yMax) Then
                 'on screen
-                pp2 = makePerpPoint(pp, priorPoint, asdf)
+                pp2 = makePerpPoint(pp, priorPoint, target)
                 ' The foot of the perpendicular counts only if it lies within the segment's
                 ' bounding box. Otherwise the vertex pp is used.
                 If RectHolds(priorPoint, pp, pp2) Then
-                    d2 = PointToPointDistance(asdf, pp2)
+                    d2 = PointToPointDistance(target, pp2)
                 Else
                     pp2 = pp
-                    d2 = PointToPointDistance(asdf, pp)
+                    d2 = PointToPointDistance(target, pp)
                 End If
 
                 If d2 < d Then
@@ -169,24 +169,24 @@ Partial Public Class frmRevisedLocation
     Private Function least(ByVal d1 As Double, ByVal d2 As Double, ByVal d3 As Double, ByVal d4 As Double) As Integer
 
 
-        Dim jjjjj As Integer
+        Dim leastIndex As Integer
 
         d1 = Math.Abs(d1)
         d2 = Math.Abs(d2)
         d3 = Math.Abs(d3)
         d4 = Math.Abs(d4)
         If d1 <= d2 AndAlso d1 <= d3 AndAlso d1 <= d4 Then
-            jjjjj = 1
+            leastIndex = 1
         ElseIf d2 <= d1 AndAlso d2 <= d3 AndAlso d2 <= d4 Then
-            jjjjj = 2
+            leastIndex = 2
         ElseIf d3 <= d2 AndAlso d3 <= d1 AndAlso d3 <= d4 Then
-            jjjjj = 3
+            leastIndex = 3
         ElseIf d4 <= d2 AndAlso d4 <= d3 AndAlso d4 <= d1 Then
-            jjjjj = 4
+            leastIndex = 4
         Else : End If
 
 
-        Return jjjjj
+        Return leastIndex
 
 
     End Function
@@ -224,12 +224,12 @@ Partial Public Class frmRevisedLocation
     ''' </summary>
     Private Sub PAtGreatestDistance(ByRef A As MapWinGIS.Point, ByRef B As MapWinGIS.Point, ByVal p As MapWinGIS.Point)
 
-        Dim shhh As New MapWinGIS.Point
+        Dim oldA As MapWinGIS.Point
 
-        shhh = A
+        oldA = A
         If greatest(PointToPointDistance(A, p), PointToPointDistance(B, p)) = PointToPointDistance(B, p) Then
             A = B
-            B = shhh
+            B = oldA
 
         End If
 
@@ -305,7 +305,7 @@ Partial Public Class frmRevisedLocation
 
         Dim i As Integer
         Dim toReturn As New TwoSlopes
-        Dim sing(4) As Double
+        Dim slopes(4) As Double
 
         Dim point1, point2, point3, point4, point5, point6, point7, point8 As MapWinGIS.Point
 
@@ -314,47 +314,47 @@ Partial Public Class frmRevisedLocation
         point3 = Roadsf2.Shape(R2).Point(a2)
         point4 = Roadsf2.Shape(R2).Point(b2)
 
-        sing(1) = Math.Abs(sing(1))
-        If point1.x = point2.x Then sing(1) = Double.PositiveInfinity Else sing(1) = (point2.y - point1.y) / (point2.x - point1.x)
-        sing(1) = Math.Abs(sing(1))
-        If point3.x = point4.x Then sing(2) = Double.PositiveInfinity Else sing(2) = (point4.y - point3.y) / (point4.x - point3.x)
-        sing(2) = Math.Abs(sing(2))
+        slopes(1) = Math.Abs(slopes(1))
+        If point1.x = point2.x Then slopes(1) = Double.PositiveInfinity Else slopes(1) = (point2.y - point1.y) / (point2.x - point1.x)
+        slopes(1) = Math.Abs(slopes(1))
+        If point3.x = point4.x Then slopes(2) = Double.PositiveInfinity Else slopes(2) = (point4.y - point3.y) / (point4.x - point3.x)
+        slopes(2) = Math.Abs(slopes(2))
 
         If Not R3 = -1 Then
             point5 = Roadsf2.Shape(R3).Point(a3)
             point6 = Roadsf2.Shape(R3).Point(b3)
-            If point5.x = point6.x Then sing(3) = Double.PositiveInfinity Else sing(3) = (point6.y - point5.y) / (point6.x - point5.x)
-            sing(3) = Math.Abs(sing(3))
+            If point5.x = point6.x Then slopes(3) = Double.PositiveInfinity Else slopes(3) = (point6.y - point5.y) / (point6.x - point5.x)
+            slopes(3) = Math.Abs(slopes(3))
         Else
             ' An absent segment (R = -1) is set to negative infinity, so it can only be picked as
             ' second when nothing else is lower.
-            sing(3) = Double.NegativeInfinity
+            slopes(3) = Double.NegativeInfinity
         End If
 
         If Not R4 = -1 Then
             point7 = Roadsf2.Shape(R4).Point(a4)
             point8 = Roadsf2.Shape(R4).Point(b4)
-            If point7.x = point8.x Then sing(4) = Double.PositiveInfinity Else sing(4) = (point8.y - point7.y) / (point8.x - point7.x)
-            sing(4) = Math.Abs(sing(4))
+            If point7.x = point8.x Then slopes(4) = Double.PositiveInfinity Else slopes(4) = (point8.y - point7.y) / (point8.x - point7.x)
+            slopes(4) = Math.Abs(slopes(4))
 
         Else
 
-            sing(4) = Double.NegativeInfinity
+            slopes(4) = Double.NegativeInfinity
         End If
 
         ' Ties keep the lower index.
         toReturn.first = 1
-        If sing(2) > sing(toReturn.first) Then toReturn.first = 2
-        If sing(3) > sing(toReturn.first) Then toReturn.first = 3
-        If sing(4) > sing(toReturn.first) Then toReturn.first = 4
+        If slopes(2) > slopes(toReturn.first) Then toReturn.first = 2
+        If slopes(3) > slopes(toReturn.first) Then toReturn.first = 3
+        If slopes(4) > slopes(toReturn.first) Then toReturn.first = 4
         toReturn.second = 0
 
-        ' sing(4) has five elements, so this loops over 1 to 4. Index 0 is never used.
-        For i = 1 To sing.Length - 1
+        ' slopes(4) has five elements, so this loops over 1 to 4. Index 0 is never used.
+        For i = 1 To slopes.Length - 1
             If Not i = toReturn.first Then
                 If toReturn.second = 0 Then
                     toReturn.second = i
-                ElseIf sing(i) > sing(toReturn.second) Then
+                ElseIf slopes(i) > slopes(toReturn.second) Then
                     toReturn.second = i
                 End If
             End If
@@ -363,7 +363,7 @@ Partial Public Class frmRevisedLocation
         ' When a segment is absent and the two chosen slopes differ by more than 1, only one slope
         ' counts, so second is set to first. An infinite first against a finite second always
         ' differs by more than 1. Two infinite slopes give NaN, the test fails, and both are kept.
-        If ((R4 = -1) Or (R3 = -1)) AndAlso (Math.Abs(sing(toReturn.first) - sing(toReturn.second)) > 1) Then toReturn.second = toReturn.first
+        If ((R4 = -1) Or (R3 = -1)) AndAlso (Math.Abs(slopes(toReturn.first) - slopes(toReturn.second)) > 1) Then toReturn.second = toReturn.first
         Return toReturn
     End Function
     ''' <summary>
@@ -375,7 +375,7 @@ Partial Public Class frmRevisedLocation
                                     ByVal a4 As Integer, ByVal b4 As Integer, ByVal R4 As Integer) As TwoSlopes
 
         Dim i As Integer
-        Dim sing(4) As Double
+        Dim slopes(4) As Double
         Dim point1 As MapWinGIS.Point = Roadsf2.Shape(R1).Point(a1)
         Dim point2 As MapWinGIS.Point = Roadsf2.Shape(R1).Point(b1)
         Dim point3 As MapWinGIS.Point = Roadsf2.Shape(R2).Point(a2)
@@ -386,46 +386,46 @@ Partial Public Class frmRevisedLocation
         Dim point8 As MapWinGIS.Point
         Dim toReturn As TwoSlopes
 
-        sing(1) = Math.Abs(sing(1))
-        If point1.x = point2.x Then sing(1) = Double.PositiveInfinity Else sing(1) = (point2.y - point1.y) / (point2.x - point1.x)
-        sing(1) = Math.Abs(sing(1))
-        If point3.x = point4.x Then sing(2) = Double.PositiveInfinity Else sing(2) = (point4.y - point3.y) / (point4.x - point3.x)
-        sing(2) = Math.Abs(sing(2))
+        slopes(1) = Math.Abs(slopes(1))
+        If point1.x = point2.x Then slopes(1) = Double.PositiveInfinity Else slopes(1) = (point2.y - point1.y) / (point2.x - point1.x)
+        slopes(1) = Math.Abs(slopes(1))
+        If point3.x = point4.x Then slopes(2) = Double.PositiveInfinity Else slopes(2) = (point4.y - point3.y) / (point4.x - point3.x)
+        slopes(2) = Math.Abs(slopes(2))
 
         If Not R3 = -1 Then
             point5 = Roadsf2.Shape(R3).Point(a3)
             point6 = Roadsf2.Shape(R3).Point(b3)
-            If point5.x = point6.x Then sing(3) = Double.PositiveInfinity Else sing(3) = (point6.y - point5.y) / (point6.x - point5.x)
-            sing(3) = Math.Abs(sing(3))
+            If point5.x = point6.x Then slopes(3) = Double.PositiveInfinity Else slopes(3) = (point6.y - point5.y) / (point6.x - point5.x)
+            slopes(3) = Math.Abs(slopes(3))
         Else
             ' An absent segment is set to positive infinity, so it is never preferred over a
             ' present one.
-            sing(3) = Double.PositiveInfinity
+            slopes(3) = Double.PositiveInfinity
         End If
 
         If Not R4 = -1 Then
             point7 = Roadsf2.Shape(R4).Point(a4)
             point8 = Roadsf2.Shape(R4).Point(b4)
-            If point7.x = point8.x Then sing(4) = Double.PositiveInfinity Else sing(4) = (point8.y - point7.y) / (point8.x - point7.x)
-            sing(4) = Math.Abs(sing(4))
+            If point7.x = point8.x Then slopes(4) = Double.PositiveInfinity Else slopes(4) = (point8.y - point7.y) / (point8.x - point7.x)
+            slopes(4) = Math.Abs(slopes(4))
 
         Else
 
-            sing(4) = Double.PositiveInfinity
+            slopes(4) = Double.PositiveInfinity
         End If
 
         toReturn = New TwoSlopes
         toReturn.first = 1
-        If sing(2) < sing(toReturn.first) Then toReturn.first = 2
-        If sing(3) < sing(toReturn.first) Then toReturn.first = 3
-        If sing(4) < sing(toReturn.first) Then toReturn.first = 4
+        If slopes(2) < slopes(toReturn.first) Then toReturn.first = 2
+        If slopes(3) < slopes(toReturn.first) Then toReturn.first = 3
+        If slopes(4) < slopes(toReturn.first) Then toReturn.first = 4
         toReturn.second = 0
 
-        For i = 1 To sing.Length - 1
+        For i = 1 To slopes.Length - 1
             If Not i = toReturn.first Then
                 If toReturn.second = 0 Then
                     toReturn.second = i
-                ElseIf sing(i) < sing(toReturn.second) Then
+                ElseIf slopes(i) < slopes(toReturn.second) Then
                     toReturn.second = i
                 End If
             End If
@@ -433,7 +433,7 @@ Partial Public Class frmRevisedLocation
 
         ' When a segment is absent and the two chosen slopes differ by more than 1, only one slope
         ' counts, so second is set to first. Two infinite slopes give NaN and are both kept.
-        If ((R4 = -1) Or (R3 = -1)) AndAlso (Math.Abs(sing(toReturn.first) - sing(toReturn.second)) > 1) Then toReturn.second = toReturn.first
+        If ((R4 = -1) Or (R3 = -1)) AndAlso (Math.Abs(slopes(toReturn.first) - slopes(toReturn.second)) > 1) Then toReturn.second = toReturn.first
         Return toReturn
     End Function
     ''' <summary>
@@ -444,22 +444,22 @@ Partial Public Class frmRevisedLocation
         Dim d As Double
         Dim d2 As Double
         Dim point2 As Integer
-        Dim asdf As New MapWinGIS.Point
+        Dim target As New MapWinGIS.Point
         Dim pp As New MapWinGIS.Point
-        asdf.x = CDbl(xText.Text)
-        asdf.y = CDbl(yText.Text)
+        target.x = CDbl(xText.Text)
+        target.y = CDbl(yText.Text)
 
         Dim s1 As New LineSFStream(g_roadSFname)
         s1.setShapeNumber(index)
 
-        d = PointToPointDistance(asdf, s1.point(0))      'starting distance x-to-point1
+        d = PointToPointDistance(target, s1.point(0))      'starting distance x-to-point1
         For point2 = 1 To s1.NumPoints - 1 'over every segment in the shape...
             pp = s1.point(point2)
 
             'keep track of closest point at each point shown on screen
             If Not (pp.x < g_MapWin.View.Extents.xMin Or pp.x > g_MapWin.View.Extents.xMax Or pp.y < g_MapWin.View.Extents.yMin Or pp.y > g_MapWin.View.Extents.yMax) Then
                 'on screen
-                d2 = PointToPointDistance(asdf, pp)
+                d2 = PointToPointDistance(target, pp)
                 If d2 < d Then
                     d = d2
 

@@ -24,8 +24,8 @@ Partial Public Class frmRevisedLocation
         Dim closestNode As Integer
         Dim node, i, shpNode As Integer
         Dim point1 As MapWinGIS.Point
-        Dim pointX As MapWinGIS.Point
-        Dim pointY As MapWinGIS.Point
+        Dim clickPoint As MapWinGIS.Point
+        Dim prevVertex As MapWinGIS.Point
         Dim roadDistance As Double
         Dim partialDistance As Double
 
@@ -61,7 +61,7 @@ Partial Public Class frmRevisedLocation
                 ' vertex.
                 shortest = PointToPointDistance(pointNew, LineSF.point(0))
                 closestNode = 0
-                point1 = New MapWinGIS.Point : point1 = LineSF.point(0)
+                point1 = LineSF.point(0)
                 ' One pass gathers both the total segment length and the nearest vertex. A
                 ' single-vertex line skips the loop and leaves the length at 0.
                 For i = 1 To LineSF.NumPoints - 1
@@ -172,25 +172,25 @@ Partial Public Class frmRevisedLocation
                     Exit Sub
                 End If
                 'find distance from new point to first node of the SF
-                pointX = New MapWinGIS.Point
-                pointY = New MapWinGIS.Point
-                pointX.x = txtX.Text
-                pointX.y = txtY.Text
-                distanceToSegment = PointToPointDistance(pointX, sf.Shape(index).Point(0))
-                pointY = sf.Shape(index).Point(0)
+                clickPoint = New MapWinGIS.Point
+                prevVertex = New MapWinGIS.Point
+                clickPoint.x = txtX.Text
+                clickPoint.y = txtY.Text
+                distanceToSegment = PointToPointDistance(clickPoint, sf.Shape(index).Point(0))
+                prevVertex = sf.Shape(index).Point(0)
                 closestNode = 0
                 'finds distance from the first node to the nearest node on the 
                 'RoadSF to the new point. 
                 For shpNode = 1 To (sf.Shape(index).numPoints - 1)
-                    toPointDistance = PointToPointDistance(pointX, sf.Shape(index).Point(shpNode))
-                    distanceSegment = distanceSegment + (PointToPointDistance(pointY, sf.Shape(index).Point(shpNode)))
+                    toPointDistance = PointToPointDistance(clickPoint, sf.Shape(index).Point(shpNode))
+                    distanceSegment = distanceSegment + (PointToPointDistance(prevVertex, sf.Shape(index).Point(shpNode)))
                     If toPointDistance < distanceToSegment Then
                         'found new closer node
                         partialDistance = distanceSegment
                         distanceToSegment = toPointDistance
                         closestNode = shpNode
                     End If
-                    pointY = sf.Shape(index).Point(shpNode)
+                    prevVertex = sf.Shape(index).Point(shpNode)
                 Next shpNode
                 'Vertex distance location by nearest vertex
                 If polyRow.StartMilePost <> polyRow.EndMilePost Then
@@ -200,12 +200,12 @@ Partial Public Class frmRevisedLocation
                     'RoadSF
 
                     milepoint = FromMile(polyRow.StartMilePost)
-                    pointY = sf.Shape(index).Point(0)
+                    prevVertex = sf.Shape(index).Point(0)
                     ' Starting at vertex 0 adds a zero-length first step, so the sum is the path
                     ' length from vertex 0 to closestNode.
                     For shpNode = 0 To closestNode
-                        milepoint = milepoint + (PointToPointDistance(pointY, sf.Shape(index).Point(shpNode)))
-                        pointY = sf.Shape(index).Point(shpNode)
+                        milepoint = milepoint + (PointToPointDistance(prevVertex, sf.Shape(index).Point(shpNode)))
+                        prevVertex = sf.Shape(index).Point(shpNode)
                     Next shpNode
                     cboxRoadName.Text = polyRow.Name
                     txtMileMarker.Text = ToMile(milepoint)

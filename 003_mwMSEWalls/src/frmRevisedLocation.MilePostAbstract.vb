@@ -36,7 +36,7 @@ Partial Public Class frmRevisedLocation
                 Dim dMin As Double = PointToPointDistance(pcl, sf.Shape(index).Point(0))
                 Dim dMinIndex As Integer = 0
                 Dim d As Double
-                Dim pCurr As New MapWinGIS.Point
+                Dim pCurr As MapWinGIS.Point
                 pCurr = sf.Shape(index).Point(0)
 
                 Dim dStart As Double = 0
@@ -109,7 +109,7 @@ Partial Public Class frmRevisedLocation
                         End If
 
                         routeNameText.Text = seg.Name
-                        Me.addressText.Text = CStr(StartAddress.ToString)
+                        Me.addressText.Text = StartAddress.ToString
 
 
                         RadioButton4.Checked = True
@@ -197,20 +197,20 @@ Partial Public Class frmRevisedLocation
                 'calculation done here
                 If seg.StartMilePost <> seg.EndMilePost Then
 
-                    Dim CreatedPoint As Double
-                    CreatedPoint = FromMile(seg.StartMilePost)
+                    Dim milepointMapUnits As Double
+                    milepointMapUnits = FromMile(seg.StartMilePost)
                     pclClosest = sf.Shape(index).Point(0)
-                    ' Starting at i = 0 adds a zero-length step, so CreatedPoint is the start
+                    ' Starting at i = 0 adds a zero-length step, so milepointMapUnits is the start
                     ' milepost plus the path length to the nearest vertex. This sum is always
                     ' added, whatever the milepost order.
                     For i = 0 To dMinIndex
-                        CreatedPoint += PointToPointDistance(pclClosest, sf.Shape(index).Point(i))
+                        milepointMapUnits += PointToPointDistance(pclClosest, sf.Shape(index).Point(i))
 
                         pclClosest = sf.Shape(index).Point(i)
                     Next
 
                     routeNameText.Text = seg.Name
-                    milepostText.Text = CStr(ToMile(CreatedPoint))
+                    milepostText.Text = CStr(ToMile(milepointMapUnits))
                 ElseIf AddressingAvailable = True Then
                     If seg.LFromAddress <> seg.LToAddress Then
 
@@ -226,7 +226,7 @@ Partial Public Class frmRevisedLocation
                             StartAddress = seg.RFromAddress + CInt(DistanceBetween * ratio)
                         End If
                         routeNameText.Text = seg.Name
-                        Me.addressText.Text = CStr(StartAddress.ToString)
+                        Me.addressText.Text = StartAddress.ToString
                         If seg.PrefixDir <> "" Then
 
 
@@ -391,7 +391,7 @@ Partial Public Class frmRevisedLocation
 
             End Try
 
-            Dim shpPerpPoint As New MapWinGIS.Point
+            Dim shpPerpPoint As MapWinGIS.Point
             shpPerpPoint = makePerpPoint(calcLine.point(DistanceToIndex), calcLine.point(Indx), pcl)
             ' The perpendicular foot replaces the vertex distance only if it lies inside the
             ' bounding box of the two vertices, edges included, so that horizontal and vertical

@@ -102,30 +102,30 @@ Found:          g_MapWin.View.MapCursor = 0
                             Next
                         End If
                         Dim roadSF As MapWinGIS.Shapefile = g_MapWin.Layers.Item(CType(g_roadsLH, Integer)).GetObject
-                        Dim few() As Integer
-                        ' Tolerance is 0. few receives the indexes of the road shapes that cross
+                        Dim nearRoads() As Integer
+                        ' Tolerance is 0. nearRoads receives the indexes of the road shapes that cross
                         ' the box.
-                        roadSF.SelectShapes(bounds, 0, MapWinGIS.SelectMode.INTERSECTION, few)
-                        If (few Is Nothing OrElse few.Length = 0) Then
+                        roadSF.SelectShapes(bounds, 0, MapWinGIS.SelectMode.INTERSECTION, nearRoads)
+                        If (nearRoads Is Nothing OrElse nearRoads.Length = 0) Then
                             MsgBox("There are no roads close to this location.", MsgBoxStyle.OkOnly, g_pluginName)
                             Return
                         Else
-                            Dim clossest As Integer = 0
-                            Dim closs As Double = DistanceTo(few(0), roadSF)
+                            Dim closest As Integer = 0
+                            Dim closestDist As Double = DistanceTo(nearRoads(0), roadSF)
                             ' Strict "<" keeps the earlier shape when two distances tie.
-                            For i = 1 To (few.Length - 1)
-                                Dim dis As Double = DistanceTo(few(i), roadSF)
-                                If (dis < closs) Then
-                                    closs = dis
-                                    clossest = i
+                            For i = 1 To (nearRoads.Length - 1)
+                                Dim dis As Double = DistanceTo(nearRoads(i), roadSF)
+                                If (dis < closestDist) Then
+                                    closestDist = dis
+                                    closest = i
                                 End If
                             Next
                             If (Not Me.routeIDText Is Nothing) Then
-                                Me.routeIDText.Text = CType(few(clossest), String)
+                                Me.routeIDText.Text = CType(nearRoads(closest), String)
                             End If
                             ' Segment rows are read by position, so their order must match the
                             ' shape order in the road shapefile.
-                            Dim nearRow As RoadLocation.SegmentRow = Me.RoadLocation1.Segment(few(clossest))
+                            Dim nearRow As RoadLocation.SegmentRow = Me.RoadLocation1.Segment(nearRoads(closest))
 
                             ' Setting SelectedItem raises SelectedIndexChanged, which refilters
                             ' DataView1 before the road name is read below.
@@ -173,7 +173,7 @@ Found:          g_MapWin.View.MapCursor = 0
             End If
             If ZoomToPoint.Checked Then
                 Dim tempExtent As MapWinGIS.Extents = New MapWinGIS.Extents
-                Dim tempPOINT As MapWinGIS.Point = New MapWinGIS.Point
+                Dim tempPoint As MapWinGIS.Point = New MapWinGIS.Point
                 tempPoint.x = CDbl(txtX.Text)
                 tempPoint.y = CDbl(txtY.Text)
                 ' This zooms to a square of 100 map units around the point and keeps the current z
@@ -225,7 +225,7 @@ Found:          g_MapWin.View.MapCursor = 0
         Me.Hide()
     End Sub
 
-    Public Sub frmLocation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Public Sub frmRevisedLocation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             ' For strings, "<> Nothing" also rejects "", so empty units leave the label as it is.
@@ -318,7 +318,6 @@ Found:          g_MapWin.View.MapCursor = 0
                                 ' The last vertex has no following point, so the walk stops before
                                 ' Point(j + 1) is read.
                                 If j = roadSF.Shape(Segment.ID).numPoints - 1 Then
-                                    Dim Foo As Integer = j
                                     Exit For
                                 End If
                                 CumulativeLength += PointToPointDistance(roadSF.Shape(Segment.ID).Point(j), roadSF.Shape(Segment.ID).Point(j + 1))
@@ -326,7 +325,7 @@ Found:          g_MapWin.View.MapCursor = 0
                                 ' passes the strict ">" test and txtX/txtY keep their previous
                                 ' values.
                                 If CumulativeLength > MilesToMapUnits(MilePoint) Then
-                                    Dim LocalPoint As New MapWinGIS.Point
+                                    Dim LocalPoint As MapWinGIS.Point
                                     ' The remaining distance is measured from the start of the
                                     ' edge that crosses the target. For example, prior 1.2 and
                                     ' target 1.5 leave 0.3 along this edge.
@@ -347,12 +346,11 @@ Found:          g_MapWin.View.MapCursor = 0
                                 Dim ReverseNumber As Integer = roadSF.Shape(Segment.ID).numPoints - 1 - j 'Counting backward
                                 ' Vertex 0 has no earlier point to pair with.
                                 If ReverseNumber = 0 Then
-                                    Dim Foo As Integer = ReverseNumber
                                     Exit For
                                 End If
                                 CumulativeLength += PointToPointDistance(roadSF.Shape(Segment.ID).Point(ReverseNumber), roadSF.Shape(Segment.ID).Point(ReverseNumber - 1))
                                 If CumulativeLength > MilesToMapUnits(MilePoint) Then
-                                    Dim LocalPoint As New MapWinGIS.Point
+                                    Dim LocalPoint As MapWinGIS.Point
                                     LocalPoint = FindPointAtDistance(roadSF.Shape(Segment.ID).Point(ReverseNumber), roadSF.Shape(Segment.ID).Point(ReverseNumber - 1), MilesToMapUnits(MilePoint) - PriorCumulativeLength)
                                     txtX.Text = LocalPoint.x
                                     txtY.Text = LocalPoint.y
@@ -388,7 +386,7 @@ Found:          g_MapWin.View.MapCursor = 0
         End Try
     End Sub
 
-    Public Sub frmLocation_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Public Sub frmRevisedLocation_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         Try
             frmRLGettingPoint = Nothing
             g_MapWin.View.MapCursor = MapWinGIS.tkCursor.crsrMapDefault

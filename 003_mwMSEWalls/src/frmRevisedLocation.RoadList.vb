@@ -193,7 +193,7 @@ ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
             ' Addressing is enabled only when all five fields exist. Exit For at each level keeps
             ' the matched index in each field variable. Once a search fails, that variable ends at
             ' NumFields.
-            Dim foundInvalidAddressing As Boolean = False
+            Dim foundAllAddressFields As Boolean = False
             For LFromAddressField = 0 To roadsSF.NumFields - 1
                 If (roadsSF.Field(LFromAddressField).Name.ToLower = g_FromLeftField.ToLower) Then
                     For LToAddressField = 0 To roadsSF.NumFields - 1
@@ -205,20 +205,20 @@ ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
                                             For PrefixField = 0 To roadsSF.NumFields - 1
                                                 If (roadsSF.Field(PrefixField).Name.ToLower = g_PrefixDirField.ToLower) Then
                                                     AddressingAvailable = True
-                                                    foundInvalidAddressing = True 'We found an address in the tables and sf. We stop looking for fields to address by
+                                                    foundAllAddressFields = True 'We found an address in the tables and sf. We stop looking for fields to address by
                                                     Exit For
                                                 End If
                                             Next
-                                            If foundInvalidAddressing = True Then Exit For
+                                            If foundAllAddressFields = True Then Exit For
                                         End If
                                     Next
-                                    If foundInvalidAddressing = True Then Exit For
+                                    If foundAllAddressFields = True Then Exit For
                                 End If
                             Next
-                            If foundInvalidAddressing = True Then Exit For
+                            If foundAllAddressFields = True Then Exit For
                         End If
                     Next
-                    If foundInvalidAddressing = True Then Exit For
+                    If foundAllAddressFields = True Then Exit For
                 End If
             Next
 
@@ -239,13 +239,13 @@ ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
                 EndFieldFound = True
             End If
 
-            Dim dbffone As FileInfo
+            Dim shpFileInfo As FileInfo
             Dim dbfname As String
-            dbffone = New FileInfo(g_roadSFname)
+            shpFileInfo = New FileInfo(g_roadSFname)
             ' With the Jet dBASE provider the folder is the data source and each .dbf is a table,
             ' so the query names the file. Example: roads.shp gives roads.dbf.
-            dbfname = dbffone.Name.Split(dbffone.Extension)(0) & ".dbf"
-            conn = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & dbffone.DirectoryName & ";Extended Properties=DBASE IV;")
+            dbfname = shpFileInfo.Name.Split(shpFileInfo.Extension)(0) & ".dbf"
+            conn = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & shpFileInfo.DirectoryName & ";Extended Properties=DBASE IV;")
             conn.Open()
             Dim sqlcmd As New OleDb.OleDbCommand("", conn)
             Dim sqlAgg As OleDb.OleDbDataAdapter

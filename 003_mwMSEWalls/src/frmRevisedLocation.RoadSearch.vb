@@ -21,15 +21,15 @@ Partial Public Class frmRevisedLocation
     Private Function FindIntersection(ByRef P As Point, ByRef roadSF As Shapefile, _
     ByRef Roads As ArrayList) As Point
 
-        For Each temp1 As Integer In Roads
-            For Each temp2 As Integer In Roads
-                If (temp1 <> temp2) Then
+        For Each road1 As Integer In Roads
+            For Each road2 As Integer In Roads
+                If (road1 <> road2) Then
                     ' Endpoints are compared in all four pairings (start/start, start/end,
                     ' end/start, end/end), since digitizing direction differs between roads.
-                    If (SamePoint(roadSF.Shape(temp1).Point(0), roadSF.Shape(temp2).Point(0))) Then Return roadSF.Shape(temp1).Point(0)
-                    If (SamePoint(roadSF.Shape(temp1).Point(0), roadSF.Shape(temp2).Point(roadSF.Shape(temp2).numPoints - 1))) Then Return roadSF.Shape(temp1).Point(0)
-                    If (SamePoint(roadSF.Shape(temp1).Point(roadSF.Shape(temp1).numPoints - 1), roadSF.Shape(temp2).Point(0))) Then Return roadSF.Shape(temp1).Point(roadSF.Shape(temp1).numPoints - 1)
-                    If (SamePoint(roadSF.Shape(temp1).Point(roadSF.Shape(temp1).numPoints - 1), roadSF.Shape(temp2).Point(roadSF.Shape(temp2).numPoints - 1))) Then Return roadSF.Shape(temp1).Point(roadSF.Shape(temp1).numPoints - 1)
+                    If (SamePoint(roadSF.Shape(road1).Point(0), roadSF.Shape(road2).Point(0))) Then Return roadSF.Shape(road1).Point(0)
+                    If (SamePoint(roadSF.Shape(road1).Point(0), roadSF.Shape(road2).Point(roadSF.Shape(road2).numPoints - 1))) Then Return roadSF.Shape(road1).Point(0)
+                    If (SamePoint(roadSF.Shape(road1).Point(roadSF.Shape(road1).numPoints - 1), roadSF.Shape(road2).Point(0))) Then Return roadSF.Shape(road1).Point(roadSF.Shape(road1).numPoints - 1)
+                    If (SamePoint(roadSF.Shape(road1).Point(roadSF.Shape(road1).numPoints - 1), roadSF.Shape(road2).Point(roadSF.Shape(road2).numPoints - 1))) Then Return roadSF.Shape(road1).Point(roadSF.Shape(road1).numPoints - 1)
                 End If
             Next
         Next
@@ -37,19 +37,19 @@ Partial Public Class frmRevisedLocation
         ' Sentinel larger than any real distance, so the first candidate always replaces it.
         Dim d As Double = 2.0E+200
         Dim ipt As New PointClass
-        Dim temp3 As Double
-        For Each temp1 As Integer In Roads
-            For Each temp2 As Integer In Roads
-                If (temp1 <> temp2) Then
-                    temp3 = Distance_PointToLine(temp2, roadSF, roadSF.Shape(temp1).Point(0))
-                    If (temp3 < d) Then
-                        d = temp3
-                        ipt = (roadSF.Shape(temp1).Point(0))
+        Dim lineDist As Double
+        For Each road1 As Integer In Roads
+            For Each road2 As Integer In Roads
+                If (road1 <> road2) Then
+                    lineDist = Distance_PointToLine(road2, roadSF, roadSF.Shape(road1).Point(0))
+                    If (lineDist < d) Then
+                        d = lineDist
+                        ipt = (roadSF.Shape(road1).Point(0))
                     End If
-                    temp3 = Distance_PointToLine(temp2, roadSF, roadSF.Shape(temp1).Point(roadSF.Shape(temp1).numPoints - 1))
-                    If (temp3 < d) Then
-                        d = temp3
-                        ipt = (roadSF.Shape(temp1).Point(roadSF.Shape(temp1).numPoints - 1))
+                    lineDist = Distance_PointToLine(road2, roadSF, roadSF.Shape(road1).Point(roadSF.Shape(road1).numPoints - 1))
+                    If (lineDist < d) Then
+                        d = lineDist
+                        ipt = (roadSF.Shape(road1).Point(roadSF.Shape(road1).numPoints - 1))
                     End If
                 End If
             Next
