@@ -24,18 +24,18 @@ Public Class frmInspectionPhotoViewer
                 ' A character that no file name may hold, as the slash in "N/S face", is "_" in the
                 ' file name (the backslash too); the description keeps it.
                 Dim fileDesc As String = FileNamePart(photodesc)
-                ' The stored PhotoName at 168 must stay relative to the wall folder, because 183,
-                ' 199 and 247 rebuild the full path from it.
+                ' The stored PhotoName must stay relative to the wall folder, because showing,
+                ' exporting and deleting a photo rebuild the full path from it.
                 IO.File.Copy(f.FileName, g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\Inspection Photos\[" & PhotoID.ToString & "]" & fileDesc & inFile.Extension, True)
 
                 'create a new table row
                 Dim connection As New OleDb.OleDbConnection(g_connString)
                 connection.Open()
-                Dim recset As New OleDb.OleDbCommand("", connection)
-                recset.CommandText = "Insert Into InspectionPhoto(ID,InspectionID,Description,PhotoName) Values(" & PhotoID.ToString & "," & InspectionID.ToString & ",?,?)"
-                recset.Parameters.AddWithValue("@Description", photodesc)
-                recset.Parameters.AddWithValue("@PhotoName", "Inspection Photos\[" & PhotoID.ToString & "]" & fileDesc & inFile.Extension)
-                recset.ExecuteNonQuery()
+                Dim cmd As New OleDb.OleDbCommand("", connection)
+                cmd.CommandText = "Insert Into InspectionPhoto(ID,InspectionID,Description,PhotoName) Values(" & PhotoID.ToString & "," & InspectionID.ToString & ",?,?)"
+                cmd.Parameters.AddWithValue("@Description", photodesc)
+                cmd.Parameters.AddWithValue("@PhotoName", "Inspection Photos\[" & PhotoID.ToString & "]" & fileDesc & inFile.Extension)
+                cmd.ExecuteNonQuery()
                 connection.Close()
 
                 ' The item count before reloading is the index the new photo lands on, provided
@@ -85,8 +85,8 @@ Public Class frmInspectionPhotoViewer
         ListBox1.Items.Clear()
 
         Dim dt As New DataTable()
-        Dim command As New OleDb.OleDbDataAdapter("select * from InspectionPhoto where InspectionID=" & InspectionID.ToString, connection)
-        command.Fill(dt)
+        Dim da As New OleDb.OleDbDataAdapter("select * from InspectionPhoto where InspectionID=" & InspectionID.ToString, connection)
+        da.Fill(dt)
         connection.Close()
 
         For Each row As DataRow In dt.Rows
@@ -102,12 +102,12 @@ Public Class frmInspectionPhotoViewer
     End Sub
 
     Private Sub cmdEditDescription_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEditDescription.Click
-        Dim recset As OleDb.OleDbCommand
+        Dim cmd As OleDb.OleDbCommand
         Dim connection As New OleDb.OleDbConnection(g_connString)
         connection.Open()
-        recset = New OleDb.OleDbCommand("update InspectionPhoto Set Description = ? where ID=" & ListBox1.SelectedItem.HiddenItem("ID").ToString, connection)
-        recset.Parameters.AddWithValue("@Description", lblDescription.Text.Replace("""", "'"))
-        recset.ExecuteNonQuery()
+        cmd = New OleDb.OleDbCommand("update InspectionPhoto Set Description = ? where ID=" & ListBox1.SelectedItem.HiddenItem("ID").ToString, connection)
+        cmd.Parameters.AddWithValue("@Description", lblDescription.Text.Replace("""", "'"))
+        cmd.ExecuteNonQuery()
         connection.Close()
         MsgBox("Update Complete")
         Dim m As Integer = ListBox1.SelectedIndex
@@ -116,7 +116,7 @@ Public Class frmInspectionPhotoViewer
     End Sub
 
     Private Sub cmdDeletePhoto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeletePhoto.Click
-        Dim recset As OleDb.OleDbCommand
+        Dim cmd As OleDb.OleDbCommand
         Dim connection As New OleDb.OleDbConnection(g_connString)
         connection.Open()
         ' The shown photo keeps its file open; it is let go so that the file can be deleted.
@@ -130,8 +130,8 @@ Public Class frmInspectionPhotoViewer
 
         End Try
 
-        recset = New OleDb.OleDbCommand("delete from InspectionPhoto where ID=" & ListBox1.SelectedItem.HiddenItem("ID").ToString, connection)
-        recset.ExecuteNonQuery()
+        cmd = New OleDb.OleDbCommand("delete from InspectionPhoto where ID=" & ListBox1.SelectedItem.HiddenItem("ID").ToString, connection)
+        cmd.ExecuteNonQuery()
         connection.Close()
         Call loadimages()
     End Sub

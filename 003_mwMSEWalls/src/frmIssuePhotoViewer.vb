@@ -44,11 +44,11 @@ Public Class frmIssuePhotoViewer
             If Description = "" = False Then
                 Dim newID As Integer = newIssuePhotoID()
 
-                Dim Extension As New System.IO.FileInfo(OFD.FileName)
+                Dim fi As New System.IO.FileInfo(OFD.FileName)
                 Dim FileDescription As String = FileNamePart(Description)
                 ' The "(ID)" prefix keeps names unique when descriptions repeat: ID 7, "Crack" and
                 ' ".jpg" give "(7)Crack.jpg". This text must match the PhotoName saved below.
-                System.IO.File.Copy(OFD.FileName, g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\Inspection Photos\" & "(" & newID.ToString & ")" & FileDescription & Extension.Extension, True)
+                System.IO.File.Copy(OFD.FileName, g_ProjectPath & "Wall Data\" & WallNumber(WallID) & "\Inspection Photos\" & "(" & newID.ToString & ")" & FileDescription & fi.Extension, True)
 
                 ' insert a record 
                 Dim connection As New OleDb.OleDbConnection(g_connString)
@@ -60,7 +60,7 @@ Public Class frmIssuePhotoViewer
                 ' A null FieldName is stored as an empty string, and loadimages queries it the
                 ' same way, so the two must match.
                 cmd.Parameters.AddWithValue("@FieldName", If(FieldName, ""))
-                cmd.Parameters.AddWithValue("@PhotoName", "\Inspection Photos\" & "(" & newID.ToString & ")" & FileDescription & Extension.Extension)
+                cmd.Parameters.AddWithValue("@PhotoName", "\Inspection Photos\" & "(" & newID.ToString & ")" & FileDescription & fi.Extension)
                 cmd.Parameters.AddWithValue("@Description", Description)
                 cmd.ExecuteNonQuery()
 
@@ -126,9 +126,9 @@ Public Class frmIssuePhotoViewer
         cmd.ExecuteNonQuery()
         connection.Close()
         MsgBox("Update Complete")
-        Dim Pic_Count As Integer = Me.ListBox1.SelectedIndex
+        Dim selIndex As Integer = Me.ListBox1.SelectedIndex
         loadimages()
-        Me.ListBox1.SelectedIndex = Pic_Count
+        Me.ListBox1.SelectedIndex = selIndex
     End Sub
 
     Private Sub cmdDeletePhoto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeletePhoto.Click

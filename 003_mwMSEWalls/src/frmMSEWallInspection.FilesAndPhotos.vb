@@ -320,7 +320,7 @@ Partial Public Class frmMSEWallInspection
 
         Dim conn As New OleDbConnection(g_connString)
         conn.Open()
-        Dim cmd As New OleDbDataAdapter("", conn)
+        Dim da As New OleDbDataAdapter("", conn)
         Dim dt As DataTable
 
         For i = 3 To 15
@@ -328,8 +328,8 @@ Partial Public Class frmMSEWallInspection
             ' counts of earlier buttons.
             dt = New DataTable
 
-            cmd.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
-            cmd.Fill(dt)
+            da.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
+            da.Fill(dt)
             If dt.Rows.Count <> 0 Then
                 TabPage1.Controls("Button" + i.ToString).Text = "There are " + dt.Rows.Count.ToString + " Photos of This Issue"
             Else
@@ -340,8 +340,8 @@ Partial Public Class frmMSEWallInspection
         For i = 16 To 24
             dt = New DataTable
 
-            cmd.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
-            cmd.Fill(dt)
+            da.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
+            da.Fill(dt)
             If dt.Rows.Count <> 0 Then
                 TabPage2.Controls("Button" + i.ToString).Text = "There are " + dt.Rows.Count.ToString + " Photos of This Issue"
             Else
@@ -352,8 +352,8 @@ Partial Public Class frmMSEWallInspection
         For i = 25 To 37
             dt = New DataTable
 
-            cmd.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
-            cmd.Fill(dt)
+            da.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
+            da.Fill(dt)
             If dt.Rows.Count <> 0 Then
                 TabPage3.Controls("Button" + i.ToString).Text = "There are " + dt.Rows.Count.ToString + " Photos of This Issue"
             Else
@@ -364,8 +364,8 @@ Partial Public Class frmMSEWallInspection
         For i = 38 To 43
             dt = New DataTable
 
-            cmd.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
-            cmd.Fill(dt)
+            da.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
+            da.Fill(dt)
             If dt.Rows.Count <> 0 Then
                 TabPage4.Controls("Button" + i.ToString).Text = "There are " + dt.Rows.Count.ToString + " Photos of This Issue"
             Else
@@ -376,8 +376,8 @@ Partial Public Class frmMSEWallInspection
         For i = 44 To 49
             dt = New DataTable
 
-            cmd.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
-            cmd.Fill(dt)
+            da.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
+            da.Fill(dt)
             If dt.Rows.Count <> 0 Then
                 TabPage5.Controls("Button" + i.ToString).Text = "There are " + dt.Rows.Count.ToString + " Photos of This Issue"
             Else
@@ -388,8 +388,8 @@ Partial Public Class frmMSEWallInspection
         dt = New DataTable
 
         ' Button77 sits on TabPage5 outside the numeric run, so it is counted on its own.
-        cmd.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + 77.ToString + """")
-        cmd.Fill(dt)
+        da.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + 77.ToString + """")
+        da.Fill(dt)
         If dt.Rows.Count <> 0 Then
             TabPage5.Controls("Button" + 77.ToString).Text = "There are " + dt.Rows.Count.ToString + " Photos of This Issue"
         Else
@@ -399,8 +399,8 @@ Partial Public Class frmMSEWallInspection
         For i = 50 To 54
             dt = New DataTable
 
-            cmd.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
-            cmd.Fill(dt)
+            da.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
+            da.Fill(dt)
             If dt.Rows.Count <> 0 Then
                 TabPage6.Controls("Button" + i.ToString).Text = "There are " + dt.Rows.Count.ToString + " Photos of This Issue"
             Else
@@ -412,8 +412,8 @@ Partial Public Class frmMSEWallInspection
         For i = 55 To 57
             dt = New DataTable
 
-            cmd.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
-            cmd.Fill(dt)
+            da.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
+            da.Fill(dt)
             If dt.Rows.Count <> 0 Then
                 TabPage7.Controls("Button" + i.ToString).Text = "There are " + dt.Rows.Count.ToString + " Photos of This Issue"
             Else
@@ -424,8 +424,8 @@ Partial Public Class frmMSEWallInspection
         For i = 58 To 66
             dt = New DataTable
 
-            cmd.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
-            cmd.Fill(dt)
+            da.SelectCommand.CommandText = ("select * from IssuePhoto where InspectionId=" + InspectionID.ToString + " and FieldName=""Button" + i.ToString + """")
+            da.Fill(dt)
             If dt.Rows.Count <> 0 Then
                 TabPage8.Controls("Button" + i.ToString).Text = "There are " + dt.Rows.Count.ToString + " Photos of This Issue"
             Else
