@@ -53,8 +53,8 @@ Public Class CircledCollisions
                 Dim SelectShapes As Boolean
                 Dim Results() As Integer
                 Dim Indx As Integer
-                Dim ShapeX1 As Double
-                Dim ShapeY2 As Double
+                Dim ShapeX As Double
+                Dim ShapeY As Double
                 Dim i As Integer
                 Dim Selindx As Integer
                 Dim LayerHandlecnt As Integer
@@ -100,15 +100,15 @@ Public Class CircledCollisions
                     ' outside the circle.
                     SelectShapes = False
                     For Indx = 0 To Results.Length - 1
-                        ShapeX1 = CType(CollisionSF.Shape(Results(Indx)), IShape).Point(0).x
-                        ShapeY2 = CType(CollisionSF.Shape(Results(Indx)), IShape).Point(0).y
+                        ShapeX = CType(CollisionSF.Shape(Results(Indx)), IShape).Point(0).x
+                        ShapeY = CType(CollisionSF.Shape(Results(Indx)), IShape).Point(0).y
 
                         ' Shapes with an empty value in field 1 are left out of the report.
                         If CStr(CollisionSF.CellValue(1, Results(Indx))) <> Nothing Then
                             ' Keeps only points strictly inside the circle; a point exactly on it
                             ' is left out. With radius 5, a point offset (3,4) lies at distance 5
                             ' and is excluded.
-                            If distance2(CType(CollisionSF.Shape(Selindx), IShape).Point(0).x, CType(CollisionSF.Shape(Selindx), IShape).Point(0).y, ShapeX1, ShapeY2) < CircleRadius Then
+                            If distance2(CType(CollisionSF.Shape(Selindx), IShape).Point(0).x, CType(CollisionSF.Shape(Selindx), IShape).Point(0).y, ShapeX, ShapeY) < CircleRadius Then
                                 SelectShapes = True
                                 ReportIncludedCollisions.Add(Results(Indx))
                             End If

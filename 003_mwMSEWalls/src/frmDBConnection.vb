@@ -201,7 +201,7 @@ Public Class frmDBConnection
    
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim i As Integer, layerHandle As Integer
-        Dim extStr As String, truncPath As String
+        Dim roadTruncPath As String, truncPath As String
         Try
             ' Example: path "C:\Jobs" and name "Route9" give "C:\Jobs\Route9\". The trailing
             ' backslash is needed because folder and file names are appended with no separator.
@@ -240,24 +240,24 @@ Public Class frmDBConnection
             ' Drops the last four characters to get the base path, e.g. "C:\data\roads.shp"
             ' becomes "C:\data\roads". A path shorter than four characters makes Remove throw,
             ' which ends in the outer handler.
-            extStr = tboxRoadShapefilePath.Text.Remove(tboxRoadShapefilePath.Text.Length - 4, 4)
+            roadTruncPath = tboxRoadShapefilePath.Text.Remove(tboxRoadShapefilePath.Text.Length - 4, 4)
             If tboxRoadShapefilePath.Text.ToLower <> (g_ProjectPath & "Roads.shp").ToLower Then 'if shapefile not in directory, copyt it
                 ' Each part of the shapefile is copied on its own, so a missing .prj or other part
                 ' does not stop the rest.
                 Try
-                    System.IO.File.Copy(extStr & ".shp", g_ProjectPath & "Roads.shp", True)
+                    System.IO.File.Copy(roadTruncPath & ".shp", g_ProjectPath & "Roads.shp", True)
                 Catch ex1 As System.Exception
                 End Try
                 Try
-                    System.IO.File.Copy(extStr & ".shx", g_ProjectPath & "Roads.shx", True)
+                    System.IO.File.Copy(roadTruncPath & ".shx", g_ProjectPath & "Roads.shx", True)
                 Catch ex1 As System.Exception
                 End Try
                 Try
-                    System.IO.File.Copy(extStr & ".prj", g_ProjectPath & "Roads.prj", True)
+                    System.IO.File.Copy(roadTruncPath & ".prj", g_ProjectPath & "Roads.prj", True)
                 Catch ex1 As System.Exception
                 End Try
                 Try
-                    System.IO.File.Copy(extStr & ".dbf", g_ProjectPath & "Roads.dbf", True)
+                    System.IO.File.Copy(roadTruncPath & ".dbf", g_ProjectPath & "Roads.dbf", True)
                 Catch ex1 As System.Exception
                 End Try
 

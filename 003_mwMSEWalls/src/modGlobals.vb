@@ -86,10 +86,10 @@ Module modglobals
 
         Try
             Dim count As Integer = 0
-            Dim indexSf As Integer = 0
+            Dim fieldIndex As Integer = 0
             t = New Shapefile
-            Dim shp As Boolean = t.CreateNew(filename, ShpfileType.SHP_POINT)
-            If shp = False Then
+            Dim created As Boolean = t.CreateNew(filename, ShpfileType.SHP_POINT)
+            If created = False Then
                 MsgBox(t.ErrorMsg(t.LastErrorCode))
                 Return False
             End If
@@ -102,26 +102,26 @@ Module modglobals
                 f.Type = FieldType.INTEGER_FIELD
             ' Fields are inserted at increasing positions, so the table order is MSEWALLID,
             ' RNUMBER, ROUTE, MILEPOINT.
-            t.EditInsertField(f, indexSf)
-            indexSf += 1
+            t.EditInsertField(f, fieldIndex)
+            fieldIndex += 1
                 f = New MapWinGIS.Field
                 f.Name = "RNUMBER"
                 f.Width = 20
                 f.Type = FieldType.STRING_FIELD
-        t.EditInsertField(f, indexSf)
-            indexSf += 1
+        t.EditInsertField(f, fieldIndex)
+            fieldIndex += 1
                  f = New MapWinGIS.Field
                 f.Name = "ROUTE"
                 f.Width = 20
                 f.Type = FieldType.STRING_FIELD
-        t.EditInsertField(f, indexSf)
-            indexSf += 1
+        t.EditInsertField(f, fieldIndex)
+            fieldIndex += 1
               f = New MapWinGIS.Field
             f.Name = "MILEPOINT"
             f.Width = 20
             f.Type = FieldType.STRING_FIELD
-        t.EditInsertField(f, indexSf)
-            indexSf += 1
+        t.EditInsertField(f, fieldIndex)
+            fieldIndex += 1
         ' Ending the edit with True saves the new empty shapefile and its table to disk before
         ' closing.
         t.StopEditingShapes(True, True)
@@ -571,7 +571,7 @@ Module modglobals
             FirstTimeSetIcons = False
         End If
 
-        Dim sf As New Shapefile
+        Dim sf As Shapefile
 
         sf = g_MapWin.Layers.Item(g_shapeLH).GetObject
         ' Stays 0 if no MSEWALLID field is found, in which case the first field is read as the

@@ -150,8 +150,8 @@ Public Class mwMSEWallsMain
                             ' ID=-1 returns no rows. The query only proves that the
                             ' MSEWallGeneral table exists and can be read, which is the test
                             ' for a valid walls database.
-                            Dim Cmd As New OleDb.OleDbDataAdapter("select * from MSEWallGeneral where ID=-1", myc)
-                            Cmd.Fill(testTable)
+                            Dim da As New OleDb.OleDbDataAdapter("select * from MSEWallGeneral where ID=-1", myc)
+                            da.Fill(testTable)
                         Catch ex As Exception
                             MsgBox("Invalid MSE Wall Project")
                             g_MapWin.Layers.Clear()
@@ -202,23 +202,23 @@ Public Class mwMSEWallsMain
                     Dim cn As New OleDb.OleDbConnection(g_connString)
                     cn.Open()
                     Dim results As New DataTable
-                    Dim Cmd As New OleDb.OleDbDataAdapter(s, cn)
+                    Dim da As New OleDb.OleDbDataAdapter(s, cn)
                     Try
-                        Cmd.Fill(results)
+                        da.Fill(results)
                     Finally
                         cn.Close()
                     End Try
                     ' An empty wall table skips the dialog entirely.
                     If Not results.Rows.Count = 0 Then
-                        Dim shapeIndexes As New ArrayList
-                        Dim sba As New frmSelectByAttribute(shapeIndexes, results, "Select Walls By Attributes.", "ID")
+                        Dim wallIDs As New ArrayList
+                        Dim sba As New frmSelectByAttribute(wallIDs, results, "Select Walls By Attributes.", "ID")
                         sba.ShowDialog()
-                        ' shapeIndexes is read back after the dialog closes; if it is still
+                        ' wallIDs is read back after the dialog closes; if it is still
                         ' empty, no wall list is shown.
-                        If Not shapeIndexes.Count = 0 Then
-                            Dim crashList As New frmSelectWall
-                            crashList.loadWalls(shapeIndexes)
-                            crashList.Show()
+                        If Not wallIDs.Count = 0 Then
+                            Dim wallList As New frmSelectWall
+                            wallList.loadWalls(wallIDs)
+                            wallList.Show()
                         End If
                     End If
                 End If
@@ -313,7 +313,7 @@ Public Class mwMSEWallsMain
         End If
 
         If SelectInfo.NumSelected > 1 Then
-            Dim theSF As New Shapefile
+            Dim theSF As Shapefile
             theSF = g_MapWin.Layers.Item(g_shapeLH).GetObject
             Dim sList As New ArrayList
             Dim thiswallID As Integer
@@ -323,11 +323,11 @@ Public Class mwMSEWallsMain
                 thiswallID = theSF.CellValue(0, SelectInfo(i).ShapeIndex)
                 sList.Add(thiswallID)
             Next
-            Dim nfp As New frmSelectWall
-            nfp.loadWalls(sList)
-            nfp.Show()
+            Dim wallList As New frmSelectWall
+            wallList.loadWalls(sList)
+            wallList.Show()
         ElseIf SelectInfo.NumSelected = 1 Then
-            Dim theSF As New Shapefile
+            Dim theSF As Shapefile
             theSF = g_MapWin.Layers.Item(g_shapeLH).GetObject
             Dim thisWallID As Integer = theSF.CellValue(0, SelectInfo(0).ShapeIndex)
             Dim findWall As New frmMSEWall
@@ -726,19 +726,19 @@ Public Class NameShape
         If Name = "Start" Then
             g_MapWin.View.Extents = StartExtents
         Else
-            Dim nex As New Extents
-            Dim cPoint As New MapWinGIS.Point
+            Dim newExtents As New Extents
+            Dim cPoint As MapWinGIS.Point
             cPoint = CollisionSF.Shape(Shape).Point(0)
             ' This builds a square of 8 × Radius centred on the shape's first point. For
             ' example, Radius 100 at (5000, 2000) gives x 4600–5400 and y 1600–2400.
-            nex.SetBounds(cPoint.x - 4 * Radius, cPoint.y - 4 * Radius, cPoint.Z, cPoint.x + 4 * Radius, cPoint.y + 4 * Radius, cPoint.Z)
-            g_MapWin.View.Extents = nex
+            newExtents.SetBounds(cPoint.x - 4 * Radius, cPoint.y - 4 * Radius, cPoint.Z, cPoint.x + 4 * Radius, cPoint.y + 4 * Radius, cPoint.Z)
+            g_MapWin.View.Extents = newExtents
         End If
     End Sub
 
     Public Sub GoToMeAddress(ByRef CollisionSF As Shapefile)
-        Dim nex As New Extents
-        Dim cPoint As New MapWinGIS.Point
+        Dim newExtents As New Extents
+        Dim cPoint As MapWinGIS.Point
         cPoint = CollisionSF.Shape(Shape).Point(0)
         ' Shape is used both as an index into CollisionSF and as a selection index on the
         ' roads layer, so it must be valid in both.
@@ -749,8 +749,8 @@ Public Class NameShape
         ' wide gives wdth 500, so the new x range is the point ±500.
         Dim wdth As Double = (g_MapWin.View.Extents.xMax - g_MapWin.View.Extents.xMin) / 2
         Dim hght As Double = (g_MapWin.View.Extents.yMax - g_MapWin.View.Extents.yMin) / 2
-        nex.SetBounds(cPoint.x - wdth, cPoint.y - hght, cPoint.Z, cPoint.x + wdth, cPoint.y + hght, cPoint.Z)
-        g_MapWin.View.Extents = nex
+        newExtents.SetBounds(cPoint.x - wdth, cPoint.y - hght, cPoint.Z, cPoint.x + wdth, cPoint.y + hght, cPoint.Z)
+        g_MapWin.View.Extents = newExtents
     End Sub
 
     Public Sub New(ByVal n As String, ByVal s As Integer)
