@@ -270,12 +270,12 @@ Public Class frmGetLatLong
 
         Dim iff As Integer = FreeFile()
         If File.Exists(PrjFilename) Then
-            Dim sr As IO.FileStream = New IO.FileStream(PrjFilename, IO.FileMode.Open)
-            Dim sw As StreamReader = New StreamReader(sr)
+            Dim fs As IO.FileStream = New IO.FileStream(PrjFilename, IO.FileMode.Open)
+            Dim reader As StreamReader = New StreamReader(fs)
             Dim Data As String
             ' Only the first line is read, so the quoted name must appear on it.
-            Data = sw.ReadLine
-            sr.Close()
+            Data = reader.ReadLine
+            fs.Close()
             ParseData(Data)
         Else
             'No proj file so end the sub 
@@ -286,11 +286,11 @@ Public Class frmGetLatLong
 
     Private Function makeDatum(ByVal name As String) As Datum
         'I know this could be done better with a StringTokenizer
-        Dim NewNME As String
+        Dim namePrefix As String
         ' Only the first 12 characters are compared. A name shorter than 12 makes String.Remove
         ' throw.
-        NewNME = name.Remove(12, name.Length - 12)
-        If NewNME = "NAD_1983_UTM" Then
+        namePrefix = name.Remove(12, name.Length - 12)
+        If namePrefix = "NAD_1983_UTM" Then
             Return Datum.NAD83_WGS84
         Else
 
@@ -334,46 +334,46 @@ Public Class frmGetLatLong
 
 
         ' The host's install folder. If the file is missing, opening it throws.
-        Dim GetData As New IO.FileStream(IO.Path.Combine(Application.StartupPath, "PROJ_NAD", "esri"), IO.FileMode.Open)
-        Dim Find As New StreamReader(GetData)
-        Dim SearchTerm As String = Find.ReadLine()
+        Dim esriStream As New IO.FileStream(IO.Path.Combine(Application.StartupPath, "PROJ_NAD", "esri"), IO.FileMode.Open)
+        Dim esriReader As New StreamReader(esriStream)
+        Dim esriLine As String = esriReader.ReadLine()
 
         'Find the Name of the Datum in those files
 
-        While Not SearchTerm Is Nothing
+        While Not esriLine Is Nothing
             ' The match is exact, "# " plus the name, case included.
-            If SearchTerm = "# " & DatumName Then
+            If esriLine = "# " & DatumName Then
 
                 Dim StartGettingData As Boolean
 
-                SearchTerm = Find.ReadLine()
+                esriLine = esriReader.ReadLine()
 
                 StartGettingData = False
 
                 ' The last character of the line is not copied.
-                For i = 0 To SearchTerm.Length - 2
+                For i = 0 To esriLine.Length - 2
                     If StartGettingData Then
-                        ProjectionString = ProjectionString & SearchTerm.Chars(i)
+                        ProjectionString = ProjectionString & esriLine.Chars(i)
                     End If
-                    If SearchTerm.Chars(i) = "+" Then
+                    If esriLine.Chars(i) = "+" Then
                         StartGettingData = True
                     End If
                 Next i
 
                 Try
-                    Find.Close()
-                    GetData.Close()
+                    esriReader.Close()
+                    esriStream.Close()
                     Exit While
                 Catch ex As Exception
 
                 End Try
             Else
-                SearchTerm = Find.ReadLine()
+                esriLine = esriReader.ReadLine()
             End If
-            SearchTerm = Find.ReadLine()
+            esriLine = esriReader.ReadLine()
         End While
 
-        GetData.Close()
+        esriStream.Close()
 
 
     End Sub
@@ -409,10 +409,10 @@ Public Class frmGetLatLong
             Dim tempLon As Double = Longitude.Text
             Dim tempLat As Double = Latitude.Text
 
-            Dim tempstr As String = "+proj=longlat +ellps=WGS84 +datum=WGS84 +no_defs "
+            Dim wgs84Proj As String = "+proj=longlat +ellps=WGS84 +datum=WGS84 +no_defs "
             ' The source is WGS84 geographic coordinates. The target is the project's projection
             ' string.
-            Dim success As Boolean = SpatialReference.ProjectPoint(tempLon, tempLat, tempstr, g_MapWin.Project.ProjectProjection)
+            Dim success As Boolean = SpatialReference.ProjectPoint(tempLon, tempLat, wgs84Proj, g_MapWin.Project.ProjectProjection)
             If success Then
 
                 frm.txtX.Text = tempLon.ToString
@@ -450,8 +450,8 @@ Public Class frmGetLatLong
                 tempLat = CType(LatDeg.Text, Double) - CType(LatMin.Text, Double) / 60
             End If
 
-            Dim tempstr As String = "+proj=longlat +ellps=WGS84 +datum=WGS84 +no_defs "
-            Dim success As Boolean = SpatialReference.ProjectPoint(tempLon, tempLat, tempstr, g_MapWin.Project.ProjectProjection)
+            Dim wgs84Proj As String = "+proj=longlat +ellps=WGS84 +datum=WGS84 +no_defs "
+            Dim success As Boolean = SpatialReference.ProjectPoint(tempLon, tempLat, wgs84Proj, g_MapWin.Project.ProjectProjection)
             If success Then
                 frm.txtX.Text = tempLon.ToString
                 frm.txtY.Text = tempLat.ToString

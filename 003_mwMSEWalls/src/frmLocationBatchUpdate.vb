@@ -75,7 +75,7 @@ Public Class frmLocationBatchUpdate
             loc.addressText = roadtext
 
             ResetLayerHandle()
-            Dim sf As New MapWinGIS.Shapefile
+            Dim sf As MapWinGIS.Shapefile
             sf = g_MapWin.Layers(g_shapeLH).GetObject()
 
             conn = New OleDb.OleDbConnection(g_connString)

@@ -124,12 +124,12 @@ Public Class frmMergeProjects
     ''' MSEWallGeneral rows are inserted last.
     ''' </summary>
     Private Sub Merge()
-        Dim shpMaster As New MapWinGIS.Shapefile
-        ' shpMaster is opened from the folder being merged in. Its attribute cells are read using
+        Dim shpSlave As New MapWinGIS.Shapefile
+        ' shpSlave is opened from the folder being merged in. Its attribute cells are read using
         ' column indexes found on the open layer, so both shapefiles must have the same field
         ' order.
-        shpMaster.Open(txtSlaveProject.Text & "\MSE Walls.shp")
-        Dim shp As New MapWinGIS.Shapefile
+        shpSlave.Open(txtSlaveProject.Text & "\MSE Walls.shp")
+        Dim shp As MapWinGIS.Shapefile
         ResetLayerHandle()
         shp = g_MapWin.Layers(g_shapeLH).GetObject
         Dim MSEWallID As Integer
@@ -172,13 +172,13 @@ Public Class frmMergeProjects
 
         Dim WallsSlaveDT As New DataTable
         Dim InspectionSlaveDT As New DataTable
-        Dim LPSlaveDT As New DataTable
+        Dim SlaveDT As New DataTable
         Dim MasterDT As New DataTable
 
         ' Each offset is taken once, before anything is inserted. Every incoming ID for that table
         ' then shifts by the same amount. For example, if newWallID() returns 51, the offset is 50
         ' and incoming wall 3 becomes wall 53.
-        Dim thisWallWiD As Integer = newWallID() - 1
+        Dim thisWallID As Integer = newWallID() - 1
 
         Dim thisMiscFileID As Integer = newMiscFileID() - 1
         Dim thisSituationLayoutFileID As Integer = newSituationLayoutFileID() - 1
@@ -217,21 +217,21 @@ Public Class frmMergeProjects
             End Try
         Next
 
-        LPSlaveDT = New DataTable
+        SlaveDT = New DataTable
         MasterDT = New DataTable
         DA_Slave.SelectCommand.CommandText = "select * from LargeProjectFiles"
-        DA_Slave.Fill(LPSlaveDT)
+        DA_Slave.Fill(SlaveDT)
         DA_Master.SelectCommand.CommandText = "select * from LargeProjectFiles"
         cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
         DA_Master.Fill(MasterDT)
         ' These rows are inserted before any wall file records. Later, LargeProjectID values in
         ' those records are shifted by the same offset, so they point at these new IDs.
-        For Each dr As DataRow In LPSlaveDT.Rows
+        For Each dr As DataRow In SlaveDT.Rows
             With dr
                 .Item("ID") += thisLargeProjectFileID
             End With
         Next
-        mergeTables(MasterDT, LPSlaveDT)
+        mergeTables(MasterDT, SlaveDT)
         DA_Master.Update(MasterDT)
 
         Dim dir_WallData As New System.IO.DirectoryInfo(txtSlaveProject.Text & "\Wall Data\")
@@ -240,9 +240,9 @@ Public Class frmMergeProjects
         ' are skipped. The count includes .lnk files that the copy pass leaves out.
         For Each d As System.IO.DirectoryInfo In dir_WallData.GetDirectories
             Try
-                For Each WallNumberDir As System.IO.DirectoryInfo In d.GetDirectories
+                For Each FileTypeDir As System.IO.DirectoryInfo In d.GetDirectories
                     Try
-                        For Each FileTypeDir As System.IO.FileInfo In WallNumberDir.GetFiles
+                        For Each f As System.IO.FileInfo In FileTypeDir.GetFiles
                             Try
                                 NumFiles += 1
                             Catch ex As Exception
@@ -266,21 +266,21 @@ Public Class frmMergeProjects
         For Each d As System.IO.DirectoryInfo In dir_WallData.GetDirectories
             Try
                 System.IO.Directory.CreateDirectory(g_ProjectPath & "Wall Data\" & d.Name)
-                For Each WallNumberDir As System.IO.DirectoryInfo In d.GetDirectories
+                For Each FileTypeDir As System.IO.DirectoryInfo In d.GetDirectories
                     Try
-                        System.IO.Directory.CreateDirectory(g_ProjectPath & "Wall Data\" & d.Name & "\" & WallNumberDir.Name)
-                        For Each FileTypeDir As System.IO.FileInfo In WallNumberDir.GetFiles
+                        System.IO.Directory.CreateDirectory(g_ProjectPath & "Wall Data\" & d.Name & "\" & FileTypeDir.Name)
+                        For Each f As System.IO.FileInfo In FileTypeDir.GetFiles
                             ' Shortcuts are not copied. For large-project records in Situation and
                             ' Layout, Specifications and Miscellaneous, shortcuts are recreated
                             ' below and named with the shifted ID.
-                            If Not FileTypeDir.Extension.ToLower = ".lnk" Then
+                            If Not f.Extension.ToLower = ".lnk" Then
                                 Try
                                     ' There is no overwrite here. A file that already exists at
                                     ' the target throws, is skipped, and is not counted in the
                                     ' progress.
-                                    System.IO.File.Copy(FileTypeDir.FullName, g_ProjectPath & "Wall Data\" & d.Name & "\" & WallNumberDir.Name & "\" & FileTypeDir.Name)
+                                    System.IO.File.Copy(f.FullName, g_ProjectPath & "Wall Data\" & d.Name & "\" & FileTypeDir.Name & "\" & f.Name)
                                     CurrProgress1 += 1
-                                    ProgressText2 = "Copying " & FileTypeDir.Name
+                                    ProgressText2 = "Copying " & f.Name
                                     CurrProgress2 = FileCounter
                                     MaxProgress2 = NumFiles
                                     FileCounter += 1
@@ -309,7 +309,7 @@ Public Class frmMergeProjects
                 Dim thisSlaveWallID As Integer = thisWallDR.Item("ID")
                 ' WallID in every child row is set to this value. It uses the same offset that is
                 ' applied to MSEWallGeneral.ID just below.
-                Dim thisMasterWallID As Integer = thisSlaveWallID + thisWallWiD
+                Dim thisMasterWallID As Integer = thisSlaveWallID + thisWallID
                 ' This changes the ID in WallsSlaveDT only. The rows are inserted into
                 ' MSEWallGeneral after the loop, under this ID also where the rest of this wall
                 ' fails, so that the rows already merged for it name it.
@@ -330,206 +330,206 @@ Public Class frmMergeProjects
                     Dim NewInspectionID As Integer = OldInspectionID + thisInspectionID
                     'Drainage Inspection:
                     MasterDT = New DataTable
-                    LPSlaveDT = New DataTable
+                    SlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from DrainageInspection where InspectionID=" & OldInspectionID.ToString
-                    DA_Slave.Fill(LPSlaveDT)
+                    DA_Slave.Fill(SlaveDT)
                     ' Each of these tables is expected to hold one row per inspection. An
                     ' inspection without one has nothing to insert there, and the rest of the
                     ' wall goes on.
-                    For Each dr As DataRow In LPSlaveDT.Rows
+                    For Each dr As DataRow In SlaveDT.Rows
                         dr.Item("InspectionID") = NewInspectionID
                         dr.Item("WallID") = thisMasterWallID
                     Next
                     DA_Master.SelectCommand.CommandText = "select * from DrainageInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
-                    mergeTables(MasterDT, LPSlaveDT)
+                    mergeTables(MasterDT, SlaveDT)
                     DA_Master.Update(MasterDT)
 
                     'WallJoints:
                     MasterDT = New DataTable
-                    LPSlaveDT = New DataTable
+                    SlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from MSEWallJointsInspection where InspectionID=" & OldInspectionID.ToString
-                    DA_Slave.Fill(LPSlaveDT)
-                    For Each dr As DataRow In LPSlaveDT.Rows
+                    DA_Slave.Fill(SlaveDT)
+                    For Each dr As DataRow In SlaveDT.Rows
                         dr.Item("InspectionID") = NewInspectionID
                         dr.Item("WallID") = thisMasterWallID
                     Next
                     DA_Master.SelectCommand.CommandText = "select * from MSEWallJointsInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
-                    mergeTables(MasterDT, LPSlaveDT)
+                    mergeTables(MasterDT, SlaveDT)
                     DA_Master.Update(MasterDT)
 
                     'WallFacing:
                     MasterDT = New DataTable
-                    LPSlaveDT = New DataTable
+                    SlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from WallFacingInspection where InspectionID=" & OldInspectionID.ToString
-                    DA_Slave.Fill(LPSlaveDT)
-                    For Each dr As DataRow In LPSlaveDT.Rows
+                    DA_Slave.Fill(SlaveDT)
+                    For Each dr As DataRow In SlaveDT.Rows
                         dr.Item("InspectionID") = NewInspectionID
                         dr.Item("WallID") = thisMasterWallID
                     Next
                     DA_Master.SelectCommand.CommandText = "select * from WallFacingInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
-                    mergeTables(MasterDT, LPSlaveDT)
+                    mergeTables(MasterDT, SlaveDT)
                     DA_Master.Update(MasterDT)
 
                     'TopOfWall
                     MasterDT = New DataTable
-                    LPSlaveDT = New DataTable
+                    SlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from MSETopOfWallInspection where InspectionID=" & OldInspectionID.ToString
-                    DA_Slave.Fill(LPSlaveDT)
-                    For Each dr As DataRow In LPSlaveDT.Rows
+                    DA_Slave.Fill(SlaveDT)
+                    For Each dr As DataRow In SlaveDT.Rows
                         dr.Item("InspectionID") = NewInspectionID
                         dr.Item("WallID") = thisMasterWallID
                     Next
                     DA_Master.SelectCommand.CommandText = "select * from MSETopOfWallInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
-                    mergeTables(MasterDT, LPSlaveDT)
+                    mergeTables(MasterDT, SlaveDT)
                     DA_Master.Update(MasterDT)
 
                     'Foundation:
                     MasterDT = New DataTable
-                    LPSlaveDT = New DataTable
+                    SlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from FoundationConditionsAndStabilityInspection where InspectionID=" & OldInspectionID.ToString
-                    DA_Slave.Fill(LPSlaveDT)
-                    For Each dr As DataRow In LPSlaveDT.Rows
+                    DA_Slave.Fill(SlaveDT)
+                    For Each dr As DataRow In SlaveDT.Rows
                         dr.Item("InspectionID") = NewInspectionID
                         dr.Item("WallID") = thisMasterWallID
                     Next
                     DA_Master.SelectCommand.CommandText = "select * from FoundationConditionsAndStabilityInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
-                    mergeTables(MasterDT, LPSlaveDT)
+                    mergeTables(MasterDT, SlaveDT)
                     DA_Master.Update(MasterDT)
 
                     'Metal Corrosion:
                     MasterDT = New DataTable
-                    LPSlaveDT = New DataTable
+                    SlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from MetalCorrosionInspection where InspectionID=" & OldInspectionID.ToString
-                    DA_Slave.Fill(LPSlaveDT)
-                    For Each dr As DataRow In LPSlaveDT.Rows
+                    DA_Slave.Fill(SlaveDT)
+                    For Each dr As DataRow In SlaveDT.Rows
                         dr.Item("InspectionID") = NewInspectionID
                         dr.Item("WallID") = thisMasterWallID
                     Next
                     DA_Master.SelectCommand.CommandText = "select * from MetalCorrosionInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
-                    mergeTables(MasterDT, LPSlaveDT)
+                    mergeTables(MasterDT, SlaveDT)
                     DA_Master.Update(MasterDT)
 
                     'Impact and Collision:
                     MasterDT = New DataTable
-                    LPSlaveDT = New DataTable
+                    SlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from ImpactandCollisionInspection where InspectionID=" & OldInspectionID.ToString
-                    DA_Slave.Fill(LPSlaveDT)
-                    For Each dr As DataRow In LPSlaveDT.Rows
+                    DA_Slave.Fill(SlaveDT)
+                    For Each dr As DataRow In SlaveDT.Rows
                         dr.Item("InspectionID") = NewInspectionID
                         dr.Item("WallID") = thisMasterWallID
                     Next
                     DA_Master.SelectCommand.CommandText = "select * from ImpactandCollisionInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
-                    mergeTables(MasterDT, LPSlaveDT)
+                    mergeTables(MasterDT, SlaveDT)
                     DA_Master.Update(MasterDT)
 
                     'Miscelaneous:
                     MasterDT = New DataTable
-                    LPSlaveDT = New DataTable
+                    SlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from MiscInspection where InspectionID=" & OldInspectionID.ToString
-                    DA_Slave.Fill(LPSlaveDT)
-                    For Each dr As DataRow In LPSlaveDT.Rows
+                    DA_Slave.Fill(SlaveDT)
+                    For Each dr As DataRow In SlaveDT.Rows
                         dr.Item("InspectionID") = NewInspectionID
                         dr.Item("WallID") = thisMasterWallID
                     Next
                     DA_Master.SelectCommand.CommandText = "select * from MiscInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
-                    mergeTables(MasterDT, LPSlaveDT)
+                    mergeTables(MasterDT, SlaveDT)
                     DA_Master.Update(MasterDT)
 
                     'Issue Photos
                     MasterDT = New DataTable
-                    LPSlaveDT = New DataTable
+                    SlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from IssuePhoto where InspectionID=" & OldInspectionID.ToString
-                    DA_Slave.Fill(LPSlaveDT)
+                    DA_Slave.Fill(SlaveDT)
                     DA_Master.SelectCommand.CommandText = "select * from IssuePhoto"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
                     ' Photo and file tables can hold many rows per inspection. So every row gets
                     ' the new InspectionID, plus its own ID shifted by its table's offset.
-                    For Each dr As DataRow In LPSlaveDT.Rows
+                    For Each dr As DataRow In SlaveDT.Rows
                         dr.Item("InspectionID") = NewInspectionID
                         With dr
                             .Item("ID") += thisIssuePhotoID
                         End With
                     Next
-                    mergeTables(MasterDT, LPSlaveDT)
+                    mergeTables(MasterDT, SlaveDT)
                     DA_Master.Update(MasterDT)
 
                     'Inspection Files:
                     MasterDT = New DataTable
-                    LPSlaveDT = New DataTable
+                    SlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from InspectionFiles where InspectionID=" & OldInspectionID.ToString
-                    DA_Slave.Fill(LPSlaveDT)
+                    DA_Slave.Fill(SlaveDT)
                     DA_Master.SelectCommand.CommandText = "select * from InspectionFiles"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
-                    For Each dr As DataRow In LPSlaveDT.Rows
+                    For Each dr As DataRow In SlaveDT.Rows
                         dr.Item("InspectionID") = NewInspectionID
                         dr.Item("WallID") = thisMasterWallID
                         With dr
                             .Item("ID") += thisInspectionFileID
                         End With
                     Next
-                    mergeTables(MasterDT, LPSlaveDT)
+                    mergeTables(MasterDT, SlaveDT)
                     DA_Master.Update(MasterDT)
 
                     'Inspection Photos
                     MasterDT = New DataTable
-                    LPSlaveDT = New DataTable
+                    SlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from InspectionPhoto where InspectionID=" & OldInspectionID.ToString
-                    DA_Slave.Fill(LPSlaveDT)
+                    DA_Slave.Fill(SlaveDT)
                     DA_Master.SelectCommand.CommandText = "select * from InspectionPhoto"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
-                    For Each dr As DataRow In LPSlaveDT.Rows
+                    For Each dr As DataRow In SlaveDT.Rows
                         dr.Item("InspectionID") = NewInspectionID
                         With dr
                             .Item("ID") += thisInspectionPhotoID
                         End With
                     Next
-                    mergeTables(MasterDT, LPSlaveDT)
+                    mergeTables(MasterDT, SlaveDT)
                     DA_Master.Update(MasterDT)
 
                     'General Inspection:
                     MasterDT = New DataTable
-                    LPSlaveDT = New DataTable
+                    SlaveDT = New DataTable
                     DA_Slave.SelectCommand.CommandText = "select * from GeneralInspection where ID=" & OldInspectionID.ToString
-                    DA_Slave.Fill(LPSlaveDT)
+                    DA_Slave.Fill(SlaveDT)
                     ' The inspection's own ID takes the same shifted value that its child rows
                     ' were given above.
-                    LPSlaveDT.Rows(0).Item("ID") = NewInspectionID
-                    LPSlaveDT.Rows(0).Item("WallID") = thisMasterWallID
+                    SlaveDT.Rows(0).Item("ID") = NewInspectionID
+                    SlaveDT.Rows(0).Item("WallID") = thisMasterWallID
                     DA_Master.SelectCommand.CommandText = "select * from GeneralInspection"
                     cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                     DA_Master.Fill(MasterDT)
-                    mergeTables(MasterDT, LPSlaveDT)
+                    mergeTables(MasterDT, SlaveDT)
                     DA_Master.Update(MasterDT)
                 Next
 
                 'Situation and Layout Files
-                LPSlaveDT = New DataTable
+                SlaveDT = New DataTable
                 MasterDT = New DataTable
                 DA_Slave.SelectCommand.CommandText = "select * from MSEWallSituationLayoutFiles where WallID=" & thisSlaveWallID.ToString
-                DA_Slave.Fill(LPSlaveDT)
+                DA_Slave.Fill(SlaveDT)
                 DA_Master.SelectCommand.CommandText = "select * from MSEWallSituationLayoutFiles"
                 cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                 DA_Master.Fill(MasterDT)
-                For Each dr As DataRow In LPSlaveDT.Rows
+                For Each dr As DataRow In SlaveDT.Rows
                     Try
                         dr.Item("WallID") = thisMasterWallID
                         With dr
@@ -550,18 +550,18 @@ Public Class frmMergeProjects
 
                     End Try
                 Next
-                mergeTables(MasterDT, LPSlaveDT)
+                mergeTables(MasterDT, SlaveDT)
                 DA_Master.Update(MasterDT)
 
                 'Specifications Files
-                LPSlaveDT = New DataTable
+                SlaveDT = New DataTable
                 MasterDT = New DataTable
                 DA_Slave.SelectCommand.CommandText = "select * from MSEWallSpecificationsFiles where WallID=" & thisSlaveWallID.ToString
-                DA_Slave.Fill(LPSlaveDT)
+                DA_Slave.Fill(SlaveDT)
                 DA_Master.SelectCommand.CommandText = "select * from MSEWallSpecificationsFiles"
                 cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                 DA_Master.Fill(MasterDT)
-                For Each dr As DataRow In LPSlaveDT.Rows
+                For Each dr As DataRow In SlaveDT.Rows
                     Try
                         dr.Item("WallID") = thisMasterWallID
                         With dr
@@ -578,18 +578,18 @@ Public Class frmMergeProjects
 
                     End Try
                 Next
-                mergeTables(MasterDT, LPSlaveDT)
+                mergeTables(MasterDT, SlaveDT)
                 DA_Master.Update(MasterDT)
 
                 'Calculation Files
-                LPSlaveDT = New DataTable
+                SlaveDT = New DataTable
                 MasterDT = New DataTable
                 DA_Slave.SelectCommand.CommandText = "select * from MSEWallCalculationFiles where WallID=" & thisSlaveWallID.ToString
-                DA_Slave.Fill(LPSlaveDT)
+                DA_Slave.Fill(SlaveDT)
                 DA_Master.SelectCommand.CommandText = "select * from MSEWallCalculationFiles"
                 cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                 DA_Master.Fill(MasterDT)
-                For Each dr As DataRow In LPSlaveDT.Rows
+                For Each dr As DataRow In SlaveDT.Rows
                     Try
                         dr.Item("WallID") = thisMasterWallID
                         With dr
@@ -602,18 +602,18 @@ Public Class frmMergeProjects
 
                     End Try
                 Next
-                mergeTables(MasterDT, LPSlaveDT)
+                mergeTables(MasterDT, SlaveDT)
                 DA_Master.Update(MasterDT)
 
                 'Shopdrawing Files
-                LPSlaveDT = New DataTable
+                SlaveDT = New DataTable
                 MasterDT = New DataTable
                 DA_Slave.SelectCommand.CommandText = "select * from MSEWallShopDrawingFiles where WallID=" & thisSlaveWallID.ToString
-                DA_Slave.Fill(LPSlaveDT)
+                DA_Slave.Fill(SlaveDT)
                 DA_Master.SelectCommand.CommandText = "select * from MSEWallShopDrawingFiles"
                 cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                 DA_Master.Fill(MasterDT)
-                For Each dr As DataRow In LPSlaveDT.Rows
+                For Each dr As DataRow In SlaveDT.Rows
                     Try
                         dr.Item("WallID") = thisMasterWallID
                         With dr
@@ -626,18 +626,18 @@ Public Class frmMergeProjects
 
                     End Try
                 Next
-                mergeTables(MasterDT, LPSlaveDT)
+                mergeTables(MasterDT, SlaveDT)
                 DA_Master.Update(MasterDT)
 
                 'General Photos:
-                LPSlaveDT = New DataTable
+                SlaveDT = New DataTable
                 MasterDT = New DataTable
                 DA_Slave.SelectCommand.CommandText = "select * from MSEWallPhotoFiles where WallID=" & thisSlaveWallID.ToString
-                DA_Slave.Fill(LPSlaveDT)
+                DA_Slave.Fill(SlaveDT)
                 DA_Master.SelectCommand.CommandText = "select * from MSEWallPhotoFiles"
                 cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                 DA_Master.Fill(MasterDT)
-                For Each dr As DataRow In LPSlaveDT.Rows
+                For Each dr As DataRow In SlaveDT.Rows
                     Try
                         dr.Item("WallID") = thisMasterWallID
                         With dr
@@ -650,18 +650,18 @@ Public Class frmMergeProjects
 
                     End Try
                 Next
-                mergeTables(MasterDT, LPSlaveDT)
+                mergeTables(MasterDT, SlaveDT)
                 DA_Master.Update(MasterDT)
 
                 'Miscelaneous Files
-                LPSlaveDT = New DataTable
+                SlaveDT = New DataTable
                 MasterDT = New DataTable
                 DA_Slave.SelectCommand.CommandText = "select * from MSEWallMiscFiles where WallID=" & thisSlaveWallID.ToString
-                DA_Slave.Fill(LPSlaveDT)
+                DA_Slave.Fill(SlaveDT)
                 DA_Master.SelectCommand.CommandText = "select * from MSEWallMiscFiles"
                 cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                 DA_Master.Fill(MasterDT)
-                For Each dr As DataRow In LPSlaveDT.Rows
+                For Each dr As DataRow In SlaveDT.Rows
                     Try
                         dr.Item("WallID") = thisMasterWallID
                         With dr
@@ -678,18 +678,18 @@ Public Class frmMergeProjects
 
                     End Try
                 Next
-                mergeTables(MasterDT, LPSlaveDT)
+                mergeTables(MasterDT, SlaveDT)
                 DA_Master.Update(MasterDT)
 
                 'Construction Photos
-                LPSlaveDT = New DataTable
+                SlaveDT = New DataTable
                 MasterDT = New DataTable
                 DA_Slave.SelectCommand.CommandText = "select * from ConstructionPhotos where WallID=" & thisSlaveWallID.ToString
-                DA_Slave.Fill(LPSlaveDT)
+                DA_Slave.Fill(SlaveDT)
                 DA_Master.SelectCommand.CommandText = "select * from ConstructionPhotos"
                 cmmd = New OleDb.OleDbCommandBuilder(DA_Master)
                 DA_Master.Fill(MasterDT)
-                For Each dr As DataRow In LPSlaveDT.Rows
+                For Each dr As DataRow In SlaveDT.Rows
                     Try
                         dr.Item("WallID") = thisMasterWallID
                         With dr
@@ -699,32 +699,32 @@ Public Class frmMergeProjects
 
                     End Try
                 Next
-                mergeTables(MasterDT, LPSlaveDT)
+                mergeTables(MasterDT, SlaveDT)
                 DA_Master.Update(MasterDT)
 
                 ' Editing is started and stopped once per wall, so each wall's point is committed
                 ' before the next wall begins.
                 shp.StartEditingShapes(True)
                 Dim pnt As MapWinGIS.Point = Nothing
-                For j As Integer = 0 To shpMaster.NumShapes - 1
-                    ' MSEWallID is the index found on the open layer and is reused on shpMaster.
-                    If shpMaster.CellValue(MSEWallID, j) = thisSlaveWallID Then
+                For j As Integer = 0 To shpSlave.NumShapes - 1
+                    ' MSEWallID is the index found on the open layer and is reused on shpSlave.
+                    If shpSlave.CellValue(MSEWallID, j) = thisSlaveWallID Then
                         Dim shp_MSEWall As New MapWinGIS.Shape
                         shp_MSEWall.Create(MapWinGIS.ShpfileType.SHP_POINT)
                         ' Only the first vertex of the matching shape is taken. Exit For below
                         ' means only the first matching shape per wall is copied.
-                        pnt = shpMaster.Shape(j).Point(0)
+                        pnt = shpSlave.Shape(j).Point(0)
                         ' Converts the point from the incoming shapefile's projection to the open
                         ' layer's projection before it is inserted.
-                        SpatialReference.ProjectPoint(pnt.x, pnt.y, shpMaster.Projection, shp.Projection)
+                        SpatialReference.ProjectPoint(pnt.x, pnt.y, shpSlave.Projection, shp.Projection)
                         shp_MSEWall.InsertPoint(pnt, 0)
                         ' Inserting at NumShapes appends the new point after all existing shapes.
                         Dim a As Integer = shp.NumShapes
                         shp.EditInsertShape(shp_MSEWall, a)
                         shp.EditCellValue(MSEWallID, a, thisMasterWallID)
-                        shp.EditCellValue(RNUMBER, a, shpMaster.CellValue(RNUMBER, j))
-                        shp.EditCellValue(ROUTE, a, shpMaster.CellValue(ROUTE, j))
-                        shp.EditCellValue(MILEPOINT, a, shpMaster.CellValue(MILEPOINT, j))
+                        shp.EditCellValue(RNUMBER, a, shpSlave.CellValue(RNUMBER, j))
+                        shp.EditCellValue(ROUTE, a, shpSlave.CellValue(ROUTE, j))
+                        shp.EditCellValue(MILEPOINT, a, shpSlave.CellValue(MILEPOINT, j))
                         Exit For
                     End If
                 Next

@@ -74,8 +74,6 @@ Public Class frmSelectByAttribute
         End Sub
 
         Public Function Satisfies(ByVal index As Integer) As Boolean
-            Dim android As New ArrayList
-            android.Add(42)
             ' Field is 1 only when the column was found by makeField or the node is compound, so
             ' any other value makes this return False.
             If Field = 1 Then
@@ -178,7 +176,7 @@ Public Class frmSelectByAttribute
         IDCOLUMN = ID_Column
     End Sub
 
-    Private Sub frmGenerateReports_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectByAttribute_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             fillProperties()
         Catch ex As Exception
@@ -313,9 +311,7 @@ Public Class frmSelectByAttribute
     End Function
 
     Private Function RemoveSpaces(ByVal str As String) As String
-        Dim temp As String = ""
-        temp = str.Replace(" ", "")
-        Return temp
+        Return str.Replace(" ", "")
     End Function
 
 #End Region
